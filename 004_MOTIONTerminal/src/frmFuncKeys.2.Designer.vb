@@ -1,0 +1,57 @@
+Partial Class frmFuncKeys
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents gbxCaptions As System.Windows.Forms.GroupBox
+    Friend WithEvents txtF4Caption As System.Windows.Forms.TextBox
+    Friend WithEvents txtF3Caption As System.Windows.Forms.TextBox
+    Friend WithEvents txtF2Caption As System.Windows.Forms.TextBox
+    Friend WithEvents txtF1Caption As System.Windows.Forms.TextBox
+    Friend WithEvents txtF0Caption As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents gbxContents As System.Windows.Forms.GroupBox
+    Friend WithEvents txtF4Contents As System.Windows.Forms.TextBox
+    Friend WithEvents txtF3Contents As System.Windows.Forms.TextBox
+    Friend WithEvents txtF2Contents As System.Windows.Forms.TextBox
+    Friend WithEvents txtF1Contents As System.Windows.Forms.TextBox
+    Friend WithEvents txtF0Contents As System.Windows.Forms.TextBox
+    Friend WithEvents btnGroup As System.Windows.Forms.Button
+    Friend WithEvents txtGroupName As System.Windows.Forms.TextBox
+    Friend WithEvents btnDone As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents lblMore As System.Windows.Forms.Label
+    Friend WithEvents mnuContents As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ctlc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents bell As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tab As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lf As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents esc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pause1000 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pause50 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents pause As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents repeat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents capton As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents capoff As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents funckey As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmron As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmroff As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cksum As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents var As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tvwFunctionGroups As System.Windows.Forms.TreeView
+    Friend WithEvents btnBrowse As System.Windows.Forms.Button
+    Friend WithEvents crlf As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTreeCopy As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cpygrp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cpyfunckey As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cpycptn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cpycnt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCaption As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents copy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents paste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+End Class

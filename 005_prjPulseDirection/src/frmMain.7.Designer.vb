@@ -1,0 +1,54 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmdSC1 As System.Windows.Forms.Button
+    Friend WithEvents cmdFDb As System.Windows.Forms.Button
+    Friend WithEvents mnuHartBeatEnb As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tabMain As System.Windows.Forms.TabControl
+    Friend WithEvents tbgAccuStep As System.Windows.Forms.TabPage
+    Friend WithEvents tbgComm As System.Windows.Forms.TabPage
+    Friend WithEvents tbgIO As System.Windows.Forms.TabPage
+    Friend WithEvents tbgMotion As System.Windows.Forms.TabPage
+    Friend WithEvents tbgDeviceID As System.Windows.Forms.TabPage
+    Friend WithEvents TabAccuStep As System.Windows.Forms.TabControl
+    Friend WithEvents TabAccuSETUP As System.Windows.Forms.TabPage
+    Friend WithEvents fraHMT As System.Windows.Forms.GroupBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtAS As System.Windows.Forms.TextBox
+    Friend WithEvents nupdnEL As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nupdnAS As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtEL As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents TabAccuOperation As System.Windows.Forms.TabPage
+    Friend WithEvents nupdnSS As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtSS As System.Windows.Forms.TextBox
+    Friend WithEvents lblSS As System.Windows.Forms.Label
+    Friend WithEvents fraTorque As System.Windows.Forms.GroupBox
+    Friend WithEvents nupdnTQ As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtTQ As System.Windows.Forms.TextBox
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents txtT As System.Windows.Forms.TextBox
+    Friend WithEvents lblT As System.Windows.Forms.Label
+    Friend WithEvents chkMU As System.Windows.Forms.CheckBox
+    Friend WithEvents cmdCF As System.Windows.Forms.Button
+    Friend WithEvents nupdnMF As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtMF As System.Windows.Forms.TextBox
+    Friend WithEvents lblMF As System.Windows.Forms.Label
+    Friend WithEvents nupdnMU As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtMU As System.Windows.Forms.TextBox
+    Friend WithEvents lblMU As System.Windows.Forms.Label
+    Friend WithEvents nupdnLT As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtLT As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents lblCF As System.Windows.Forms.Label
+    Friend WithEvents txtLR As System.Windows.Forms.TextBox
+    Friend WithEvents lblLR As System.Windows.Forms.Label
+    Friend WithEvents nupdnLG As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtLG As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents nupdnLD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtLD As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents txtLL As System.Windows.Forms.TextBox
+    Friend WithEvents lblLL As System.Windows.Forms.Label
+End Class
