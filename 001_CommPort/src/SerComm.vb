@@ -599,6 +599,10 @@ Public Class SerComm
             Try
                 If value Then
                     SerPort.Open()
+                    ' Mono never raises DataReceived, so a thread runs its handler as bytes arrive.
+                    Dim t As New Threading.Thread(AddressOf PollPort)
+                    t.IsBackground = True
+                    t.Start()
                 Else
                     SerPort.Close()
                 End If
@@ -1002,8 +1006,6 @@ Public Class SerComm
 
     End Sub
 
-    Declare Function CreateCaret Lib "user32" (ByVal hWnd As Integer, ByVal hBitmap As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer) As Integer
-    Declare Function ShowCaret Lib "user32" (ByVal hWnd As Integer) As Integer
 
     ''' <summary>
     ''' Uses the same system code page as the port and WriteDisp.
@@ -1165,7 +1167,7 @@ Public Class SerComm
                                                 .SelectionLength = 0
                                                 
                                                 For k = 1 To (TP.RowNo + iNumRows) - lLastRow + 1
-                                                    .SelectedText = vbCr
+                                                    .SelectedText = vbLf
 
                                                 Next
                                             End If
@@ -1215,16 +1217,16 @@ Public Class SerComm
 
                                     Case 72, 70 ' H, F
                                         FindSemi(strESC_Cmd)
-                                        If iSemi(0) > 3 Then
+                                        If iSemi(1) > 3 Then
 
-                                            iNumRows = Val(Mid(strESC_Cmd, 3, iSemi(0) - 3)) - 1
-                                            iNumChars = Val(Mid(strESC_Cmd, iSemi(0) + 1, InStr(iSemi(0) + 1, strESC_Cmd, strX) - iSemi(0))) - 1
+                                            iNumRows = Val(Mid(strESC_Cmd, 3, iSemi(1) - 3)) - 1
+                                            iNumChars = Val(Mid(strESC_Cmd, iSemi(1) + 1, InStr(iSemi(1) + 1, strESC_Cmd, strX) - iSemi(1))) - 1
                                             lLastRow = .GetLineFromCharIndex(.TextLength)
                                             If iNumRows > lLastRow Then
                                                 .SelectionStart = .TextLength
                                                 .SelectionLength = 0
                                                 For l = 1 To iNumRows - lLastRow + 1
-                                                    .SelectedText = vbCr
+                                                    .SelectedText = vbLf
                                                 Next
                                             End If
                                             TP.RowNo = iNumRows
@@ -1337,15 +1339,15 @@ Public Class SerComm
                                     Case L_M
                                         ' This command sets the terminal attributes for character output
                                         FindSemi(strESC_Cmd)
-                                        If iSemi(1) > 3 Then
+                                        If Len(strESC_Cmd) > 3 Then
                                             lLastRow = UBound(iSemi)
                                             i = 3
-                                            For j = 1 To lLastRow
-                                                If lLastRow > j Then
-                                                    iNumChars = Val(Mid(strESC_Cmd, i, iSemi(j + 1) - iSemi(j)))
+                                            For j = 1 To lLastRow + 1
+                                                If lLastRow >= j Then
+                                                    iNumChars = Val(Mid(strESC_Cmd, i, iSemi(j) - i))
                                                     i = iSemi(j) + 1
                                                 Else
-                                                    iNumChars = Val(Mid(strESC_Cmd, i, iSemi(j)))
+                                                    iNumChars = Val(Mid(strESC_Cmd, i))
 
                                                 End If
                                                 Select Case iNumChars
@@ -1437,6 +1439,8 @@ Public Class SerComm
                                 strX = ""
 
                             End If
+                        Case 13 ' A lone CR is no line break in Mono's box: a LF is, here and in Windows'.
+                            strX = vbLf
                         ' Any other character closes an open sequence. The collected command is
                         ' not printed, but the character itself is printed as text.
                         Case Else
@@ -1669,6 +1673,22 @@ WriteDisp_Error:
 
         RaiseEvent OnComm(DATA_RECEIVED, e.EventType)
 
+    End Sub
+
+    ''' <summary>
+    ''' Runs SerPort_DataReceived, as the port would raise it, while bytes wait, until the port
+    ''' closes.
+    ''' </summary>
+    Private Sub PollPort()
+        Dim e As SerialDataReceivedEventArgs = Activator.CreateInstance(GetType(SerialDataReceivedEventArgs), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Object() {SerialData.Chars}, Nothing)
+        Try
+            Do While SerPort.IsOpen
+                If SerPort.BytesToRead > 0 Then SerPort_DataReceived(SerPort, e)
+                Threading.Thread.Sleep(10)
+            Loop
+        Catch ex As InvalidOperationException
+            ' The port was closed between the checks.
+        End Try
     End Sub
 
     Private Sub SerPort_ErrorReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialErrorReceivedEventArgs) Handles SerPort.ErrorReceived

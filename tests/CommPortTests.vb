@@ -1,0 +1,95 @@
+Imports System.IO
+Imports System.Text
+Imports CommPort
+
+''' <summary>The controller stand-in behind a pty linked as Com7 in the working folder.</summary>
+Public Class ControllerOnCom7
+    Implements IDisposable
+    Public ReadOnly Socat As Process = StartSerial(Path.Combine(Environment.CurrentDirectory, "Com7"), ControllerExe)
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Socat.Kill()
+    End Sub
+End Class
+
+Public Class CommPortTests
+    Implements IClassFixture(Of ControllerOnCom7)
+
+    Private ReadOnly Form As New Form
+    Private ReadOnly Term As New SerComm
+
+    Public Sub New(standIn As ControllerOnCom7)
+        Form.Controls.Add(Term)
+        Form.Show()
+    End Sub
+
+    ' C1: the port opens from CommPort and Settings and closes; a missing port is reported.
+    <Fact>
+    Public Sub OpensAndClosesThePortAndReportsAMissingOne()
+        Dim errors As New List(Of Integer)
+        AddHandler Term.OnComm, Sub(ev, kind) If ev = SerComm.COMM_ERROR Then errors.Add(kind)
+        Term.CommPort = 7
+        Term.Settings = "9600,N,8,1"
+        Term.PortOpen = True
+        Assert.True(Term.PortOpen)
+        Assert.Equal(9600, Term.SerPort.BaudRate)
+        Term.PortOpen = False
+        Assert.False(Term.PortOpen)
+        Assert.Empty(errors)
+
+        Term.CommPort = 8
+        Term.PortOpen = True
+        Assert.False(Term.PortOpen)
+        Assert.Single(errors)
+    End Sub
+
+    ' C2: Output sends, OnComm reports data and Input and LineInput read it.
+    <Fact>
+    Public Sub SendsAndReceivesThroughOnComm()
+        Dim got As New StringBuilder
+        AddHandler Term.OnComm, Sub(ev, kind)
+                                    If ev = SerComm.DATA_RECEIVED Then SyncLock got : got.Append(Encoding.ASCII.GetString(Term.Input).TrimEnd(Chr(0))) : End SyncLock
+                                End Sub
+        Term.CommPort = 7
+        Term.PortOpen = True
+        Term.Output = "X=5" & vbCr
+        Term.Output = "PR X" & vbCr
+        Assert.True(WaitFor(Function() got.ToString().Contains("PR X" & vbCrLf & "5" & vbCrLf & ">")), got.ToString())
+
+        Term.AutoProcess = SerComm.VELLENO_AUTOPROCESS.BOTH
+        Term.RTimeOut = 2000
+        Term.Output = "PR Y" & vbCr
+        Assert.Equal("PR Y" & vbCr, Term.LineInput)
+        Assert.Equal("?" & vbCr, Term.LineInput)
+        Term.PortOpen = False
+    End Sub
+
+    Private Shared Function Lines(text As String) As String
+        Return text.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf) ' Mono's box keeps the CR
+    End Function
+
+    ' C3: text and escape sequences shown in the terminal window; typed keys go to the port.
+    <Fact>
+    Public Sub ShowsTextWithEscapeSequencesAndSendsTypedKeys()
+        Term.TerminalVisible = True
+        Term.ScrollRows = 100
+        Term.Disp = Encoding.ASCII.GetBytes("one" & vbCr & "two" & vbCr & "three")
+        Assert.Equal("one" & vbLf & "two" & vbLf & "three", Lines(Term.ctlText))
+        Term.Disp = Encoding.ASCII.GetBytes(Chr(27) & "[2;2H" & Chr(27) & "[K")
+        Assert.Equal("one" & vbLf & "t" & vbLf & "three", Lines(Term.ctlText))
+        For Each part As String In {Chr(27) & "[s", Chr(27) & "[u", "Y"}
+            Term.Disp = Encoding.ASCII.GetBytes(part)
+        Next
+        Assert.Equal("one" & vbLf & "tY" & vbLf & "three", Lines(Term.ctlText))
+
+        Term.CommPort = 7
+        Term.PortOpen = True
+        Term.AutoProcess = SerComm.VELLENO_AUTOPROCESS.SERIAL
+        Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each key As Char In "Q" & vbCr
+            onKeyPress.Invoke(Term.rtfTerm, New Object() {New KeyPressEventArgs(key)})
+        Next
+        Assert.True(WaitFor(Function() Term.InBufferCount >= 6))
+        Assert.Contains("Q" & vbCrLf & "?", Encoding.ASCII.GetString(Term.Input))
+        Term.PortOpen = False
+    End Sub
+End Class

@@ -1,0 +1,42 @@
+Imports System.IO
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Starts the stand-ins in stubs/ that the tests talk to, and waits on the forms.</summary>
+Public Module StandIns
+    ''' <summary>The checkout's top folder, where Motion.slnx lies.</summary>
+    Public Function Top() As String
+        Dim d As String = AppContext.BaseDirectory
+        Do Until File.Exists(Path.Combine(d, "Motion.slnx"))
+            d = Path.GetDirectoryName(d.TrimEnd(Path.DirectorySeparatorChar))
+        Loop
+        Return d
+    End Function
+
+    ''' <summary>
+    ''' Joins a pty linked as <paramref name="link"/> to a stand-in program's stdin and stdout
+    ''' through socat, and waits for the link. The test host runs with stubs/ptyshim.so preloaded.
+    ''' </summary>
+    Public Function StartSerial(link As String, exe As String, Optional args As String = "") As Process
+        If File.Exists(link) Then File.Delete(link)
+        Dim p As Process = Process.Start(New ProcessStartInfo("socat", "pty,raw,echo=0,ignoreeof,link=" & link & " EXEC:'mono " & Path.Combine(Top(), exe) & " " & args & "'") With {.UseShellExecute = False})
+        Dim until As Date = Now.AddSeconds(10)
+        Do Until File.Exists(link) OrElse Now > until
+            Threading.Thread.Sleep(50)
+        Loop
+        Return p
+    End Function
+
+    Public Const ControllerExe As String = "stubs/Controller/bin/Debug/net48/Controller.exe"
+
+    ''' <summary>Pumps the forms' messages until the condition holds or the seconds pass.</summary>
+    Public Function WaitFor(cond As Func(Of Boolean), Optional seconds As Double = 5) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do Until cond()
+            If Now > until Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Return True
+    End Function
+End Module
