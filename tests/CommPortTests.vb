@@ -45,15 +45,16 @@ Public Class CommPortTests
     ' C2: Output sends, OnComm reports data and Input and LineInput read it.
     <Fact>
     Public Sub SendsAndReceivesThroughOnComm()
-        Dim got As New StringBuilder
         AddHandler Term.OnComm, Sub(ev, kind)
-                                    If ev = SerComm.DATA_RECEIVED Then SyncLock got : got.Append(Encoding.ASCII.GetString(Term.Input).TrimEnd(Chr(0))) : End SyncLock
+                                    If ev = SerComm.DATA_RECEIVED Then Term.Disp = Term.Input
                                 End Sub
+        Term.TerminalVisible = True
+        Term.ScrollRows = 100
         Term.CommPort = 7
         Term.PortOpen = True
         Term.Output = "X=5" & vbCr
         Term.Output = "PR X" & vbCr
-        Assert.True(WaitFor(Function() got.ToString().Contains("PR X" & vbCrLf & "5" & vbCrLf & ">")), got.ToString())
+        Assert.True(WaitFor(Function() Lines(Term.ctlText).Contains("PR X" & vbLf & "5" & vbLf & ">")), Term.ctlText)
 
         Term.AutoProcess = SerComm.VELLENO_AUTOPROCESS.BOTH
         Term.RTimeOut = 2000
@@ -76,10 +77,15 @@ Public Class CommPortTests
         Assert.Equal("one" & vbLf & "two" & vbLf & "three", Lines(Term.ctlText))
         Term.Disp = Encoding.ASCII.GetBytes(Chr(27) & "[2;2H" & Chr(27) & "[K")
         Assert.Equal("one" & vbLf & "t" & vbLf & "three", Lines(Term.ctlText))
-        For Each part As String In {Chr(27) & "[s", Chr(27) & "[u", "Y"}
+        For Each part As String In {Chr(27) & "[s", Chr(27) & "[1;2HX", Chr(27) & "[u", Chr(27) & "[1;31mR", Chr(27) & "[0mN"}
             Term.Disp = Encoding.ASCII.GetBytes(part)
         Next
-        Assert.Equal("one" & vbLf & "tY" & vbLf & "three", Lines(Term.ctlText))
+        Assert.Equal("oXne" & vbLf & "tRN" & vbLf & "three", Lines(Term.ctlText))
+        Term.rtfTerm.Select(6, 1)
+        Assert.Equal(Color.FromArgb(128, 0, 0).ToArgb(), Term.rtfTerm.SelectionColor.ToArgb())
+        Assert.True(Term.rtfTerm.SelectionFont.Bold)
+        Term.rtfTerm.Select(7, 1)
+        Assert.False(Term.rtfTerm.SelectionFont.Bold)
 
         Term.CommPort = 7
         Term.PortOpen = True

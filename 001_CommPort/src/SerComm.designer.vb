@@ -24,7 +24,7 @@ Partial Class SerComm
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.SerPort = New System.IO.Ports.SerialPort(Me.components)
-        Me.rtfTerm = New System.Windows.Forms.RichTextBox()
+        Me.rtfTerm = New TermRichTextBox()
         Me.SuspendLayout()
         '
         'SerPort
@@ -52,5 +52,5 @@ Partial Class SerComm
 
     End Sub
     Friend WithEvents SerPort As System.IO.Ports.SerialPort
-    Friend WithEvents rtfTerm As System.Windows.Forms.RichTextBox
+    Friend WithEvents rtfTerm As TermRichTextBox
 End Class

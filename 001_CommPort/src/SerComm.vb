@@ -981,7 +981,7 @@ Public Class SerComm
             Dim index As Integer = .GetFirstCharIndexFromLine(newpos.RowNo)
             If index >= 0 Then
 
-                .SelectionStart = (index + newpos.ColNo)
+                .Select(index + newpos.ColNo, 0) ' In Mono setting SelectionStart alone can leave a span selected.
 
 
             End If
