@@ -512,8 +512,8 @@ GetFrvr:
 
                     ' Busy-waits up to about 5 seconds of Timer for the old client to let go of
                     ' its port before a new client binds.
-                    Dim IOdly As Double = Timer
-                    Do While Timer - IOdly < 5
+                    Dim IOdly As Double = DateAndTime.Timer
+                    Do While DateAndTime.Timer - IOdly < 5
                         Try
                             If udpRX2.Client Is Nothing Then
                                 Exit Do

@@ -184,22 +184,22 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Loops while chkElberia is checked. Each pass sends cmdReadMotion_Click with tag "85", then
+    ''' Loops while chkClark is checked. Each pass sends cmdReadMotion_Click with tag "85", then
     ''' spins until iDbgWait becomes nonzero or the box is unchecked.
     ''' </summary>
-    Private Sub zzzcmdElberia_Click(sender As System.Object, e As System.EventArgs) Handles zzzcmdElberia.Click
+    Private Sub zzzcmdClark_Click(sender As System.Object, e As System.EventArgs) Handles zzzcmdClark.Click
 
         Dim dblElberiaTime As Double = 0
         Dim dblElberiaMax As Double = 0
         Dim lngMax As Integer = 1000
 
         Try
-            Do While chkElberia.Checked = True
+            Do While chkClark.Checked = True
                 dblClrkStrtTime = DateAndTime.Timer
                 iDbgWait = 0
                 sender.tag = "85"
                 Call cmdReadMotion_Click(sender, e)
-                Do While iDbgWait = 0 And chkElberia.Checked = True
+                Do While iDbgWait = 0 And chkClark.Checked = True
                     Application.DoEvents()
                     ' DateAndTime.Timer counts seconds since midnight, so lngMax of 1000 means a
                     ' wait longer than 1000 s.
@@ -209,10 +209,10 @@ Partial Public Class frmMain
                         dblElberiaMax = dblElberiaTime
                         txtClrk2.Text = dblElberiaMax.ToString
                         ' Once the maximum passes lngMax, the loop holds here while chkclrkPSonMax
-                        ' and chkElberia stay checked.
+                        ' and chkClark stay checked.
                         If dblElberiaMax > lngMax Then
                             If chkclrkPSonMax.Checked = True Then
-                                Do While chkclrkPSonMax.Checked And chkElberia.Checked = True
+                                Do While chkclrkPSonMax.Checked And chkClark.Checked = True
                                     Application.DoEvents()
                                 Loop
                             End If

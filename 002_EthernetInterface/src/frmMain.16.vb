@@ -253,7 +253,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub cboPNoutReg2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboPNoutReg2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboPNoutReg2.SelectedIndexChanged
         Try
             ' The list is rebuilt only while the tab at index 5 is selected, so moving that tab
             ' breaks this handler.
@@ -274,7 +274,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub cmdAddMnem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdAddMnem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddMnem2.Click
         Try
             For Each cCntrl As Control In tabIOins.Controls
                 If TypeOf cCntrl Is Label Then

@@ -11,7 +11,7 @@ Partial Public Class frmMain
     ''' extra spaces is refused. Each drive reply is read from strReMapStr after a fixed delay.
     ''' Nothing waits for the reply itself, so a slow reply is captured empty or partial.
     ''' </summary>
-    Private Sub mnuLMDremap_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuLMDremap_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLMDremap.Click
         ' --- THIS FUNCTION REMAPS LMD INTEGRATED ENCODERS TO 4 MICRO-POSITION SPACE
         '     SO THEY WILL BE A RELATIVE CONCEPT WITH A SINGLE HOME INDEX
         '

@@ -45,7 +45,7 @@ Partial Public Class frmMain
     ''' Fires on every keystroke, so each in-range prefix of a typed number, such as 3, 30 and 300,
     ''' is sent as it is typed. An empty box sends nothing.
     ''' </summary>
-    Private Sub txtPNaddyOffset_TextChanged(sender As Object, e As Object)
+    Private Sub txtPNaddyOffset_TextChanged(sender As Object, e As Object) Handles txtPNaddyOffset.TextChanged
         Dim bAllZero As Boolean = False
         Dim sval As UInt16 = 0
 
@@ -84,7 +84,7 @@ Partial Public Class frmMain
     ''' Same checks as txtPNaddyOffset, but sends with 1 as the second argument and calls
     ''' LoadToolTip with the flags reversed.
     ''' </summary>
-    Private Sub txtPNaddyOffsetIns_TextChanged(sender As Object, e As Object)
+    Private Sub txtPNaddyOffsetIns_TextChanged(sender As Object, e As Object) Handles txtPNaddyOffsetIns.TextChanged
         Dim bAllZero As Boolean = False
         Dim sval As UInt16 = 0
 

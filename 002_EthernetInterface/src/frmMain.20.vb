@@ -8,7 +8,7 @@ Partial Public Class frmMain
 
     'Connecting sockets
 
-    Private Sub cmdEIPtgglGET_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdEIPtgglGET_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdEIPtgglGET.Click
         ' An upper bound of 5 gives six bytes, indexes 0 to 5.
         Dim send_data(5) As Byte
         Try
@@ -31,7 +31,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub cmdEIPtgglSET_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cmdEIPtgglSET_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdEIPtgglSET.Click
         Dim send_data(5) As Byte
         Dim eiptggl As Byte
         Try
@@ -104,7 +104,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub cboEIP_tggl_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboEIP_tggl_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboEIP_tggl.SelectedIndexChanged
         ' This matches the caption "On" as text, not the index, and it never clears tooltips.
         If cboEIP_tggl.Text = "On" Then
             If cboAOins112_2.SelectedIndex <> 12 Then
@@ -123,7 +123,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub Profinet32bitIOCustomCheckToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Profinet32bitIOCustomCheckToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Profinet32bitIOCustomCheckToolStripMenuItem.Click
 
     End Sub
 
@@ -131,7 +131,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub cmdSalt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdSalt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSalt.Click
         Dim CryFlipper As New RNGCryptoServiceProvider
 
         Dim strPass As String
@@ -163,11 +163,11 @@ Partial Public Class frmMain
         Next
     End Sub
 
-    Private Sub cmdTestAES_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdTestAES_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTestAES.Click
         frmCrypto.ShowDialog(Me)
     End Sub
 
-    Private Sub mnuCryptoDisable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCryptoDisable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCryptoDisable.Click
         Dim result As Integer
 
         Try
@@ -238,7 +238,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub zzzIsConnected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub zzzIsConnected_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles zzzIsConnected.Click
         If csSock.IsConnected() = False Then
             MsgBox("IsConnect = False")
         Else

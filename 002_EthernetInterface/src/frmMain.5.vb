@@ -11,7 +11,7 @@ Partial Public Class frmMain
     ''' exception, including an index past the end of a short reply, ends processing and is shown in
     ''' a message box.
     ''' </summary>
-    Private Sub ProcReceive(ByVal ucTmpBytes() As Byte)
+    Private Sub ProcReceive(ByVal ucTmpBytes() As Byte) Handles csSock.Receive
 
         ' This returns before anything is logged or counted, and before the Try, so no error is
         ' shown.
@@ -840,7 +840,7 @@ Partial Public Class frmMain
                     ' tied to the same caller.
                     strCaller = ""
                 End If
-                If chkElberia.Checked = True Then
+                If chkClark.Checked = True Then
                     ' The end time and iDbgWait are set only after the reply has been copied and
                     ' handled.
                     dblClrkEndTime = Microsoft.VisualBasic.Timer()

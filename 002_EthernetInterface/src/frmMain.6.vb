@@ -7,7 +7,7 @@ Partial Public Class frmMain
 
 #Region "Function & Subroutine"
 
-    Private Sub ProcConnected(ByVal blnConnected As Boolean, ByVal sock As Socket)
+    Private Sub ProcConnected(ByVal blnConnected As Boolean, ByVal sock As Socket) Handles csSock.Connected
         Try
             If blnConnected = True Then
                 Dim addr As IPAddress

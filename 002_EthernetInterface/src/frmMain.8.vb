@@ -280,12 +280,12 @@ Partial Public Class frmMain
                 ' shown and the next record is still processed.
                 If l_WaitAck = True Then
                     l_WaitAck = False
-                    startTime = Timer
+                    startTime = DateAndTime.Timer
                     While (Not blnUpgACK)
                         ' DoEvents keeps the form responsive and lets other event handlers run
                         ' while waiting.
                         Application.DoEvents()
-                        delta = Timer - startTime
+                        delta = DateAndTime.Timer - startTime
                         If delta > 3.0 Then
                             MsgBox("Timeout", MsgBoxStyle.Critical, "Debug")
                             Exit While
@@ -401,10 +401,10 @@ ProcessComplete:
 
                 ' Every block waits up to 3 seconds for an acknowledgement, and sending continues
                 ' after a timeout.
-                startTime = Timer
+                startTime = DateAndTime.Timer
                 While (Not blnUpgACK)
                     Application.DoEvents()
-                    delta = Timer - startTime
+                    delta = DateAndTime.Timer - startTime
                     If delta > 3.0 Then
                         MsgBox("Timeout", MsgBoxStyle.Critical, "Debug")
                         Exit While

@@ -34,8 +34,8 @@ Partial Class frmMain
     Friend WithEvents sfdSaveFile As System.Windows.Forms.SaveFileDialog
     Friend WithEvents SaveUsrDataTypMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents lblEIPwarning As System.Windows.Forms.Label
-    Friend WithEvents zzzcmdElberia As System.Windows.Forms.Button
-    Friend WithEvents chkElberia As System.Windows.Forms.CheckBox
+    Friend WithEvents zzzcmdClark As System.Windows.Forms.Button
+    Friend WithEvents chkClark As System.Windows.Forms.CheckBox
     Friend WithEvents txtGarrarel2 As System.Windows.Forms.TextBox
     Friend WithEvents txtGarrarel1 As System.Windows.Forms.TextBox
     Friend WithEvents chkclrkPSonMax As System.Windows.Forms.CheckBox
