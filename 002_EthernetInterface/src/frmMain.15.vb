@@ -63,7 +63,9 @@ Partial Public Class frmMain
                         ReDim Preserve strSubnets(j)
                         ReDim Preserve strNICdesc(j)
                         ReDim Preserve strNICnam(j)
+                        Dim ucNicMaskOld(,) As Byte = ucNicMask
                         ReDim ucNicMask(j, 3)
+                        If j > 0 Then Array.Copy(ucNicMaskOld, ucNicMask, j * 4)
 
                         '----------------------------------------------------------
                         '   Populate device list components.

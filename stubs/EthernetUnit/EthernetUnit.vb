@@ -1,0 +1,246 @@
+' Stand-in for the Ethernet fieldbus unit that 002_EthernetInterface configures. It listens on
+' one address (default 127.0.0.1, first argument) and holds its settings in memory:
+'   TCP 502  Modbus/TCP server: holding registers (FC3, FC6, FC16), coils (FC1, FC5), discrete
+'            inputs (FC2), device identification (FC 0x2B/0x0E); other codes get exception 1.
+'   TCP 503  the unit's byte commands: version (@VER), stack error and SPI state (SKE, SPIr),
+'            MAC address, IP address / mask / gateway / alternate port, application, PROFINET
+'            name, TFTP server IP and upgrade file name, each read or written (password 6102).
+'            Any other packet is echoed, as the unit's MCode port does.
+'   UDP 503  discovery: "SEMUSA6102" (also sent to the loopback broadcast address) is answered
+'            with 06 ':' "<ip>:<serial>".
+' Each TCP read is taken as one packet.
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Text
+Imports System.Threading
+
+Module EthernetUnit
+    Const PASSWORD As String = "6102"
+    ReadOnly Ascii As Encoding = Encoding.GetEncoding(28591)
+
+    ' What the unit holds.
+    Dim Version As String = "2.4.0.4"
+    Dim Serial As String = "SN0421100"
+    Dim Mac() As Byte = {0, 21, 66, 1, 2, 3}
+    Dim Ip(3) As Byte
+    Dim Mask() As Byte = {255, 0, 0, 0}
+    Dim Gateway() As Byte = {0, 0, 0, 0}
+    Dim AltPort As Integer = 503
+    Dim AppBits As Byte = 0
+    Dim IoFlags As Byte = 1
+    Dim TcpTimeout As Byte = 0
+    Dim PnName As String = ""
+    Dim TftpIp() As Byte = {0, 0, 0, 0}
+    Dim FileName As String = ""
+    ReadOnly Registers(65535) As UShort
+    ReadOnly Coils(65535) As Boolean
+    ReadOnly Inputs(65535) As Boolean
+
+    Sub Main(args As String())
+        Dim addr As IPAddress = IPAddress.Parse(If(args.Length > 0, args(0), "127.0.0.1"))
+        Ip = addr.GetAddressBytes()
+        Listen(addr, 502, AddressOf Modbus)
+        Listen(addr, 503, AddressOf Command)
+        Dim udp As New UdpClient(New IPEndPoint(addr, 503))
+        StartThread(Sub() Discovery(udp, udp))
+        If IPAddress.IsLoopback(addr) Then
+            Dim bcast As New UdpClient(New IPEndPoint(IPAddress.Parse("127.255.255.255"), 503))
+            StartThread(Sub() Discovery(bcast, udp))
+        End If
+        Console.WriteLine("EthernetUnit on " & addr.ToString)
+        Thread.Sleep(Timeout.Infinite)
+    End Sub
+
+    Sub StartThread(work As ThreadStart)
+        Dim t As New Thread(work) With {.IsBackground = True}
+        t.Start()
+    End Sub
+
+    ''' <summary>Accepts connections on the port; each packet read goes to the handler, whose reply goes back.</summary>
+    Sub Listen(addr As IPAddress, port As Integer, handler As Func(Of Byte(), Byte()))
+        Dim server As New TcpListener(addr, port)
+        server.Start()
+        StartThread(Sub()
+                        Do
+                            Dim client As Socket = server.AcceptSocket()
+                            StartThread(Sub() Serve(client, handler))
+                        Loop
+                    End Sub)
+    End Sub
+
+    Sub Serve(client As Socket, handler As Func(Of Byte(), Byte()))
+        Dim buf(1023) As Byte
+        Try
+            Do
+                Dim n As Integer = client.Receive(buf)
+                If n = 0 Then Exit Do
+                Dim packet(n - 1) As Byte
+                Array.Copy(buf, packet, n)
+                Dim reply As Byte()
+                SyncLock Registers
+                    reply = handler(packet)
+                End SyncLock
+                If reply IsNot Nothing AndAlso reply.Length > 0 Then client.Send(reply)
+            Loop
+        Catch ex As SocketException
+        End Try
+        client.Close()
+    End Sub
+
+    Sub Discovery(listener As UdpClient, sender As UdpClient)
+        Do
+            Dim from As New IPEndPoint(IPAddress.Any, 0)
+            Dim data As Byte() = listener.Receive(from)
+            If Ascii.GetString(data) = "SEMUSA6102" Then
+                Dim reply As Byte() = Bytes(6, 58, New IPAddress(Ip).ToString & ":" & Serial)
+                sender.Send(reply, reply.Length, from)
+            End If
+        Loop
+    End Sub
+
+    ''' <summary>Builds a packet from bytes, byte arrays and strings.</summary>
+    Function Bytes(ParamArray parts() As Object) As Byte()
+        Dim out As New List(Of Byte)
+        For Each p As Object In parts
+            If TypeOf p Is String Then
+                out.AddRange(Ascii.GetBytes(CStr(p)))
+            ElseIf TypeOf p Is Byte() Then
+                out.AddRange(CType(p, Byte()))
+            Else
+                out.Add(CByte(p))
+            End If
+        Next
+        Return out.ToArray()
+    End Function
+
+    Function Slice(p As Byte(), start As Integer, count As Integer) As Byte()
+        Dim out(count - 1) As Byte
+        Array.Copy(p, start, out, 0, Math.Min(count, p.Length - start))
+        Return out
+    End Function
+
+    ''' <summary>Modbus/TCP: the MBAP header comes back with the new length, then the PDU.</summary>
+    Function Modbus(p As Byte()) As Byte()
+        If p.Length < 8 Then Return Nothing
+        Dim fc As Byte = p(7)
+        Dim addr As Integer = If(p.Length > 9, p(8) * 256 + p(9), 0)
+        Dim qty As Integer = If(p.Length > 11, p(10) * 256 + p(11), 0)
+        Dim pdu As New List(Of Byte) From {fc}
+        Try
+            Select Case fc
+                Case 1, 2
+                    Dim bits() As Boolean = If(fc = 1, Coils, Inputs)
+                    Dim data((qty + 7) \ 8 - 1) As Byte
+                    For i As Integer = 0 To qty - 1
+                        If bits(addr + i) Then data(i \ 8) = data(i \ 8) Or CByte(1 << (i Mod 8))
+                    Next
+                    pdu.Add(CByte(data.Length)) : pdu.AddRange(data)
+                Case 3
+                    If qty < 1 Or qty > 125 Then Return Fault(p, fc, 3)
+                    pdu.Add(CByte(qty * 2))
+                    For i As Integer = 0 To qty - 1
+                        pdu.Add(CByte(Registers(addr + i) >> 8)) : pdu.Add(CByte(Registers(addr + i) And 255))
+                    Next
+                Case 5
+                    Coils(addr) = (p(10) = &HFF)
+                    pdu.AddRange(Slice(p, 8, 4))
+                Case 6
+                    Registers(addr) = CUShort(qty)
+                    pdu.AddRange(Slice(p, 8, 4))
+                Case 16
+                    For i As Integer = 0 To qty - 1
+                        Registers(addr + i) = CUShort(p(13 + 2 * i) * 256 + p(14 + 2 * i))
+                    Next
+                    pdu.AddRange(Slice(p, 8, 4))
+                Case &H2B
+                    If p(8) <> &HE Then Return Fault(p, fc, 1)
+                    Dim objects() As String = {"Stand-in vendor", "EthernetUnit", Version}
+                    Dim code As Byte = p(9), first As Integer = p(10)
+                    If first > 2 Then Return Fault(p, fc, 2)
+                    Dim last As Integer = If(code = 4, first, 2)
+                    pdu.AddRange({CByte(&HE), code, CByte(1), CByte(0), CByte(0), CByte(last - first + 1)})
+                    For id As Integer = first To last
+                        pdu.Add(CByte(id)) : pdu.Add(CByte(objects(id).Length)) : pdu.AddRange(Ascii.GetBytes(objects(id)))
+                    Next
+                Case Else
+                    Return Fault(p, fc, 1)
+            End Select
+        Catch ex As IndexOutOfRangeException
+            Return Fault(p, fc, 2)
+        End Try
+        Return Bytes(Slice(p, 0, 4), CByte((pdu.Count + 1) >> 8), CByte((pdu.Count + 1) And 255), p(6), pdu.ToArray())
+    End Function
+
+    Function Fault(p As Byte(), fc As Byte, code As Byte) As Byte()
+        Return Bytes(Slice(p, 0, 4), 0, 3, p(6), fc Or &H80, code)
+    End Function
+
+    ''' <summary>True when bytes 2..5 hold the password, as in every write.</summary>
+    Function Unlocked(p As Byte()) As Boolean
+        Return p.Length > 6 AndAlso Ascii.GetString(p, 2, 4) = PASSWORD
+    End Function
+
+    Function IsRead(p As Byte(), count As Integer) As Boolean
+        For i As Integer = 2 To 1 + count
+            If i >= p.Length OrElse p(i) <> &HFF Then Return False
+        Next
+        Return True
+    End Function
+
+    ''' <summary>The unit's byte commands on port 503.</summary>
+    Function Command(p As Byte()) As Byte()
+        Dim text As String = Ascii.GetString(p)
+        If text = "@VER" Then Return Bytes("@VER", Version.PadRight(7).Substring(0, 7), "c", Serial, 13)
+        If p(0) = &H88 AndAlso text.Substring(1) = ":SKE" Then Return Bytes(136, "SKE", 0)
+        If p(0) = &H88 AndAlso text.Substring(1) = ":SPIr" Then Return Bytes(136, "SPIr", "1")
+        If p(0) = &H88 AndAlso text.Substring(1) = ":RST" Then Return Nothing
+        If p.Length < 2 OrElse p(1) <> &H3A Then Return p
+        Select Case p(0)
+            Case &H40 ' MAC address: 40 ':' FF x5 ':' FF x6 reads; 40 ':' unlock(5) ':' m5..m0 writes
+                If IsRead(p, 5) Then Return Bytes(&H40, Mac)
+                If p.Length < 14 Then Return Bytes("$ER", 0, 1)
+                Mac = Slice(p, 8, 6)
+                Return Bytes("$OK")
+            Case &H25 ' IP address, with the whole configuration when read
+                If IsRead(p, 4) Then
+                    Dim reply As New List(Of Byte)(Bytes(&H25, Ip, 58, Mask, 58, 0, 58, CByte(AltPort >> 8), CByte(AltPort And 255), 58, Gateway, 128, AppBits, 134, IoFlags, 135))
+                    If (AppBits And 4) <> 0 Then reply.AddRange(Ascii.GetBytes(PnName.PadRight(32, ChrW(0)))) Else reply.Add(TcpTimeout)
+                    Return reply.ToArray()
+                End If
+                If Not Unlocked(p) Then Return Bytes("!ER", 0, 1)
+                Ip = Slice(p, 7, 4)
+                Return Bytes("!OK")
+            Case &H7B ' subnet mask
+                If Not Unlocked(p) Then Return Bytes("!ER", 0, 1)
+                Mask = Slice(p, 7, 4)
+                Return Bytes(&H7B, Mask)
+            Case &HA3 ' gateway
+                If Not Unlocked(p) Then Return Bytes("!ER", 0, 1)
+                Gateway = Slice(p, 7, 4)
+                Return Bytes("!OK")
+            Case &HA2 ' alternate MCode port
+                If Not Unlocked(p) Then Return Bytes("!ER", 0, 1)
+                AltPort = p(9) * 256 + p(10)
+                Return Bytes("!OK")
+            Case &H80 ' fieldbus application
+                If Not Unlocked(p) Then Return Bytes("!ER", 0, 1)
+                AppBits = p(7)
+                Return Bytes("!OK")
+            Case 135 ' PROFINET device name
+                If Not Unlocked(p) Then Return Bytes("!ER", 0, 1)
+                PnName = Ascii.GetString(p, 7, p.Length - 7).TrimEnd(ChrW(0))
+                Return Bytes("!OK")
+            Case &H7D ' TFTP server IP
+                If IsRead(p, 4) Then Return Bytes(&H7D, TftpIp)
+                If Not Unlocked(p) Then Return Bytes("`ER", 0, 1)
+                TftpIp = Slice(p, 7, 4)
+                Return Bytes("`OK")
+            Case &H7C ' upgrade file name
+                If IsRead(p, 4) Then Return Bytes("|", FileName)
+                If Not Unlocked(p) Then Return Bytes("~ER", 0, 1)
+                FileName = Ascii.GetString(p, 7, p.Length - 7).TrimEnd(ChrW(0))
+                Return Bytes("~OK")
+        End Select
+        Return p
+    End Function
+End Module
