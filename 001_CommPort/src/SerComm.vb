@@ -70,6 +70,19 @@ Public Class SerComm
     Public Const COMM_EOT = 512    ' End of transmission
 
     Public Const OPEN_ERROR = 1024
+
+    ' CommPort value of a control that has no port yet
+    Public Enum COMportConst
+        COM_None = 0
+    End Enum
+
+    ' OnComm's event codes under their message names; nothing raises MSRsent or MSRtimeout
+    Public Enum CommMSRconst
+        MSRreceive = DATA_RECEIVED
+        MSRsent = 4
+        MSRtimeout = 5
+        MSRerror = COMM_ERROR
+    End Enum
     
     Private utf8 As New UTF8Encoding
     Private ascii As New ASCIIEncoding

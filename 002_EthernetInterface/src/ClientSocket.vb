@@ -103,8 +103,9 @@ Partial Module modEthernet
         End Sub
         ''' <summary>
         ''' When not connected the data is dropped and Connected(False) is raised instead.
+        ''' Returns True when the data went out.
         ''' </summary>
-        Public Sub Send(ByVal data() As Byte)                      'Send a message using the socket
+        Public Function Send(ByVal data() As Byte) As Boolean      'Send a message using the socket
             ' modified
 
             If Not IsConnected() Then
@@ -115,9 +116,10 @@ Partial Module modEthernet
                 SyncLock _socketSyncObj
                     Sock1.Send(data, data.Length, SocketFlags.None)
                 End SyncLock
+                Return True
             End If
 
-        End Sub
+        End Function
         ''' <summary>
         ''' Only stores the endpoint; every socket created later binds to it, so call this before
         ''' Broadcast, the Connectionless methods or Connect.
@@ -512,8 +514,8 @@ GetFrvr:
 
                     ' Busy-waits up to about 5 seconds of Timer for the old client to let go of
                     ' its port before a new client binds.
-                    Dim IOdly As Double = Timer
-                    Do While Timer - IOdly < 5
+                    Dim IOdly As Double = DateAndTime.Timer
+                    Do While DateAndTime.Timer - IOdly < 5
                         Try
                             If udpRX2.Client Is Nothing Then
                                 Exit Do

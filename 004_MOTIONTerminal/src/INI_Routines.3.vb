@@ -10,6 +10,7 @@ Partial Module INI_Routines
         Dim strFunc As String
         Dim iPos As Integer
 
+        fkGet_INI_Func_Key = New VELLENO_FUNC_KEY
         strFunc = GetIniString(strSecName, "F" & VB.Format(iFunc), "")
 
         iPos = InStr(1, strFunc, vbTab)
@@ -32,6 +33,7 @@ Partial Module INI_Routines
         Dim strFunc As String
         Dim iPos As Integer
 
+        fkGet_INI_Func_KeyX = New VELLENO_FUNC_KEY
         strFunc = strGetAttribute("F" & VB.Format(iFunc), "", rdr)
 
         iPos = InStr(1, strFunc, vbTab)

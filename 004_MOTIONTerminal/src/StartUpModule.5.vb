@@ -5,10 +5,9 @@ Imports System.Runtime.InteropServices
 Imports System.Xml.XPath
 
 Partial Module StartUpModule
-    Friend Const TA_EN = 32
 
 
-    Friend Sub MakeLoad_Cmd(ByVal strC As String, ByVal strCom As String, ByVal bTerminate As Boolean, ByVal bMoveCaret As Boolean)
+    Friend Sub MakeLoad_Cmd(ByVal strC As String, ByVal strCom As String, Optional ByVal bTerminate As Boolean = True, Optional ByVal bMoveCaret As Boolean = False)
         Dim rtbText As New RichTextBoxEx
         Dim fld As New FIELD
         Dim strLbl, strPgm, strVar, strVer, strStartup As String

@@ -3,23 +3,6 @@ Option Explicit On
 
 Partial Module StartUpModule
 
-    ''' <summary>
-    ''' The fill routines read these lists from index 1, because FillVFs never copies slot 0.
-    ''' </summary>
-    Friend IRWVars() As MCode_VAR, _
-        LMRWVars() As MCode_VAR, _
-        LARWVars() As MCode_VAR, _
-        PRWVars() As MCode_VAR, _
-        MRWVars() As MCode_VAR, _
-        ARWVars() As MCode_VAR, _
-        MMRWVars() As MCode_VAR
-
-    Friend Const RESET As Integer = &HB
-    Friend Const CAPTURE As Integer = &HC
-    Friend Const FAULT As Integer = &H12
-    Friend Const MUACTV As Integer = &H19
-    Friend Const vbLBlue As Integer = 200
-    Friend Const TA_EN As Integer = 32
 
     Friend Function iLoad_ECs(ByVal strFileName As String, _
                               ByRef ECs() As ErrCode) As Integer

@@ -349,11 +349,6 @@ Module StartUpModule
     ''' <summary>
     ''' Returns nDefault when the key or the file is missing.
     ''' </summary>
-    Public Declare Unicode Function GetPrivateProfileIntU Lib "kernel32" Alias "GetPrivateProfileIntW" _
-              (ByVal lpSectionName As String, _
-               ByVal lpKeyName As String, _
-               ByVal nDefault As Integer, _
-               ByVal lpFileName As String) As Integer
 
     ''' <summary>
     ''' The return value counts the characters copied, without the terminating null, so the caller
@@ -367,20 +362,11 @@ Module StartUpModule
     ByVal nSize As Integer, _
     ByVal lpFileName As String) As Integer
 
-    Public Declare Unicode Function WritePrivateProfileStringU Lib "kernel32" Alias "WritePrivateProfileStringW" _
-   (ByVal lpSectionName As String, _
-   ByVal lpKeyName As String, _
-   ByVal lpString As String, _
-   ByVal lpFileName As String) As Integer
 
     ''' <summary>
     ''' The second argument is written as the section's whole content (null-separated key=value
     ''' pairs) and replaces every key already in that section.
     ''' </summary>
-    Public Declare Unicode Function WritePrivateProfileSectionU Lib "kernel32" Alias "WritePrivateProfileSectionW" _
-   (ByVal lpSectionName As String, _
-    ByVal lpKeyName As String, _
-    ByVal lpFileName As String) As Integer
 
     ''' <summary>
     ''' These three have no Unicode modifier, so they call the ANSI entry points. Characters outside
@@ -392,23 +378,11 @@ Module StartUpModule
     ByVal nDefault As Integer, _
     ByVal lpFileName As String) As Integer
 
-    Public Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" _
-   (ByVal lpSectionName As String, _
-    ByVal lpKeyName As String, _
-    ByVal lpDefault As String, _
-    ByVal lpReturnedString As String, _
-    ByVal nSize As Integer, _
-    ByVal lpFileName As String) As Integer
 
     ''' <summary>
     ''' Passing Nothing as lpKeyName deletes the whole section. Passing Nothing as lpString deletes
     ''' just that key.
     ''' </summary>
-    Public Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" _
-   (ByVal lpSectionName As String, _
-   ByVal lpKeyName As String, _
-   ByVal lpString As String, _
-   ByVal lpFileName As String) As Integer
     ' end of VELLENO TP Comm Server
 
     Public Declare Function CloseHandle Lib "kernel32" (ByVal Handle As Integer) As Boolean
@@ -504,6 +478,9 @@ Module StartUpModule
     Friend GlobalAttenOut As Integer
 
     ' define general structure array for Errors and M-codes
+    ''' <summary>
+    ''' The fill routines read these lists from index 1, because FillVFs never copies slot 0.
+    ''' </summary>
     Friend IRWVars As MCode_VAR()
     Friend LMRWVars As MCode_VAR()
     Friend LARWVars As MCode_VAR()

@@ -847,7 +847,7 @@ Public Class frmCommSettings
 
             res = ColorDialog1.ShowDialog(Me)
 
-            If res = Windows.Forms.DialogResult.OK Then
+            If res = System.Windows.Forms.DialogResult.OK Then
                 If lbxField.SelectedItem Is "Text" Then
                     lblSample.ForeColor = ColorDialog1.Color
                 Else
@@ -875,7 +875,7 @@ Public Class frmCommSettings
             FontDialog1.FixedPitchOnly = True
 
             fResult = FontDialog1.ShowDialog(Me)
-            If fResult = Windows.Forms.DialogResult.OK Then
+            If fResult = System.Windows.Forms.DialogResult.OK Then
                 'Set the Sample lable font to the New font.
                 lblSample.Font = FontDialog1.Font
                 ' These assignments fire the bold, italic, name and size handlers, which set their

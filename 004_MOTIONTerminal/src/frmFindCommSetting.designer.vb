@@ -176,7 +176,7 @@ Partial Class frmFindCommSetting
         'scFindComm
         '
         Me.scFindComm.Appearance = False
-        Me.scFindComm.AutoProcess = CommPort.SerComm.APconst.APnone
+        Me.scFindComm.AutoProcess = CommPort.SerComm.VELLENO_AUTOPROCESS.NONE
         Me.scFindComm.CommPort = CommPort.SerComm.COMportConst.COM_None
         Me.scFindComm.ctlBackColor = -1
         Me.scFindComm.ctlForeColor = -16777216
@@ -188,7 +188,7 @@ Partial Class frmFindCommSetting
         Me.scFindComm.Location = New System.Drawing.Point(62, 363)
         Me.scFindComm.Name = "scFindComm"
         Me.scFindComm.OutBufferSize = 2048
-        Me.scFindComm.ScrollBars = CommPort.SerComm.SBconst.SBboth
+        Me.scFindComm.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.Both
         Me.scFindComm.ScrollRows = 0
         Me.scFindComm.Size = New System.Drawing.Size(25, 25)
         Me.scFindComm.TabIndex = 9

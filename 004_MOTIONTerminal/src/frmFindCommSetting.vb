@@ -17,7 +17,7 @@ Public Class frmFindCommSetting
     Dim iPercent As Integer = 0
     Dim bTimedOut As Boolean
     Friend bActive As Boolean = False
-    Private WithEvents WinSock As New modSocket.ClientSocket
+    Private WithEvents WinSock As New modEthernet.ClientSocket
     Private EndPt As IPEndPoint
 
 

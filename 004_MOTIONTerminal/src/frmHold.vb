@@ -16,10 +16,10 @@ Public Class frmHold
             Me.Top = .Top + (.Height - Me.Height) / 2
         End With
 
-        If WinTyp = SERVO_WinDevice And bPgmming(iActiveDoc) Then
+        If AssistantTypes.WinTyp = SERVO_WinDevice And bPgmming(iActiveDoc) Then
             txtLabel.Enabled = True
             txtPgmComment.Enabled = True
-        ElseIf WinTyp = IO_WinDevice Then
+        ElseIf AssistantTypes.WinTyp = IO_WinDevice Then
             txtComment.Enabled = False
             txtPgmComment.Enabled = False
         Else

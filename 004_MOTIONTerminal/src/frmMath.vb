@@ -10,7 +10,7 @@ Public Class frmMath
             Top = .Top + (.Height - Height) / 2
         End With
         ' Controller or Assistant?
-        Select Case WinTyp
+        Select Case AssistantTypes.WinTyp
             Case SEP.TypeANSI
                 FillVarsT(tscboVariable, ANSI_Win(iActiveCom).Device)
             Case Else
@@ -18,10 +18,10 @@ Public Class frmMath
         End Select
         ' Now user variables
         FillUserVarsT(tscboUserVar)
-        If WinTyp = SEP.TypeDoc And bPgmming(iActiveDoc) Then
+        If AssistantTypes.WinTyp = SEP.TypeDoc And bPgmming(iActiveDoc) Then
             txtLabel.Enabled = True
             txtPgmComment.Enabled = True
-        ElseIf WinTyp = SEP.TypeANSI Then
+        ElseIf AssistantTypes.WinTyp = SEP.TypeANSI Then
             txtLabel.Enabled = False
             txtComment.Enabled = False
             txtPgmComment.Enabled = False
@@ -191,7 +191,7 @@ Public Class frmMath
 
     Private Sub rbtnVar_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbtnVar.CheckedChanged
         cboSet.Sorted = False
-        FillWVars(cboSet, DrvTyp)
+        FillWVars(cboSet, AssistantTypes.DrvTyp)
         cboSet.SelectedIndex = 0
     End Sub
 

@@ -41,7 +41,7 @@ Public Class frmPWM_Settings
 
     Dim bTermCnctd As Boolean = False
 
-    Private WithEvents WinSock As New modSocket.ClientSocket
+    Private WithEvents WinSock As New modEthernet.ClientSocket
     Dim EndPt As System.Net.IPEndPoint
 
     Private Sub frmPWM_Settings_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed

@@ -27,13 +27,13 @@ Public Class frmPosTrip
         '*******************************************************************************************************
         'Program Parameter txsBox
         '*******************************************************************************************************
-        If (WinTyp = 1) And (bPgmming(iActiveDoc)) Then
+        If (AssistantTypes.WinTyp = 1) And (bPgmming(iActiveDoc)) Then
 
             'All fields active when Programming.
             txtLabel.Enabled = True
             txtPgmComment.Enabled = True
 
-        ElseIf WinTyp = 2 Then
+        ElseIf AssistantTypes.WinTyp = 2 Then
 
             'When a Template or an Profile_Debug.
             txtComment.Enabled = False

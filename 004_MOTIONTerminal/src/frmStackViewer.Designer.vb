@@ -65,7 +65,7 @@
         '
         'ilStackViewer
         '
-        Me.ilStackViewer.ImageStream = CType(resources.GetObject("ilStackViewer.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ilStackViewer.Images.Add(New Bitmap(16, 16)) ' blank placeholder: Mono cannot read or write an ImageListStreamer resource
         Me.ilStackViewer.TransparentColor = System.Drawing.Color.Transparent
         Me.ilStackViewer.Images.SetKeyName(0, "112_RightArrowLong_Blue_16x16_72.png")
         '

@@ -1003,7 +1003,7 @@ Partial Public Class frmVELLENOTerminal
         '
         'IL
         '
-        Me.IL.ImageStream = CType(resources.GetObject("IL.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.IL.Images.AddRange({New Bitmap(16, 16), New Bitmap(16, 16), New Bitmap(16, 16)}) ' blank placeholders: Mono cannot read or write an ImageListStreamer resource
         Me.IL.TransparentColor = System.Drawing.Color.Transparent
         Me.IL.Images.SetKeyName(0, "comm")
         Me.IL.Images.SetKeyName(1, "doc")

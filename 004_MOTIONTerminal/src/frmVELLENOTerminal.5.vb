@@ -239,7 +239,7 @@ Partial Public Class frmVELLENOTerminal
                 ' one row this branch never runs.
                 If row = grid.Rows.Count - 2 Then 'at last row
                     'complete last rows
-                    For lr = 0 To maxPagesWide - 1
+                    For lr As Integer = 0 To maxPagesWide - 1
                         ' Only pages that were not closed by a page break take the rows counted so
                         ' far.
                         If pages(currentPageNumber + lr).rows = 0 Then

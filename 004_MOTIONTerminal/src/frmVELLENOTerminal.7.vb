@@ -7,6 +7,11 @@ Imports System.Windows
 Partial Public Class frmVELLENOTerminal
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' A Structure is a value type, so reading an entry out of pages gives a copy; assigning
+    ''' pages(k).columns directly does not compile, so change a copy and store the whole entry back
+    ''' under its key.
+    ''' </summary>
     Private Structure pageDetails
         Dim columns As Integer
         Dim rows As Integer

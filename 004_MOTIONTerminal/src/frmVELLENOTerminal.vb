@@ -180,15 +180,6 @@ Partial Public Class frmVELLENOTerminal
     Private pages As Dictionary(Of Integer, pageDetails)
     Private maxPagesWide As Integer
     Private maxPagesTall As Integer
-    ''' <summary>
-    ''' A Structure is a value type, so reading an entry out of pages gives a copy; assigning
-    ''' pages(k).line directly does not compile, so change a copy and store the whole entry back
-    ''' under its key.
-    ''' </summary>
-    Private Structure pageDetails
-        Dim index As Integer
-        Dim line As String
-    End Structure
     'END UPDATE
 
 End Class  ' frmVELLENOTerminal

@@ -38,12 +38,12 @@ Public Class frmWatchEdit
         End If
         StartUpModule.wWatchEdit.Name = txtVar.Text
         StartUpModule.wWatchEdit.EditWin = 1
-        DR = Windows.Forms.DialogResult.OK
+        DR = System.Windows.Forms.DialogResult.OK
         Me.Dispose()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        DR = Windows.Forms.DialogResult.Cancel
+        DR = System.Windows.Forms.DialogResult.Cancel
         Me.Dispose()
     End Sub
 

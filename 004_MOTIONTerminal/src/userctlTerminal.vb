@@ -1,6 +1,6 @@
 Imports System.IO
 Imports System.Text
-Imports modSocket
+Imports modEthernet
 Imports System.Net
 Imports System.Net.Sockets
 
@@ -49,7 +49,7 @@ Public Class userctlTerminal
     ''' Kept across presses and keys of this window. Only ^cz resets it.
     ''' </summary>
     Private iNoteCtr As Integer 'counter used by ^c in displayed strings'
-    Private WithEvents WinSock As New modSocket.ClientSocket
+    Private WithEvents WinSock As New modEthernet.ClientSocket
     Private EndPt As IPEndPoint
 
     Private Sub userctlTerminal_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
@@ -1034,7 +1034,7 @@ Public Class userctlTerminal
         If bLoaded Then frmVELLENOTerminal.Configure_Main_Menu(2)
         'Key index value, used by the Function Keys form
         iFunc_Index = CInt(sender.tag)
-        If e.Button = Windows.Forms.MouseButtons.Right Then 'right click edits the keys'
+        If e.Button = System.Windows.Forms.MouseButtons.Right Then 'right click edits the keys'
             frmFuncKeys.ShowDialog(Me)
             ' The editor can rename groups, so the group menu is rebuilt.
             Fill_FG_Menu()
@@ -1045,7 +1045,7 @@ Public Class userctlTerminal
     Private Sub tsbF1_10_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tsbF1.MouseUp, tsbF2.MouseUp, tsbF3.MouseUp, tsbF4.MouseUp,
          tsbF5.MouseUp, tsbF6.MouseUp, tsbF7.MouseUp, tsbF8.MouseUp, tsbF9.MouseUp, tsbF10.MouseUp
         ' Keys run on left mouse-up. Right mouse-down opens the editor instead.
-        If e.Button = Windows.Forms.MouseButtons.Left Then
+        If e.Button = System.Windows.Forms.MouseButtons.Left Then
             Process_FKey(CInt(sender.tag)) 'the button tag holds the key number'
         End If
     End Sub
@@ -1427,10 +1427,10 @@ Public Class userctlTerminal
                                                             iLoop + 2, 1)))
                                                     iLoop += 1
                                                     If iParChar = 48 Then 'finished timing'
-                                                        ANSI_Win(iTComCt).Time = Timer - ANSI_Win(iTComCt).Time
+                                                        ANSI_Win(iTComCt).Time = DateAndTime.Timer - ANSI_Win(iTComCt).Time
                                                         Write_Msg(Format(ANSI_Win(iTComCt).Time, "0.000 Sec"))
                                                     ElseIf iParChar = 49 Then 'start timing'
-                                                        ANSI_Win(iTComCt).Time = Timer
+                                                        ANSI_Win(iTComCt).Time = DateAndTime.Timer
                                                     Else
                                                         Write_Msg(Format(ANSI_Win(iTComCt).Time, "0.000 Sec"))
                                                         iLoop -= 1
@@ -2012,7 +2012,7 @@ Public Class userctlTerminal
     Private Sub savesettingsas_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles savesettingsas.Click
         Dim strINI As String = ""
         strINI = strINI_FileName ' save the current file name'
-        If drGet_File(1, 3, strINI_FileName) = Windows.Forms.DialogResult.Yes Then
+        If drGet_File(1, 3, strINI_FileName) = System.Windows.Forms.DialogResult.Yes Then
             strINI_FileName = strPref_FileName ' replace the name with the saved Pref file name'
             WriteSetupInfo() ' write the setup info to strINI_FileName file'
             strINI_FileName = strINI 'restore strINI_FileName back to the previous name'

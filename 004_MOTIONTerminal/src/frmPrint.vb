@@ -1,0 +1,4 @@
+''' <summary>Programming-assistant dialog (T9) (its job fills it).</summary>
+Public Class frmPrint
+    Inherits System.Windows.Forms.Form
+End Class
