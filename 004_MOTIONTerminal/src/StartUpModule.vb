@@ -581,8 +581,8 @@ Module StartUpModule
     Friend iNewDocTyp As Integer
 
     ' active window variable
-    Friend ActiveWindow As ACTIVEWIN
-    Friend PreviousActiveWindow As ACTIVEWIN
+    Friend ActiveWindow As New ACTIVEWIN
+    Friend PreviousActiveWindow As New ACTIVEWIN
     Friend Windows As ACTIVEWIN()
     Friend WindowCt As Integer
 
@@ -591,7 +591,7 @@ Module StartUpModule
     Friend NT As frmTerm()
 
     ' enum for the assistant type
-    Friend AssistantTypes As ASSISTANT
+    Friend AssistantTypes As New ASSISTANT
 
     ' used by menu-options for window Hide/Show
     Friend bHideToolBar As Boolean

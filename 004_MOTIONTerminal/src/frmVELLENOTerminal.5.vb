@@ -386,6 +386,7 @@ Partial Public Class frmVELLENOTerminal
     ' Find window on window list box
     Friend Function FindWindow(ByVal strWin As String) As ACTIVEWIN
         Dim strfilename As String
+        FindWindow = New ACTIVEWIN
         With FindWindow     'LB is all the window names
             ' Windows is scanned from 1 to WindowCt. The first exact, case-sensitive match wins.
             ' With no match, the result is never assigned.
