@@ -46,8 +46,8 @@ Partial Module StartUpModule
             FileOpen(nFile, strFileName, OpenMode.Input)
 
             Do While Not EOF(nFile)
-                ' TYPs is not resized here, so the caller must size it for every line in the file.
                 ' Unlike iLoad_ECs, lines start at index 0.
+                ReDim Preserve TYPs(iC)
                 TYPs(iC) = LineInput(nFile)
                 iC += 1
             Loop
