@@ -72,11 +72,11 @@ Friend Class Form15
 		' Timer counts seconds, so multiplying by 1000 gives milliseconds. The loop stops when
 		' 522Dh differs from the value read just before, or after 3200 ms, and the elapsed time is
 		' checked against 300.
-		startTime = Timer * 1000
+		startTime = DateAndTime.Timer * 1000
 		Do
 			
 			OK = Read_Index_Direct(False, glbNodeId, &H522D, 0, 311, True, dummy0)
-			dummy19 = Timer * 1000 - startTime
+			dummy19 = DateAndTime.Timer * 1000 - startTime
 			DelayMs(10)
         Loop Until (dummy19 >= 3200) Or (dummy10 <> dummy0)
 		
@@ -145,12 +145,12 @@ Friend Class Form15
 
                 ' Timing only runs on pass 1. It ends on a change of 522Dh from startSyncPos or
                 ' after 3200 ms.
-                startTime = Timer * 1000
+                startTime = DateAndTime.Timer * 1000
                 Do
 
                     OK = Read_Index_Direct(False, glbNodeId, &H522D, 0, 311, True, dummy)
 
-                    dummy16 = Timer * 1000 - startTime
+                    dummy16 = DateAndTime.Timer * 1000 - startTime
                     DelayMs(10)
                 Loop Until (dummy16 >= 3200) Or (startSyncPos <> dummy)
 

@@ -3,7 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Module Module1
 
-    Public Function Read_Index_Vstring(ByRef Index, ByRef SubIndex, ByRef bScript As Boolean) As Object
+    Public Function Read_Index_Vstring(ByRef Index As Object, ByRef SubIndex As Object, ByRef bScript As Boolean) As Object
 
         Dim HEXstr As String
         Dim i1 As Object
@@ -150,7 +150,7 @@ Partial Module Module1
         Read_Index_Vstring = sVal
     End Function
 
-    Public Function Verify_Msg(ByRef pMsgBuff As TCLightMsg, ByRef idx, ByRef lx, ByRef d0, ByRef d1, ByRef d2, ByRef d3, ByRef d4, ByRef d5, ByRef d6, ByRef d7) As Object
+    Public Function Verify_Msg(ByRef pMsgBuff As TCLightMsg, ByRef idx As Object, ByRef lx As Object, ByRef d0 As Object, ByRef d1 As Object, ByRef d2 As Object, ByRef d3 As Object, ByRef d4 As Object, ByRef d5 As Object, ByRef d6 As Object, ByRef d7 As Object) As Object
         Dim i As Object
         Dim edata(7)
         edata(0) = d0
@@ -292,7 +292,7 @@ Partial Module Module1
         d0 = msg.DATA(0)
     End Function
 
-    Public Function CAN_Read_MsgItems_Or_Timeout(ByRef TimeoutMs, ByRef cobid, ByRef Rtr, ByRef d() As Object, ByRef dlc) As Object
+    Public Function CAN_Read_MsgItems_Or_Timeout(ByRef TimeoutMs As Object, ByRef cobid As Object, ByRef Rtr As Object, ByRef d() As Object, ByRef dlc As Object) As Object
         Dim i As Object
         Dim RxMsg As New TCLightMsg
 
@@ -306,7 +306,7 @@ Partial Module Module1
         Rtr = RxMsg.MsgType
     End Function
 
-    Public Function CAN_Read_Msg_Or_Timeout(ByRef TimeoutMs, ByRef Msg As TCLightMsg) As Object
+    Public Function CAN_Read_Msg_Or_Timeout(ByRef TimeoutMs As Object, ByRef Msg As TCLightMsg) As Object
         Dim rc As Object
         Dim vt As Object
         Dim T0 As Object
@@ -321,7 +321,7 @@ Partial Module Module1
         CAN_Read_Msg_Or_Timeout = rc
     End Function
 
-    Public Function CAN_Tx_Msg0_7(ByRef CanId, ByRef MsgTyp, ByRef script As Boolean, ByRef DataLen, ByRef d0 As Byte, ByRef d1 As Byte, ByRef d2 As Byte, ByRef d3 As Byte, ByRef d4 As Byte, ByRef d5 As Byte, ByRef d6 As Byte, ByRef d7 As Byte) As CANResult
+    Public Function CAN_Tx_Msg0_7(ByRef CanId As Object, ByRef MsgTyp As Object, ByRef script As Boolean, ByRef DataLen As Object, ByRef d0 As Byte, ByRef d1 As Byte, ByRef d2 As Byte, ByRef d3 As Byte, ByRef d4 As Byte, ByRef d5 As Byte, ByRef d6 As Byte, ByRef d7 As Byte) As CANResult
         Dim msg As New TCLightMsg
         Dim rc As Object
 

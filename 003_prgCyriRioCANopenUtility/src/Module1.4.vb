@@ -19,12 +19,12 @@ Partial Module Module1
         'DataLen=1, 2, or 4 bytes, does not include (potentially) 1 byte for COB-ID
         Result = CAN_Tx_SDO_Request_Write(glbNodeId, Index, SubIndex, DataValue, DataLen)
         TxResult = Result
-        LocalMSecCount = Timer * 1000
+        LocalMSecCount = DateAndTime.Timer * 1000
 
         Do
             Result = CAN_Rx_Sdo(glbNodeId, RxMsg)
             System.Windows.Forms.Application.DoEvents()
-            Timeout = Timer * 1000 - LocalMSecCount
+            Timeout = DateAndTime.Timer * 1000 - LocalMSecCount
         Loop Until (Result = 0 Or (Timeout >= 1311))
         Dim RxIndex As Object = RxMsg.DATA(2) * 256 + RxMsg.DATA(1)
         Dim RxSubindex As Object = RxMsg.DATA(3)
@@ -78,10 +78,10 @@ Partial Module Module1
             Display_Line("ErrRet=" & Str(Result) & ", Index =" & fHex(Index, 2) & "h." & Trim(Str(SubIndex)))
         End If
 
-        LocalMSecCount = Timer * 1000
+        LocalMSecCount = DateAndTime.Timer * 1000
         loopCNT = 0
         Do
-            timeout = Timer * 1000 - LocalMSecCount
+            timeout = DateAndTime.Timer * 1000 - LocalMSecCount
             Result = CAN_Rx_Sdo(glbNodeId, RxMsg)  'Check for message Response
             ' DoEvents runs only after 311 ms, so quick replies are not slowed by UI work.
             If (timeout >= 311) Then
@@ -135,10 +135,10 @@ Partial Module Module1
                 Display_Line("ErrRet=" & Str(Result) & ", Index =" & fHex(Index, 2) & "h." & Trim(Str(SubIndex)))
             End If
 
-            LocalMSecCount = Timer * 1000
+            LocalMSecCount = DateAndTime.Timer * 1000
             loopCNT = 0
             Do
-                timeout = Timer * 1000 - LocalMSecCount
+                timeout = DateAndTime.Timer * 1000 - LocalMSecCount
                 Result = CAN_Rx_Sdo(glbNodeId, RxMsg)  'Check for message Response
                 If (timeout >= 311) Then
                     System.Windows.Forms.Application.DoEvents()

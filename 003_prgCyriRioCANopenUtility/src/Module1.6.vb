@@ -126,7 +126,7 @@ Partial Module Module1
                 tmpControlwd = Read_Index(&H6040, 0, True) Or &H100    'enable halt bit (set bit 8)
             End If
             Write_Index(&H6040, 0, tmpControlwd, 2)
-            Form1.cmdHalt.Tag = ""
+            frmCyriRioCANopenIntLIGHT.Button_HaltVsMotion.Tag = ""
         End If
 
         If Form1.cmdOperToggle.Tag = "W" Then
@@ -244,5 +244,4 @@ Partial Module Module1
         Next
     End Sub
 
-    Public glbBootSoftVerSuffix
 End Module

@@ -120,9 +120,9 @@ Partial Module Module1
             If glbElapsedTimeS = -1 Then 'negative (-1) flag means start cycle counter
                 ' Int truncates Timer to whole seconds. For example, Timer 100.7 gives a base of
                 ' 100, so the cycle length is counted in whole seconds.
-                glbExerciseBase = Int(1000 * Timer / 1000)
+                glbExerciseBase = Int(1000 * DateAndTime.Timer / 1000)
             End If
-            glbElapsedTimeS = Int(1000 * Timer / 1000) - glbExerciseBase
+            glbElapsedTimeS = Int(1000 * DateAndTime.Timer / 1000) - glbExerciseBase
 
             If glbElapsedTimeS >= Val(Form1.Text1CycleTimeS.Text) Then
                 glbElapsedTimeS = -1 'restart the exercise cycle count
@@ -190,9 +190,9 @@ Partial Module Module1
 
         ' Samples are taken at most every 100 ms. glbPTimeN counts 4 down to 0, so the graphs
         ' redraw on every fourth sample.
-        If Timer * 1000 - glbPTimeMs >= 100 Then
+        If DateAndTime.Timer * 1000 - glbPTimeMs >= 100 Then
 
-            glbPTimeMs = Timer * 1000
+            glbPTimeMs = DateAndTime.Timer * 1000
             glbPTimeN = glbPTimeN - 1
 
             ActPosV6064 = Read_Index(&H6064, 0, True)
@@ -350,8 +350,8 @@ Partial Module Module1
         If Left(Form1.Label2.Text, 6) <> "Closed" Then
             Do
 
-                Form1.TextTimerDisplay.Text = Timer
-                frmCyriRioCANopenIntLIGHT.TextBoxTimerDisplay.Text = Timer
+                Form1.TextTimerDisplay.Text = DateAndTime.Timer
+                frmCyriRioCANopenIntLIGHT.TextBoxTimerDisplay.Text = DateAndTime.Timer
 
                 Form3Loc.Timer3.Enabled = False
 
@@ -439,7 +439,7 @@ Partial Module Module1
 
                     If Not Form3Loc.Visible Then
                         Background_Variable_ReadWrite(cycleNumBFrms)
-                        frmCyriRioCANopenIntLIGHT.TextBoxBackgroundForm.Text = Timer
+                        frmCyriRioCANopenIntLIGHT.TextBoxBackgroundForm.Text = DateAndTime.Timer
                     Else
                         frmCyriRioCANopenIntLIGHT.TextBoxBackgroundForm.Text = 0
                     End If

@@ -192,7 +192,7 @@ Partial Module Module1
     End Function
     '+++++++++++++++++++++++++++
     ' function not checked out
-    Public Function CAN_Rx_Misc(ByRef TimeoutMs, ByRef NodeId, ByRef Msg As TCLightMsg, ByRef tTime As Single) As Object
+    Public Function CAN_Rx_Misc(ByRef TimeoutMs As Object, ByRef NodeId As Object, ByRef Msg As TCLightMsg, ByRef tTime As Single) As Object
         '+++++++++++++++++++++++++++
         Dim qresult As Boolean
         Dim sdo_qresult As Boolean
@@ -250,7 +250,7 @@ Partial Module Module1
         CAN_Rx_Misc = t1
     End Function
 
-    Public Sub Script_Check_And_Display(ByRef nn, ByRef Prefix, ByRef Msg As TCLightMsg, ByRef tTimer)
+    Public Sub Script_Check_And_Display(ByRef nn As Object, ByRef Prefix As Object, ByRef Msg As TCLightMsg, ByRef tTimer As Object)
         Dim Ms
         Dim stx_str As String
 
@@ -258,7 +258,7 @@ Partial Module Module1
     End Sub
 
     Dim PyCmd As Object
-    Public Sub Script_Text_vbCrLf_Display(ByRef nn, ByRef strText As String)
+    Public Sub Script_Text_vbCrLf_Display(ByRef nn As Object, ByRef strText As String)
     End Sub
 
     Public Sub Pdo_If_On_Display(ByRef sPrefix As String, ByRef Msg As TCLightMsg, ByRef tTime As Single)
@@ -296,7 +296,7 @@ Partial Module Module1
     End Function
 
 
-    Public Function PopQueIfNotEmpty(ByRef tQue As CANque, ByRef Msg As TCLightMsg, ByRef tTime) As Boolean
+    Public Function PopQueIfNotEmpty(ByRef tQue As CANque, ByRef Msg As TCLightMsg, ByRef tTime As Object) As Boolean
         ' Ot only moves up to In_Renamed, so an empty queue leaves Msg and tTime unchanged.
         If tQue.In_Renamed <> tQue.Ot Then
             Msg = tQue.que(tQue.Ot).Msg

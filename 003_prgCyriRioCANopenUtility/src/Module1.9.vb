@@ -171,8 +171,8 @@ BadFileLoadEH:
 
     End Sub
 
-    Public Sub Xfer_To_FileNum_Form_Info(ByRef FileNum, ByRef aa() As String, ByRef FormNumStart, _
-                   ByRef FormNumEnd, ByRef LenAA, ByRef bPrintError)
+    Public Sub Xfer_To_FileNum_Form_Info(ByRef FileNum As Object, ByRef aa() As String, ByRef FormNumStart As Object, _
+                   ByRef FormNumEnd As Object, ByRef LenAA As Object, ByRef bPrintError As Object)
         Dim FormNum, jjj, bCopying
         bPrintError = True
         On Error GoTo BadFileWriteEH
@@ -261,5 +261,6 @@ BadFileWriteEH:
 
 
     Public Sub Main()
+        Application.Run(frmMDImain)
     End Sub
 End Module

@@ -15,6 +15,7 @@ Module Module1
     ''' </summary>
     Public strDBasePath As String = System.IO.Directory.GetCurrentDirectory().ToString()
     Public strDBaseName As String = "nodedata2.accdb"
+    Public strInstDir As String
     Public SubD1 As Integer
     Public T0 As Integer
     Public T1 As Integer
@@ -51,8 +52,6 @@ Module Module1
     Public Traffic_Ctrl As Integer
     Public Record_Com_Data As Integer
     Public User_Start_Baud As String
-    Public strNode_ID_gbl As String
-    Public iBaud_Idx_gbl As Int16
     Public CanError As Boolean
     ''' <summary>
     ''' Set to 1 when the main window closes.
@@ -78,51 +77,5 @@ Module Module1
     Public Declare Function GetTickCount Lib "kernel32" () As Int32
     Public Declare Function RegOpenKeyEx Lib "advapi32.dll" Alias "RegOpenKeyExA" (ByVal hKey As Int32, ByVal lpSubKey As String, ByVal ulOptions As Int32, ByVal samDesired As Int32, ByVal phkResult As IntPtr) As Integer
     Public Declare Function RegCloseKey Lib "advapi32.dll" (ByVal hKey As IntPtr) As Integer
-
-''' <summary>
-''' Blocks the calling thread for the given milliseconds, then clears bIdleStatus. A negative value
-''' other than -1 makes Sleep throw, and the handler then exits without clearing bIdleStatus. Called
-''' on the UI thread, it freezes the window for the whole wait.
-''' </summary>
-Public Sub msDelay(ByRef dwMiliseconds As Integer)
-    'https://www.google.com/url?sa=t&rct=j&q=&esrc=s&source=web&cd=2&cad=rja&uact=8&ved=0CCAQFjAB&url=http%3A%2F%2Fwww.daniweb.com%2Fcode%2Fsnippet2.html&ei=KVHyVPmzEcioogSuloCADA&usg=AFQjCNGavyxs6lQpR3-kqOZoVBeW2chz-A&sig2=Da4wT4mK5CbFhF5F9xyWiw
-    Dim i As Integer
-    On Error GoTo e0
-    System.Threading.Thread.Sleep(dwMiliseconds)
-
-    bIdleStatus = False
-
-e0:
-End Sub
-
-' Calls: Background_Form00_All
-Public Sub Background_Form00_All()
-    ' Static keeps the last seen CanError between calls. It starts False, so the first change can
-    ' only be to True.
-    Static CanErrorLast As Boolean
-
-    ' Any runtime error here ends the routine with a message box instead of passing the error to
-    ' the caller.
-    On Error GoTo InitMe
-    ' Set background color for this download form
-    If (WndFormChange = "Form1" Or WndFormChange = "prgCyriRioCANop") Then
-        Form1.BackColor = frmMDImain.BackColor
-    End If
-    ' Act only on a change, so the saved colour is taken once before turning red and is never
-    ' overwritten by the red itself.
-    If (CanError <> CanErrorLast) Then
-        CanErrorLast = CanError
-        If (CanError = True) Then
-            TmpBckColor = frmMDImain.ToolStripStatusLabel.BackColor
-            frmMDImain.ToolStripStatusLabel.BackColor = Color.Red
-        Else    ' 0=No error, so set background back to original color
-            frmMDImain.ToolStripStatusLabel.BackColor = TmpBckColor
-        End If
-    End If
-
-    Exit Sub
-InitMe:
-    MsgBox("Back Eronr")
-End Sub
 
 End Module

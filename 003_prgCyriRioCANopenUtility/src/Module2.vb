@@ -6,7 +6,7 @@ Imports Microsoft.VisualBasic.Compatibility
 
 Module Module2
 
-    Function Extract_Value_From_Msg_If_Match_CobId_Idx_SubIdx(ByRef Msg As TCLightMsg, ByRef cobid, ByRef Index, ByRef SubIndex, ByRef NumSigned As Boolean, ByRef RetValue) As Object
+    Function Extract_Value_From_Msg_If_Match_CobId_Idx_SubIdx(ByRef Msg As TCLightMsg, ByRef cobid As Object, ByRef Index As Object, ByRef SubIndex As Object, ByRef NumSigned As Boolean, ByRef RetValue As Object) As Object
         Dim retval, b1, DLC, b0_ControlByte, cob, IdxLsb, IdxMsb, idx, SIdx
         retval = 0
 
@@ -88,7 +88,7 @@ End If
 Convert_d4to7_Value = retval
 End Function
 
-Function Read_Index_Direct(ByRef bScript As Boolean, ByRef NodeId, ByRef Index, ByRef SubIndex, ByRef TimeoutMs, ByRef NumSigned As Boolean, ByRef vValue) As Object
+Function Read_Index_Direct(ByRef bScript As Boolean, ByRef NodeId As Object, ByRef Index As Object, ByRef SubIndex As Object, ByRef TimeoutMs As Object, ByRef NumSigned As Boolean, ByRef vValue As Object) As Object
 Dim Msg As TCLightMsg, retval
 
 retval = CAN_Tx_SDO_Request_Read(NodeId, Index, SubIndex, bScript)
@@ -105,7 +105,7 @@ Read_Index_Direct = retval
 End Function
 
 
-Function Write_Index_Direct(ByRef bScript As Boolean, ByRef NodeId, ByRef Index, ByRef SubIndex, ByRef TimeoutMs, ByRef vValue, ByRef DataLen) As Object
+Function Write_Index_Direct(ByRef bScript As Boolean, ByRef NodeId As Object, ByRef Index As Object, ByRef SubIndex As Object, ByRef TimeoutMs As Object, ByRef vValue As Object, ByRef DataLen As Object) As Object
 Dim retval, ssu As String
 Dim Msg As TCLightMsg, n
 

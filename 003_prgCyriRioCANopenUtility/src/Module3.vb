@@ -265,7 +265,7 @@ Module Module3
     End Function
 
 'parse the param and put them into the "param" array, if parameter is not in the parameter string, put empty string ""
-    Public Function ParseParam(ByRef line As String, ByRef sym As String, ByRef param() As Object, ByRef NumOfOperands)
+    Public Function ParseParam(ByRef line As String, ByRef sym As String, ByRef param() As Object, ByRef NumOfOperands As Object)
         Dim pKeywords() As Object = {"delay", "data", "stop", "wait", "rtr", "len", ">>", "<<", "id"}  'pKeywords defines all the possible parameters can be handle by this program
 
         Dim j      'counts the number of parameters being handled by this program
@@ -322,7 +322,7 @@ Module Module3
     ''' <summary>
     ''' Returns the Nth (1-based) space-separated item, or "" when there are fewer items.
     ''' </summary>
-    Public Function NthParam(ByRef astring As String, ByRef Nth) As String
+    Public Function NthParam(ByRef astring As String, ByRef Nth As Object) As String
         'Return the specified item within the string.
         Dim StartPos, EndPos
         Dim wrkstring As String
@@ -405,10 +405,10 @@ Module Module3
 
         'Trying to rx
         i = 0
-        t2 = Timer * 1000
+        t2 = DateAndTime.Timer * 1000
         ' Empties the receive buffer for 100 ms before sending. Frames with IDs 0x580..0x67F go to
         ' the SDO queue and the rest to the misc queue.
-        Do While Timer * 1000 - t2 < 100
+        Do While DateAndTime.Timer * 1000 - t2 < 100
             i = CANLight.Read(rMsg)
             If i = 0 Then
                 If &H580 <= rMsg.ID And rMsg.ID < &H680 Then
@@ -426,12 +426,12 @@ Module Module3
 
         'When SDO/Clissic/can issend:
         i = 0
-        t2 = Timer * 1000
+        t2 = DateAndTime.Timer * 1000
         ' Logs every frame received in the 311 ms after sending.
-        Do While Timer * 1000 - t2 < 311
+        Do While DateAndTime.Timer * 1000 - t2 < 311
             i = CANLight.Read(rMsg)
             If i = 0 Then
-                Script_Check_And_Display(1, "<< ", rMsg, Timer)
+                Script_Check_And_Display(1, "<< ", rMsg, DateAndTime.Timer)
             End If
         Loop
 

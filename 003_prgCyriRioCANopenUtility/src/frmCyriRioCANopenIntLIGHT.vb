@@ -16,7 +16,7 @@ Public Class frmCyriRioCANopenIntLIGHT
         tDelay.Enabled = False
         iTimed_Out = 1
         Form1.Visible = True
-        Form1.ListBox1_BaudSelect.TopIndex = ComboBox1_BaudSelect.SelectedIndex
+        Form1.ListBox1_BaudSelect.SelectedIndex = ComboBox1_BaudSelect.SelectedIndex
         If Text1_NodeId.Text = "" Then
             Text1_NodeId.Text = "41"
         End If
@@ -37,7 +37,7 @@ Public Class frmCyriRioCANopenIntLIGHT
             Text1_NodeId.Text = Form1.Text1_NodeId.Text
             ' Setting the index here also fires SelectedIndexChanged, which writes the same value
             ' back to Form1.
-            ComboBox1_BaudSelect.SelectedIndex = Form1.ListBox1_BaudSelect.TopIndex 'Preset this combo box to this value from application start-up
+            ComboBox1_BaudSelect.SelectedIndex = Form1.ListBox1_BaudSelect.SelectedIndex 'Preset this combo box to this value from application start-up
             lblFirmAppVer.Text = glbAppSoftVer
         Catch ex As Exception
             MsgBox(ex.ToString, MsgBoxStyle.Critical, "Error")
@@ -451,6 +451,7 @@ err_LoadInfoFromIniFile:
         End If
         ' The Tag "W" marks a pending write. The button text carries the chosen state.
         Button_HaltVsMotion.Tag = "W"
+        Form1.cmdHalt.Text = If(Button_HaltVsMotion.Text = "In Motion Mode", "Motion", "Halt")
     End Sub
 
     Private Sub ComboBox_Profile_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox_Profile.SelectedIndexChanged

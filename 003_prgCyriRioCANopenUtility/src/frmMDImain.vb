@@ -85,7 +85,7 @@ Public Class frmMDImain
     ''' messages until both screens are hidden, then ends the process, so Load never returns
     ''' normally.
     ''' </summary>
-    Private Sub frmMDImain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmMDImain_Load(sender As Object, e As EventArgs) Handles MyBase.Shown
         Dim bLoop As Boolean
 
         For Each c As Control In Me.Controls
@@ -110,7 +110,6 @@ Public Class frmMDImain
         Form1.Visible = False
 
         ' Wait until the child forms are closed:
-        Me.Hide() 'Set main back-ground form to 'hidden', since it could show empty
         bLoop = Form1.Visible
         ' Exits only when both screens are hidden. DoEvents keeps both screens responsive, and
         ' each pass refreshes the CAN error colour in the status bar.
@@ -179,7 +178,7 @@ Public Class frmMDImain
         If (OptionsToolStripMenuItem.Checked = True) Then
             ' Modify current form to "simple" mode
             strNode_ID_gbl = Form1.Text1_NodeId.Text
-            iBaud_Idx_gbl = Form1.ListBox1_BaudSelect.TopIndex
+            iBaud_Idx_gbl = Form1.ListBox1_BaudSelect.SelectedIndex
             Form1.Visible = False
             ' Setting SelectedIndex throws if the carried index is outside the combo box's items,
             ' other than -1.
@@ -201,7 +200,7 @@ Public Class frmMDImain
             Form1.Visible = True
 
             ' Assign Baud rate value from previous form to this one:
-            Form1.ListBox1_BaudSelect.TopIndex = iBaud_Idx_gbl
+            Form1.ListBox1_BaudSelect.SelectedIndex = iBaud_Idx_gbl
         End If
     End Sub
 

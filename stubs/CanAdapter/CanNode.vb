@@ -1,0 +1,145 @@
+' Stand-in for the CANopen motor node on the far side of the adapter: a plain simulated node with
+' an object dictionary in memory. It answers only at its own bit rate and node id, sends its
+' boot-up frame on an NMT reset, serves SDO expedited and segmented uploads and expedited
+' downloads, aborts unknown objects, and moves 6041h through the CiA 402 states on 6040h writes.
+' It sends nothing unprompted. Settings (environment): CANNODE_BAUD in kbit/s (default 250),
+' CANNODE_ID in hex (default 41), CANNODE_INPUTS in hex (60FDh, default 0), CANNODE_LOG a file
+' that gets one line per SDO download.
+Imports System.IO
+
+Public Class CanNode
+    ''' <summary>One object: a number of 1, 2 or 4 bytes, or a string (Size 0).</summary>
+    Public Class Entry
+        Public Size As Integer
+        Public Value As Long
+        Public Text As String
+    End Class
+
+    Public Shared Node As New CanNode()
+
+    Public Id As Integer
+    Public BaudCode As Integer
+    Public ReadOnly Dict As New Dictionary(Of Integer, Entry)
+
+    Private Upload As Byte()
+    Private UploadAt As Integer
+
+    Public Sub New()
+        Dim kbit As String = If(Environment.GetEnvironmentVariable("CANNODE_BAUD"), "250")
+        Dim codes As New Dictionary(Of String, Integer) From {{"1000", &H14}, {"500", &H1C}, {"250", &H11C},
+            {"125", &H31C}, {"100", &H432F}, {"50", &H472F}, {"20", &H532F}, {"10", &H672F}, {"5", &H7F7F}}
+        BaudCode = codes(kbit)
+        Id = CInt("&H" & If(Environment.GetEnvironmentVariable("CANNODE_ID"), "41"))
+        Add(&H1009, 0, 0, 0, "HW-REV-C")
+        Add(&H100A, 0, 0, 0, "V5.43")
+        Add(&H1018, 1, 4, &H21B)
+        Add(&H5001, 1, 4, 5)
+        Add(&H5002, 1, 0, 0, "SN0042317")
+        Add(&H5003, 1, 0, 0, "MDM-CAN-23")
+        Add(&H5008, 1, 1, 3)
+        Add(&H5008, 2, 1, 12)
+        Add(&H6020, 0, 2, 0)
+        Add(&H6040, 0, 2, 0)
+        Add(&H6041, 0, 2, &H40)
+        Add(&H6060, 0, 1, 1)
+        Add(&H6061, 0, 1, 1)
+        Add(&H607A, 0, 4, 0)
+        Add(&H60FD, 0, 4, CLng("&H" & If(Environment.GetEnvironmentVariable("CANNODE_INPUTS"), "0")))
+        Add(&H60FE, 1, 4, 0)
+        Add(&H60FF, 0, 4, 0)
+    End Sub
+
+    Public Sub Add(index As Integer, subIndex As Integer, size As Integer, value As Long, Optional text As String = Nothing)
+        Dict(index * 256 + subIndex) = New Entry With {.Size = size, .Value = value, .Text = text}
+    End Sub
+
+    ''' <summary>The node's answer to one frame on the bus (none, or one reply).</summary>
+    Public Function Hear(f As TCLightMsg) As List(Of TCLightMsg)
+        Dim out As New List(Of TCLightMsg)
+        Dim d As Byte() = f.DATA
+        If f.ID = 0 AndAlso d(0) = &H82 AndAlso (d(1) = 0 OrElse d(1) = Id) Then
+            out.Add(Frame(&H700 + Id, New Byte() {0}))
+        ElseIf f.ID = &H600 + Id Then
+            out.Add(Frame(&H580 + Id, Sdo(d)))
+        End If
+        Return out
+    End Function
+
+    Private Shared Function Frame(id As Integer, data As Byte()) As TCLightMsg
+        Dim m As New TCLightMsg With {.ID = id, .Len = CByte(data.Length)}
+        Array.Copy(data, m.DATA, data.Length)
+        Return m
+    End Function
+
+    Private Function Sdo(d As Byte()) As Byte()
+        Dim index As Integer = d(1) + 256 * d(2)
+        Dim key As Integer = index * 256 + d(3)
+        Dim r As Byte() = {0, d(1), d(2), d(3), 0, 0, 0, 0}
+        Dim e As Entry = Nothing
+        Select Case d(0) And &HE0
+            Case &H60   ' upload segment request, toggle in bit 4
+                If Upload Is Nothing Then Return Abort(r, &H5040001)
+                Dim n As Integer = Math.Min(7, Upload.Length - UploadAt)
+                Dim last As Integer = If(UploadAt + n >= Upload.Length, 1, 0)
+                Dim s As Byte() = {CByte((d(0) And &H10) Or ((7 - n) << 1) Or last), 0, 0, 0, 0, 0, 0, 0}
+                Array.Copy(Upload, UploadAt, s, 1, n)
+                UploadAt += n
+                If last = 1 Then Upload = Nothing
+                Return s
+            Case &H40   ' upload initiate
+                If Not Dict.TryGetValue(key, e) Then Return Abort(r, &H6020000)
+                If e.Size = 0 Then
+                    Dim b As Byte() = Text.Encoding.ASCII.GetBytes(e.Text)
+                    If b.Length <= 4 Then
+                        r(0) = CByte(&H43 Or ((4 - b.Length) << 2))
+                        Array.Copy(b, 0, r, 4, b.Length)
+                    Else
+                        r(0) = &H41
+                        BitConverter.GetBytes(b.Length).CopyTo(r, 4)
+                        Upload = b
+                        UploadAt = 0
+                    End If
+                Else
+                    r(0) = CByte(&H43 Or ((4 - e.Size) << 2))
+                    Array.Copy(BitConverter.GetBytes(e.Value), 0, r, 4, e.Size)
+                End If
+                Return r
+            Case &H20   ' expedited download, size in bits 2-3
+                If (d(0) And 3) <> 3 Then Return Abort(r, &H5040001)
+                If Not Dict.TryGetValue(key, e) OrElse e.Size = 0 Then Return Abort(r, &H6020000)
+                Dim n As Integer = 4 - ((d(0) >> 2) And 3)
+                Dim v As Long = 0
+                For i As Integer = n - 1 To 0 Step -1
+                    v = v * 256 + d(4 + i)
+                Next
+                e.Value = v
+                Dim log As String = Environment.GetEnvironmentVariable("CANNODE_LOG")
+                If log <> "" Then File.AppendAllText(log, Hex(index) & "h." & d(3) & " = " & Hex(v) & "h" & Environment.NewLine)
+                If index = &H6040 Then Dict(&H604100).Value = NextState(Dict(&H604100).Value, v)
+                If index = &H6060 Then Dict(&H606100).Value = v
+                r(0) = &H60
+                Return r
+        End Select
+        Return Abort(r, &H5040001)
+    End Function
+
+    Private Shared Function Abort(r As Byte(), code As Integer) As Byte()
+        r(0) = &H80
+        BitConverter.GetBytes(code).CopyTo(r, 4)
+        Return r
+    End Function
+
+    ''' <summary>CiA 402 device control: the status word after a controlword write.</summary>
+    Public Shared Function NextState(status As Long, cw As Long) As Long
+        Dim st As Long = status And &H6F
+        If st = &H8 OrElse st = &H28 Then Return If((cw And &H80) <> 0, &H40, status)
+        If (cw And &H2) = 0 Then Return &H40                              ' disable voltage
+        If (cw And &H4) = 0 Then Return If(st = &H27, &H7, &H40)          ' quick stop
+        Select Case cw And &HF
+            Case &H6 : Return &H21                                          ' shutdown
+            Case &H7 : Return If(st = &H40, st, &H23)                       ' switch on
+            Case &HF : Return If(st = &H23 OrElse st = &H7 OrElse st = &H27, &H27, st) ' enable operation
+        End Select
+        Return status
+    End Function
+End Class
