@@ -296,9 +296,9 @@ Public Class frmCyriRioCANopenIntLIGHT
     End Sub
 
     Private Sub cmdCAN_InitKey_Click(sender As Object, e As EventArgs) Handles cmdCAN_InitKey.Click
+        Form1.Text1_NodeId.Text = Me.Text1_NodeId.Text
         Form1.CAN_InitKey_Click(0, New EventArgs)
         Cmd1SetNodeId.Enabled = True
-        Form1.Text1_NodeId.Text = Me.Text1_NodeId.Text
         ' Waits 500 ms after Init, then lists every frame already received, as "ID = xh, Data =
         ' ...".
         msDelay(500)

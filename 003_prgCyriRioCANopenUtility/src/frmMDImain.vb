@@ -81,9 +81,9 @@ Public Class frmMDImain
     End Sub
 
     ''' <summary>
-    ''' The whole session runs inside Load. It shows the simple screen, hides this window, pumps
-    ''' messages until both screens are hidden, then ends the process, so Load never returns
-    ''' normally.
+    ''' The whole session runs here, once this window is shown (its menus switch the modes). It
+    ''' shows the simple screen, pumps messages until both screens are hidden, then ends the
+    ''' process, so it never returns normally.
     ''' </summary>
     Private Sub frmMDImain_Load(sender As Object, e As EventArgs) Handles MyBase.Shown
         Dim bLoop As Boolean
@@ -170,8 +170,8 @@ Public Class frmMDImain
 
     ''' <summary>
     ''' Swaps the visible screen to match the Simple mode check, carrying node ID and baud index
-    ''' through strNode_ID_gbl and iBaud_Idx_gbl. Form1's list uses TopIndex and the simple screen's
-    ''' combo box uses SelectedIndex, so both must list baud rates in the same order.
+    ''' through strNode_ID_gbl and iBaud_Idx_gbl. Form1's list and the simple screen's combo box
+    ''' both use SelectedIndex, so both must list baud rates in the same order.
     ''' </summary>
     Private Sub ChangeModes()
         ' Change current form to other functional form:
