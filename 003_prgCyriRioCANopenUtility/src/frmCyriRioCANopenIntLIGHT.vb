@@ -485,7 +485,7 @@ err_LoadInfoFromIniFile:
     End Sub
 
     Private Sub ComboBox1_BaudSelect_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1_BaudSelect.SelectedIndexChanged
-        ' Form1's list box TopIndex carries the baud index between the two forms on load and on
+        ' Form1's list box SelectedIndex carries the baud index between the two forms on load and on
         ' close.
         Form1.ListBox1_BaudSelect.SelectedIndex = Me.ComboBox1_BaudSelect.SelectedIndex
         Form1.ListBox1_BaudSelect.TopIndex = Me.ComboBox1_BaudSelect.SelectedIndex
