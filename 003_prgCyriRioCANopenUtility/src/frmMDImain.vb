@@ -81,11 +81,11 @@ Public Class frmMDImain
     End Sub
 
     ''' <summary>
-    ''' The whole session runs inside Load. It shows the simple screen, hides this window, pumps
-    ''' messages until both screens are hidden, then ends the process, so Load never returns
-    ''' normally.
+    ''' The whole session runs here, once this window is shown (its menus switch the modes). It
+    ''' shows the simple screen, pumps messages until both screens are hidden, then ends the
+    ''' process, so it never returns normally.
     ''' </summary>
-    Private Sub frmMDImain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmMDImain_Load(sender As Object, e As EventArgs) Handles MyBase.Shown
         Dim bLoop As Boolean
 
         For Each c As Control In Me.Controls
@@ -110,7 +110,6 @@ Public Class frmMDImain
         Form1.Visible = False
 
         ' Wait until the child forms are closed:
-        Me.Hide() 'Set main back-ground form to 'hidden', since it could show empty
         bLoop = Form1.Visible
         ' Exits only when both screens are hidden. DoEvents keeps both screens responsive, and
         ' each pass refreshes the CAN error colour in the status bar.
@@ -171,15 +170,15 @@ Public Class frmMDImain
 
     ''' <summary>
     ''' Swaps the visible screen to match the Simple mode check, carrying node ID and baud index
-    ''' through strNode_ID_gbl and iBaud_Idx_gbl. Form1's list uses TopIndex and the simple screen's
-    ''' combo box uses SelectedIndex, so both must list baud rates in the same order.
+    ''' through strNode_ID_gbl and iBaud_Idx_gbl. Form1's list and the simple screen's combo box
+    ''' both use SelectedIndex, so both must list baud rates in the same order.
     ''' </summary>
     Private Sub ChangeModes()
         ' Change current form to other functional form:
         If (OptionsToolStripMenuItem.Checked = True) Then
             ' Modify current form to "simple" mode
             strNode_ID_gbl = Form1.Text1_NodeId.Text
-            iBaud_Idx_gbl = Form1.ListBox1_BaudSelect.TopIndex
+            iBaud_Idx_gbl = Form1.ListBox1_BaudSelect.SelectedIndex
             Form1.Visible = False
             ' Setting SelectedIndex throws if the carried index is outside the combo box's items,
             ' other than -1.
@@ -201,7 +200,7 @@ Public Class frmMDImain
             Form1.Visible = True
 
             ' Assign Baud rate value from previous form to this one:
-            Form1.ListBox1_BaudSelect.TopIndex = iBaud_Idx_gbl
+            Form1.ListBox1_BaudSelect.SelectedIndex = iBaud_Idx_gbl
         End If
     End Sub
 
