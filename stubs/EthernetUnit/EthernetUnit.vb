@@ -8,7 +8,7 @@
 '            Any other packet is echoed, as the unit's MCode port does.
 '   UDP 503  discovery: "SEMUSA6102" (also sent to the loopback broadcast address) is answered
 '            with 06 ':' "<ip>:<serial>".
-' Each TCP read is taken as one packet.
+' On 503 each TCP read is taken as one packet; on 502 the MBAP length cuts the frames.
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
@@ -63,24 +63,39 @@ Module EthernetUnit
         StartThread(Sub()
                         Do
                             Dim client As Socket = server.AcceptSocket()
-                            StartThread(Sub() Serve(client, handler))
+                            StartThread(Sub() Serve(client, handler, port = 502))
                         Loop
                     End Sub)
     End Sub
 
-    Sub Serve(client As Socket, handler As Func(Of Byte(), Byte()))
+    ''' <summary>
+    ''' Answers each packet read. On 502 (framed) the bytes are cut into Modbus/TCP frames by the
+    ''' MBAP length, and bytes that start no frame (protocol id not 0) are dropped.
+    ''' </summary>
+    Sub Serve(client As Socket, handler As Func(Of Byte(), Byte()), framed As Boolean)
         Dim buf(1023) As Byte
+        Dim pending As New List(Of Byte)
         Try
             Do
                 Dim n As Integer = client.Receive(buf)
                 If n = 0 Then Exit Do
-                Dim packet(n - 1) As Byte
-                Array.Copy(buf, packet, n)
-                Dim reply As Byte()
-                SyncLock Registers
-                    reply = handler(packet)
-                End SyncLock
-                If reply IsNot Nothing AndAlso reply.Length > 0 Then client.Send(reply)
+                pending.AddRange(Slice(buf, 0, n))
+                Do While pending.Count > 0
+                    Dim size As Integer = pending.Count
+                    If framed Then
+                        If size < 8 Then Exit Do
+                        If pending(2) <> 0 Or pending(3) <> 0 Then pending.RemoveAt(0) : Continue Do
+                        size = 6 + pending(4) * 256 + pending(5)
+                        If pending.Count < size Then Exit Do
+                    End If
+                    Dim packet As Byte() = pending.GetRange(0, size).ToArray()
+                    pending.RemoveRange(0, size)
+                    Dim reply As Byte()
+                    SyncLock Registers
+                        reply = handler(packet)
+                    End SyncLock
+                    If reply IsNot Nothing AndAlso reply.Length > 0 Then client.Send(reply)
+                Loop
             Loop
         Catch ex As SocketException
         End Try
