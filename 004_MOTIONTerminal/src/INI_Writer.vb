@@ -1,17 +1,22 @@
 Option Strict Off
 Option Explicit On
 
+Imports System.Xml.Linq
+
 Partial Module INI_Routines
 
     ''' <summary>
     ''' Writes the settings to strINI_FileName as the INI file that ReadSetupInfo reads back: the
     ''' same sections, keys and units, with a version 5 Ver key so that no position is rescaled.
+    ''' An .ltmx file is then turned into the XML that ReadSetupData reads (WriteSetupXML).
     ''' </summary>
     Friend Sub WriteSetupInfo()
         Dim Ct As Integer
         Dim Ax As Integer
+        Dim bXML As Boolean = LCase(IO.Path.GetExtension(strINI_FileName)) = ".ltmx"
 
         strIniFileName = strINI_FileName
+        If bXML Then IO.File.WriteAllText(strINI_FileName, "")
         strSecName = "VELLENO Terminal VERSION"
         WriteIniString(strSecName, "Ver", My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor)
 
@@ -157,6 +162,29 @@ Partial Module INI_Routines
             WriteIniString(strSecName, "FColor", DS_FColor.Name)
             WriteIniString(strSecName, "BColor", DS_BColor.Name)
         End If
+        If bXML Then WriteSetupXML()
+    End Sub
+
+    ''' <summary>
+    ''' Turns the INI text just written into the XML that ReadSetupData reads: one element per
+    ''' section (blanks as underscores, PGM_n as Pgm_n, a terminal's TabSize as Tab) with its keys as
+    ''' attributes. GetSetupInfo reads any file under 9440 bytes as INI text, so a shorter result
+    ''' keeps the INI text.
+    ''' </summary>
+    Private Sub WriteSetupXML()
+        Dim xeRoot As New XElement("VELLENO_Terminal")
+        Dim xeSection As XElement = Nothing
+        Dim iPos As Integer
+        For Each strLine As String In IO.File.ReadAllLines(strINI_FileName)
+            iPos = InStr(strLine, "=")
+            If strLine.StartsWith("[") Then
+                xeSection = New XElement(Replace(Replace(Mid(strLine, 2, Len(strLine) - 2), " ", "_"), "PGM_", "Pgm_"))
+                xeRoot.Add(xeSection)
+            ElseIf iPos > 1 Then
+                xeSection.SetAttributeValue(If(xeSection.Name.LocalName.StartsWith("Comm_") And Left(strLine, iPos - 1) = "TabSize", "Tab", Left(strLine, iPos - 1)), Mid(strLine, iPos + 1))
+            End If
+        Next
+        If xeRoot.ToString.Length >= 9440 Then xeRoot.Save(strINI_FileName)
     End Sub
 
     ''' <summary>One editor view's font, layout and colours, under the keys ReadSetupInfo reads.</summary>
