@@ -347,10 +347,6 @@ Module StartUpModule
     ByVal hTemplateFile As Integer) As Integer
 
     ''' <summary>
-    ''' Returns nDefault when the key or the file is missing.
-    ''' </summary>
-
-    ''' <summary>
     ''' The return value counts the characters copied, without the terminating null, so the caller
     ''' trims lpReturnedString to that length. nSize must not exceed the buffer's length.
     ''' </summary>
@@ -364,11 +360,6 @@ Module StartUpModule
 
 
     ''' <summary>
-    ''' The second argument is written as the section's whole content (null-separated key=value
-    ''' pairs) and replaces every key already in that section.
-    ''' </summary>
-
-    ''' <summary>
     ''' These three have no Unicode modifier, so they call the ANSI entry points. Characters outside
     ''' the current code page do not survive them, while the U versions above pass Unicode.
     ''' </summary>
@@ -378,11 +369,6 @@ Module StartUpModule
     ByVal nDefault As Integer, _
     ByVal lpFileName As String) As Integer
 
-
-    ''' <summary>
-    ''' Passing Nothing as lpKeyName deletes the whole section. Passing Nothing as lpString deletes
-    ''' just that key.
-    ''' </summary>
     ' end of VELLENO TP Comm Server
 
     Public Declare Function CloseHandle Lib "kernel32" (ByVal Handle As Integer) As Boolean
