@@ -38,11 +38,11 @@ Public Class MOTIONTerminalTests
     Public Sub WindowMenuTilesCascadesAndListsTheWindows()
         Dim f As MT.frmVELLENOTerminal = MainWindow()
         Dim w() As Form = f.MdiChildren
+        MouseUpOn(f.mnuCascade)
+        Assert.NotEqual(w(0).Top, w(1).Top)
         MouseUpOn(f.mnuTileVert)
         Assert.Equal(w(0).Top, w(1).Top)
         Assert.NotEqual(w(0).Left, w(1).Left)
-        MouseUpOn(f.mnuCascade)
-        Assert.NotEqual(w(0).Top, w(1).Top)
         Dim names = f.mnuWindow.DropDownItems.OfType(Of ToolStripMenuItem).Where(Function(i) IsNumeric(i.Name)).Select(Function(i) i.Text).ToList()
         Assert.Equal(2, names.Count)
         Assert.Contains("Program1", names)
