@@ -91,7 +91,7 @@ Partial Public Class frmMain
 
 #End Region
 #Region "Buttons and other controls"
-    Private Sub cmdRecall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmdRecall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRecall.Click
         ' Port state is taken from the status label text, which the port toggle sets to "Closed".
         If tsslblComStat.Text = "Closed" Then
             MsgBox("Com port is disconnected. Select and connect port at the bottom of the form.", MsgBoxStyle.Critical, "Communication Error")
@@ -99,7 +99,7 @@ Partial Public Class frmMain
             Exit Sub
         End If
         UseWaitCursor = True
-        Dim iStartTime As Double = Timer
+        Dim iStartTime As Double = DateAndTime.Timer
         cmdRecall.Enabled = False
         cmdSet.Enabled = False
         cmdSC0.Enabled = False
@@ -116,7 +116,7 @@ Partial Public Class frmMain
         ' shows the time-out.
         While blnInInterrupt
             Application.DoEvents()
-            If Timer - iStartTime > 2.5 Then
+            If DateAndTime.Timer - iStartTime > 2.5 Then
                 tsslCyriRioStat.Text = " CyriRio status:  Time out error*"
                 Exit While
             End If

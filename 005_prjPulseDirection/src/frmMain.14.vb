@@ -581,11 +581,11 @@ Partial Public Class frmMain
         mnuSaveSettings_Click(sender, e)
     End Sub
 
-    Private Sub tbcmdInfo_Click(sender As Object, e As EventArgs)
+    Private Sub tbcmdInfo_Click(sender As Object, e As EventArgs) Handles tbcmdInfo.Click
         frmAbout.ShowDialog(Me)
     End Sub
 
-    Private Sub tbcmdHelp_Click(sender As Object, e As EventArgs)
+    Private Sub tbcmdHelp_Click(sender As Object, e As EventArgs) Handles tbcmdHelp.Click
         mnuOnlineManual_Click(sender, e)
     End Sub
 #End Region

@@ -20,10 +20,10 @@ Public Class wCK_Byte
         SetE = ""
 
         i = 0
-        dblWatchDog = Timer
+        dblWatchDog = DateAndTime.Timer
         ' Stops once no bytes are waiting or ten seconds (Timer counts seconds) have passed since
         ' the call.
-        Do While (frmMain.SerialPort1.BytesToRead And (Timer - dblWatchDog) < 10)
+        Do While (frmMain.SerialPort1.BytesToRead And (DateAndTime.Timer - dblWatchDog) < 10)
             ' Only indexes 0–63 are filled, so at most 64 reply bytes are kept.
             If (i < bVal.GetUpperBound(0)) Then
                 frmMain.SerialPort1.Read(bVal, i, 1)
