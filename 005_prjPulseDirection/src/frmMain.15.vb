@@ -62,6 +62,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function DetectApp(Optional ByVal blnSetControls As Boolean = False) As String
         Dim strVR As String
+        Garbage = serRead()
         serWrite("PR VR" & Chr(iMsgTerm))
         msDelay(75)
         strVR = SendToScript(serRead, "PR VR", False, False)

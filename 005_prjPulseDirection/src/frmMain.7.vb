@@ -539,7 +539,7 @@ Partial Public Class frmMain
             Me.txtLD.ForeColor = Color.Black
             '-------------------------------------------------------------------------
             'LG   load microsteps per detent
-            intLG = intLDprev
+            intLG = intLGprev
             Me.nupdnLG.Value = Me.nupdnLG.Maximum
             Me.nupdnLG.Value = intLG
             Me.txtLG.ForeColor = Color.Black

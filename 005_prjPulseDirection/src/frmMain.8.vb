@@ -684,6 +684,8 @@ SendToScript_Error:
         fraAppSelect.ForeColor = Color.Red
 
     End Select
+    ' The factory tab stays last while factory tweaks are on.
+    If blnFactory And Not tabMain.TabPages.Contains(tbgFactory) Then tabMain.TabPages.Add(tbgFactory)
 
   End Sub
 
