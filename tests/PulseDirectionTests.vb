@@ -11,6 +11,7 @@ Public Class DriveOnTtyUSB53
         Main.Show()
     End Sub
     Public Sub Dispose() Implements IDisposable.Dispose
+        Main.SerialPort1.Close()
         Socat.Kill()
     End Sub
 End Class
@@ -246,5 +247,16 @@ Public Class PulseDirectionTests
             Main.mnuHartBeatEnb.PerformClick()
         End Try
         Assert.False(Main.chkPScan.Checked)
+    End Sub
+
+    ' P3 in checksum mode: each line carries its checksum byte, and the replies are read through it.
+    <Fact>
+    Public Sub FindsTheDriveInChecksumMode()
+        Drive("CK=1")
+        Press(Main.cmdFindCom)
+        Assert.Contains("CK Mode: True", Main.txtDefaults.Text)
+        Assert.Equal("1.014", Main.txtFWVer.Text)
+        Drive("CK=0")
+        blnCKenb = False
     End Sub
 End Class

@@ -3,4 +3,7 @@
 ''' </summary>
 Public Class frmSplash
 
+    Private Sub frmSplash_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        lblSoftwareName.Text = My.Application.Info.Title
+    End Sub
 End Class
