@@ -44,6 +44,16 @@ Public Class EthernetInterfaceTests
         Assert.Equal("Disconnect", Main.cmdConnect.Text)
     End Sub
 
+    ''' <summary>
+    ''' Clicks Disconnect and waits until the closed socket's pending receive has reported it
+    ''' through the form (it clears btnRstDrive again), so that report never meets a closed form.
+    ''' </summary>
+    Private Sub Disconnect()
+        Main.cmdConnect.PerformClick()
+        Main.btnRstDrive.Enabled = True
+        Assert.True(WaitFor(Function() Not Main.btnRstDrive.Enabled))
+    End Sub
+
     ' E1: the menus are usable, the reply combos filled and the tabs where the code's indexes expect them.
     <Fact>
     Public Sub StartsWithMenusFilledCombosAndTabOrder()
@@ -83,7 +93,7 @@ Public Class EthernetInterfaceTests
         Connect("503")
         Assert.True(WaitFor(Function() Main.txtAppVer.Text = "2.4.0.4"))
         Assert.Contains("connected to: 127.0.0.1:503", Main.txtConnectBox.Text)
-        Main.cmdConnect.PerformClick()
+        Disconnect()
         Assert.Equal("Connect", Main.cmdConnect.Text)
         Assert.Equal("", Main.txtConnectBox.Text)
     End Sub
@@ -103,7 +113,7 @@ Public Class EthernetInterfaceTests
         Assert.True(Main.mnuCryptoDisable.Enabled)
         Assert.Equal("", Main.lblStackErr.Text)
         Assert.False(Main.mnuEIPPNIOLegacyMode.Checked)
-        Main.cmdConnect.PerformClick()
+        Disconnect()
     End Sub
 
     Private Sub SendReadHoldingRegisters(quantity As String)
@@ -129,7 +139,7 @@ Public Class EthernetInterfaceTests
         SendReadHoldingRegisters("0x03")
         Assert.Equal("0x3", Main.txtRcvFnc.Text)
         Assert.StartsWith("TransID:0x07; Protocol:0x00; Length:0x09; Unit_ID:0x1; Function_Code:0x3; Data(01):0x6;", Main.txtRcvData.Text)
-        Main.cmdConnect.PerformClick()
+        Disconnect()
     End Sub
 
     ' A packet box refuses what is no number or does not fit its field: it turns red and the packet keeps the old value.
@@ -143,6 +153,6 @@ Public Class EthernetInterfaceTests
         SendReadHoldingRegisters("0x1FF")
         Assert.Equal(Color.Red, Main.txtPDU_04.ForeColor)
         Assert.Contains("Data(01):0x4;", Main.txtRcvData.Text)
-        Main.cmdConnect.PerformClick()
+        Disconnect()
     End Sub
 End Class

@@ -649,6 +649,8 @@ GetFrvr:
             End If
 
             SyncLock _socketSyncObj
+                ' Disconnect, holding this lock, may set Sock1 to Nothing while this waits for it.
+                If Sock1 Is Nothing Then Return False
                 ready = Sock1.Poll(1, SelectMode.SelectRead)
 
                 ' Added checking for not being disposed, Sock1 is Nothing assigned or not in the Disconnect Method
