@@ -7,4 +7,4 @@ gcc -shared -fPIC -o stubs/ptyshim.so stubs/ptyshim.c -ldl
 dotnet build Motion.slnx
 export MONO_IOMAP=all APPDATA="${APPDATA:-$HOME/.config}" LD_PRELOAD="$PWD/stubs/ptyshim.so"
 mkdir -p "$APPDATA"
-xvfb-run -a dotnet test Motion.slnx --no-build
+xvfb-run -a dotnet test Motion.slnx --no-build --logger "console;verbosity=normal"

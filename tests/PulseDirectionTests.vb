@@ -56,7 +56,7 @@ Public Class PulseDirectionTests
                                    Dim b = all.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = button)
                                    Dialogs.Add(f.Text & If(b Is Nothing, " (unanswered)", ""))
                                    If b Is Nothing Then b = all.OfType(Of Button)().LastOrDefault()
-                                   If b IsNot Nothing Then b.PerformClick()
+                                   If b IsNot Nothing Then f.BeginInvoke(New Action(AddressOf b.PerformClick)) ' so the tick ends and answers a dialog this click opens
                                Next
                            End Sub
         t.Start()
