@@ -178,15 +178,22 @@ Public Class PulseDirectionTests
     ' P7: a .MAM file keeps the settings; loading it with the port open writes them to the drive.
     <Fact>
     Public Sub SavesAndLoadsASettingsFile()
-        Dim file As String = Path.Combine(Path.GetTempPath(), "drive.MAM")
-        IO.File.Delete(file)
-        Answering("Save", AddressOf Main.mnuSaveSettings.PerformClick, file)
-        Assert.Contains("<MnemonicName>iRC</MnemonicName>", IO.File.ReadAllText(file))
-        Main.nupdnRC.Value = 40
-        Press(Main.cmdSet)
-        Answering("Open", AddressOf Main.mnuSettingsOpen.PerformClick, file)
-        Assert.Equal("25", Drive("PR RC"))
-        Assert.Equal(25D, Main.nupdnRC.Value)
+        ' The dialogs open in the Settings folder beside the program, as an installed one has it.
+        Dim folder As String = Path.Combine(Application.StartupPath, "Settings")
+        Directory.CreateDirectory(folder)
+        Try
+            Dim file As String = Path.Combine(folder, "drive.MAM")
+            IO.File.Delete(file)
+            Answering("Save", AddressOf Main.mnuSaveSettings.PerformClick, file)
+            Assert.Contains("<MnemonicName>iRC</MnemonicName>", IO.File.ReadAllText(file))
+            Main.nupdnRC.Value = 40
+            Press(Main.cmdSet)
+            Answering("Open", AddressOf Main.mnuSettingsOpen.PerformClick, file)
+            Assert.Equal("25", Drive("PR RC"))
+            Assert.Equal(25D, Main.nupdnRC.Value)
+        Finally
+            Directory.Delete(folder, True) ' the host's folder is left as it was
+        End Try
     End Sub
 
     ' P8: the configuration test runs SC 1 and reads the drive's status bits.
