@@ -161,7 +161,7 @@ Partial Module Module1
     Public Sub New_Position_Setpoint(ByRef TgtPosition As Object, ByRef relative As Object, ByRef immediate As Object)
         Dim Result, Value, Status, SetpointAck As Object
 
-        Value = Read_Index(&H6020, 0, 1) And (&HFE9F)
+        Value = Read_Index(&H6040, 0, 1) And (&HFE9F)
         'Need to flip the relative bit if we are
         ' to jog relative
         If relative <> 0 Then Value = Value Or (&H40)

@@ -334,7 +334,7 @@ Partial Module Module1
 
         Dim MyRxMsg As New TCLightMsg, iter As Object
 
-        Dim Form3Loc As New Form3
+        Dim Form3Loc As Form3 = Form3
 
         Dim retCan As Object, cycleNumBFrms As Object
         Dim RcvTmStamp As Single

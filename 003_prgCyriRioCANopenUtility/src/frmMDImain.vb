@@ -39,6 +39,7 @@ Public Class frmMDImain
     End Sub
 
     Private Sub ExitToolsStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        frmCyriRioCANopenIntLIGHT.Close()
         Me.Close()
     End Sub
 

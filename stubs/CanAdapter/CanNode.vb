@@ -38,7 +38,6 @@ Public Class CanNode
         Add(&H5003, 1, 0, 0, "MDM-CAN-23")
         Add(&H5008, 1, 1, 3)
         Add(&H5008, 2, 1, 12)
-        Add(&H6020, 0, 2, 0)
         Add(&H6040, 0, 2, 0)
         Add(&H6041, 0, 2, &H40)
         Add(&H6060, 0, 1, 1)
