@@ -5,7 +5,9 @@
 '   TCP 503  the unit's byte commands: version (@VER), stack error and SPI state (SKE, SPIr),
 '            MAC address, IP address / mask / gateway / alternate port, application, PROFINET
 '            name, TFTP server IP and upgrade file name, each read or written (password 6102).
-'            Any other packet is echoed, as the unit's MCode port does.
+'            Any other packet is MCode text for the controller behind the unit: the
+'            controller stand-in (stubs/Controller, linked in) echoes it and answers each line.
+'            The MD-CC700 gateway's baud: "}02:nn" sets it (00 reads), 84 ':' "INI" syncs it.
 '   UDP 503  discovery: "SEMUSA6102" (also sent to the loopback broadcast address) is answered
 '            with 06 ':' "<ip>:<serial>".
 ' On 503 each TCP read is taken as one packet; on 502 the MBAP length cuts the frames.
@@ -35,6 +37,8 @@ Module EthernetUnit
     ReadOnly Registers(65535) As UShort
     ReadOnly Coils(65535) As Boolean
     ReadOnly Inputs(65535) As Boolean
+    ReadOnly Line As New StringBuilder
+    Dim GatewayBaud As String = "96"
 
     Sub Main(args As String())
         Dim addr As IPAddress = IPAddress.Parse(If(args.Length > 0, args(0), "127.0.0.1"))
@@ -209,7 +213,12 @@ Module EthernetUnit
         If p(0) = &H88 AndAlso text.Substring(1) = ":SKE" Then Return Bytes(136, "SKE", 0)
         If p(0) = &H88 AndAlso text.Substring(1) = ":SPIr" Then Return Bytes(136, "SPIr", "1")
         If p(0) = &H88 AndAlso text.Substring(1) = ":RST" Then Return Nothing
-        If p.Length < 2 OrElse p(1) <> &H3A Then Return p
+        If text.StartsWith("}02:") AndAlso p.Length >= 6 Then
+            If text.Substring(4, 2) <> "00" Then GatewayBaud = text.Substring(4, 2)
+            Return Bytes("}02:", GatewayBaud, 13)
+        End If
+        If p(0) = 132 AndAlso text.Substring(1) = ":INI" Then Return Bytes(132, "OK", GatewayBaud)
+        If p.Length < 2 OrElse p(1) <> &H3A Then Return Terminal(p)
         Select Case p(0)
             Case &H40 ' MAC address: 40 ':' FF x5 ':' FF x6 reads; 40 ':' unlock(5) ':' m5..m0 writes
                 If IsRead(p, 5) Then Return Bytes(&H40, Mac)
@@ -257,5 +266,20 @@ Module EthernetUnit
                 Return Bytes("~OK")
         End Select
         Return p
+    End Function
+
+    ''' <summary>MCode text: the controller echoes each character and answers at each carriage return.</summary>
+    Function Terminal(p As Byte()) As Byte()
+        Dim out As New StringBuilder
+        For Each b As Byte In p
+            If b = 13 Then
+                out.Append(Controller.Reply(Line.ToString()))
+                Line.Clear()
+            ElseIf b <> 10 And b <> 0 Then
+                Line.Append(ChrW(b))
+                out.Append(ChrW(b))
+            End If
+        Next
+        Return Ascii.GetBytes(out.ToString())
     End Function
 End Module
