@@ -20,17 +20,59 @@ Public Class CANopenToolsTests
         Assert.Equal(&H27L, Node(&H6041, 0).Value)
     End Sub
 
-    <Fact>
-    Public Sub FileExitEndsTheProgram()
+    ''' <summary>Starts the program as the README does, hiding the test's own simple screen.</summary>
+    Private Shared Function StartProgram() As Process
         Simple.Hide()
         Dim exe As String = Path.Combine(Top(), "003_prgCyriRioCANopenUtility/src/bin/Debug/net48/prgCyriRioCANopenUtility.exe")
-        Dim p As Process = Process.Start(New ProcessStartInfo("mono", exe) With {.UseShellExecute = False, .WorkingDirectory = Path.GetTempPath()})
+        Return Process.Start(New ProcessStartInfo("mono", exe) With {.UseShellExecute = False, .WorkingDirectory = Path.GetTempPath()})
+    End Function
+
+    Private Shared Function Window(name As String) As String
+        Dim w As String = ""
+        WaitFor(Function()
+                    w = X("search --onlyvisible --name ""^" & name & "$""")
+                    Return w <> ""
+                End Function, 30)
+        Return w
+    End Function
+
+    <Fact>
+    Public Sub N16_UtilitiesStartsItsProgram_AboutNamesThisOne()
+        Dim p As Process = StartProgram()
         Try
-            Dim shell As String = ""
-            Assert.True(WaitFor(Function()
-                                    shell = X("search --onlyvisible --name ""^LMD CanOpen$""")
-                                    Return shell <> "" AndAlso X("search --onlyvisible --name ""^CANopen Interface$""") <> ""
-                                End Function, 30))
+            Dim screen As String = Window("CANopen Interface")
+            Threading.Thread.Sleep(2000)
+            X("mousemove --window " & screen & " 276 13 click 1")
+            Threading.Thread.Sleep(1000)
+            X("mousemove --window " & screen & " 345 37 click 1")
+            Assert.NotEqual("", Window("Pulse and Direction Interface"))
+            EndStartedPrograms(p)
+            X("mousemove --window " & screen & " 342 13 click 1")
+            Threading.Thread.Sleep(1000)
+            X("mousemove --window " & screen & " 362 37 click 1")
+            Assert.NotEqual("", Window("About CyriRio CANopen Utility"))
+        Finally
+            EndStartedPrograms(p)
+            p.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>Ends the programs the program under test started (its child processes).</summary>
+    Private Shared Sub EndStartedPrograms(p As Process)
+        For Each d As String In Directory.GetDirectories("/proc")
+            Dim stat As String = ""
+            Try : stat = File.ReadAllText(d & "/stat") : Catch : End Try
+            If stat <> "" AndAlso stat.Substring(stat.LastIndexOf(")") + 2).Split(" "c)(1) = p.Id.ToString() Then Process.GetProcessById(CInt(Path.GetFileName(d))).Kill()
+        Next
+        Threading.Thread.Sleep(1000)
+    End Sub
+
+    <Fact>
+    Public Sub FileExitEndsTheProgram()
+        Dim p As Process = StartProgram()
+        Try
+            Dim shell As String = Window("LMD CanOpen")
+            Window("CANopen Interface")
             X("mousemove --window " & shell & " 29 14 click 1")
             Threading.Thread.Sleep(1000)
             X("mousemove --window " & shell & " 61 134 click 1")

@@ -30,6 +30,7 @@ Public Class frmCyriRioCANopenIntLIGHT
 
     Private Sub frmCyriRioCANopenIntLIGHT_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call LoadInfoFromIniFile()
+        AddHandler Form1.ListBox1_BaudSelect.SelectedIndexChanged, AddressOf ListBox1_BaudSelect_SelectedIndexChanged
         Try
             lblLabel4.Text = Form1.Label4.Text
             lblLabel2.Text = Form1.Label2.Text
@@ -496,7 +497,11 @@ err_LoadInfoFromIniFile:
 
     Private Sub EdsFilesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EdsFilesToolStripMenuItem.Click
         Dim sFileLoc As String = "https://vendor.example/downloads/firmware.html"
-        System.Diagnostics.Process.Start(sFileLoc)
+        Try
+            System.Diagnostics.Process.Start(sFileLoc)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
     End Sub
 
     Private Sub TextBox_Set_Pos_Vel_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox_Set_Pos_Vel.KeyPress
@@ -524,9 +529,11 @@ err_LoadInfoFromIniFile:
         Dim LMDxEstring As String
 
         sInstallPath = "C:\Program Files (x86)\Calraro VELLENO\Liberty CyriRio"
-        LMDxPstring = "\LMDxP\Pulse Direction Interface.exe"
-        LMDxMstring = "\LMDxM\Motion Terminal.exe"
-        LMDxEstring = "\LMDxE\Ethernet Interface.exe"
+        ' Here the programs are built beside this one: <top>/<part>/src/bin/Debug/net48, four folders
+        ' above the startup folder's parent.
+        LMDxPstring = "/../../../../005_prjPulseDirection/src/bin/Debug/net48/Pulse Direction Interface.exe"
+        LMDxMstring = "/../../../../004_MOTIONTerminal/src/bin/Debug/net48/MOTIONTerminal.exe"
+        LMDxEstring = "/../../../../002_EthernetInterface/src/bin/Debug/net48/EthernetInterface.exe"
 
         ' The companion tools are looked up in the parent of the startup folder, which replaces
         ' the fixed path above. The current directory is put back afterwards.

@@ -134,12 +134,20 @@ Public Class frmMDImain
         ' Tag holds the document link set in the designer, and Process.Start opens it with the
         ' system's default handler. A missing Tag makes ToString throw.
         Dim ProcessInfo As New System.Diagnostics.ProcessStartInfo(IndexToolStripMenuItem.Tag.ToString)
-        System.Diagnostics.Process.Start(ProcessInfo)
+        Try
+            System.Diagnostics.Process.Start(ProcessInfo)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
     End Sub
 
     Private Sub SearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchToolStripMenuItem.Click
         Dim ProcessInfo As New System.Diagnostics.ProcessStartInfo(SearchToolStripMenuItem.Tag.ToString)
-        System.Diagnostics.Process.Start(ProcessInfo)
+        Try
+            System.Diagnostics.Process.Start(ProcessInfo)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
     End Sub
 
     Private Sub OptionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionsToolStripMenuItem.Click
