@@ -4,8 +4,9 @@ Public Class frmEdit
     Private Sub frmEdit_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Debug.Print("Closed : Pgm" & iDocCt.ToString)
         ' Closes not started by the user keep the document's geometry and state so it can be
-        ' restored; a user close marks the slot -1 and releases it.
-        If e.CloseReason <> CloseReason.UserClosing Then
+        ' restored; a user close marks the slot -1 and releases it. Mono gives UserClosing also
+        ' when the main window closes (bDisposing).
+        If e.CloseReason <> CloseReason.UserClosing Or bDisposing Then
             ' Only normal-state bounds are stored, so maximized or minimized bounds never replace
             ' the restore size.
             If WindowState = FormWindowState.Normal Then
@@ -17,6 +18,9 @@ Public Class frmEdit
             Doc_Win(iDocCt).State = WindowState
         Else
             Doc_Win(iDocCt).State = -1
+            ' Mono activates the next window before this one is closed; Close_Window takes the
+            ' closing window from ActiveWindow.
+            ActiveWindow = frmVELLENOTerminal.FindWindow(strFindName)
             Close_Window(1, iDocCt)
         End If
     End Sub

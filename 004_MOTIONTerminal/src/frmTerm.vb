@@ -5,8 +5,9 @@ Public Class frmTerm
     Private Sub frmTerm_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Debug.Print("Closed : Comm" & iComCt.ToString)
         ' Closes not started by the user keep this port's window bounds and state for the next
-        ' session. A user close calls Close_Window instead.
-        If e.CloseReason <> CloseReason.UserClosing Then
+        ' session. A user close calls Close_Window instead. Mono gives UserClosing also when the
+        ' main window closes (bDisposing).
+        If e.CloseReason <> CloseReason.UserClosing Or bDisposing Then
             ' Bounds are stored only in the normal state, so minimized or maximized bounds never
             ' replace them.
             If Me.WindowState = FormWindowState.Normal Then
@@ -18,6 +19,9 @@ Public Class frmTerm
             ANSI_Win(iComCt).Window.State = Me.WindowState
 
         Else
+            ' Mono activates the next window before this one is closed; Close_Window takes the
+            ' closing window from ActiveWindow.
+            ActiveWindow = frmVELLENOTerminal.FindWindow(ANSI_Win(iComCt).Window.Name)
             Close_Window(2, iComCt)
         End If
     End Sub

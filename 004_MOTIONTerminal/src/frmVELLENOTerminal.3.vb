@@ -13,10 +13,6 @@ Partial Public Class frmVELLENOTerminal
         FillWindowList()
     End Sub
 
-    Private Sub frmSEMTerminal_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        Me.Dispose()
-    End Sub
-
 
     Private Sub frmSEMTerminal_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 

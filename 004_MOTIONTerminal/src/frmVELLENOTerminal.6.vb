@@ -247,9 +247,9 @@ Partial Public Class frmVELLENOTerminal
       Dim iTotal As Integer
       Dim iOffset As Integer
       Dim I As Integer
-      ' The File menu holds 13 fixed items at indexes 0 to 12; everything from index 13 on is
-      ' history and is rebuilt on each call.
-      iTotal = 13 'starting at zero
+      ' The File menu holds 15 fixed items at indexes 0 to 14 (Exit last); everything from index
+      ' 15 on is history and is rebuilt on each call.
+      iTotal = 15 'starting at zero
       On Error GoTo FillFileHistoryErr
 
       With mnuFile.DropDownItems
@@ -281,7 +281,7 @@ Partial Public Class frmVELLENOTerminal
                tsmiCurrent.Name = I.ToString
                .Add(tsmiCurrent)
                ' iTotal - 1 is the index of the item just added, so the first entry lands at index
-               ' 13.
+               ' 15.
                .Item(iTotal - 1).Visible = True
                ' Entries whose file no longer exists stay listed but are disabled.
                If System.IO.File.Exists(strFile_History(I)) Then
