@@ -144,8 +144,9 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub txtLineCmd_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLineCmd.TextChanged
-        ' Each key has gone out already (KeyPress); Enter ends the line, so the box starts over.
-        If txtLineCmd.Text.EndsWith(vbCrLf) Then txtLineCmd.Text = ""
+        ' Each key has gone out already (KeyPress); Enter ends the line (CR LF, or LF alone in
+        ' Mono's box), so the box starts over.
+        If txtLineCmd.Text.EndsWith(vbLf) Then txtLineCmd.Text = ""
     End Sub
 
     Private Sub cboIOtest_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboIOtest.SelectedIndexChanged

@@ -105,7 +105,8 @@ Partial Public Class frmMain
                         ' Line feed bytes (10) are dropped from the terminal. While blnReMapInProc
                         ' is True, bytes go to strReMapStr instead, with both 10 and 13 removed.
                         If ucTmpBytes(x) <> 10 And Not blnReMapInProc Then
-                            rtxtComWin.Text = rtxtComWin.Text & Chr(ucTmpBytes(x))
+                            ' A carriage return ends the line, as Windows' rich text box shows it.
+                            rtxtComWin.Text = rtxtComWin.Text & IIf(ucTmpBytes(x) = 13, vbLf, Chr(ucTmpBytes(x)))
                         End If
                         rtxtComWin.SelectionStart = rtxtComWin.Text.Length
                         ' Once the terminal text reaches 32500 characters it is cleared entirely,
