@@ -21,7 +21,7 @@ Public Class PulseDirectionTests
 
     Private ReadOnly Main As frmMain
     ''' <summary>The captions of the dialogs that Answering closed.</summary>
-    Private ReadOnly Dialogs As New List(Of String)
+    Friend ReadOnly Dialogs As New List(Of String)
 
     Public Sub New(drive As DriveOnTtyUSB53)
         Main = drive.Main
@@ -39,7 +39,7 @@ Public Class PulseDirectionTests
     ''' Runs a job while a timer answers its modal dialogs: it types the file name where one is
     ''' asked and clicks the named button, or else the last one.
     ''' </summary>
-    Private Sub Answering(button As String, job As Action, Optional fileName As String = Nothing)
+    Friend Sub Answering(button As String, job As Action, Optional fileName As String = Nothing)
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
@@ -77,7 +77,7 @@ Public Class PulseDirectionTests
     End Sub
 
     ''' <summary>Clicks a button as a user does: its view and tab pages shown first.</summary>
-    Private Sub Press(b As Button)
+    Friend Sub Press(b As Button)
         If Main.fraBasic.Contains(b) Then Main.radBasicMode.Checked = True Else Main.radAdvancedMode.Checked = True
         Dim c As Control = b
         Do While c IsNot Nothing
@@ -95,7 +95,7 @@ Public Class PulseDirectionTests
     End Sub
 
     ''' <summary>Sends a line to the drive as a terminal would, and returns the reply's value.</summary>
-    Private Function Drive(line As String) As String
+    Friend Function Drive(line As String) As String
         Main.serRead()
         Main.serWrite(line & vbCr)
         msDelay(150)
@@ -158,14 +158,20 @@ Public Class PulseDirectionTests
         Assert.Equal(10D, Main.nupdnHC.Value)
     End Sub
 
-    ' P6: Restore puts the values from before the last Set back; factory defaults reset the drive.
+    ' P6: Restore puts the values from before the last Set back, the name too; factory defaults reset the drive.
     <Fact>
     Public Sub RestoresPreviousValuesAndFactoryDefaults()
+        Drive("DN=A")
+        Press(Main.cmdRecall)
+        Main.txtDN.Text = "B"
         Main.nupdnRC.Value = 40
         Press(Main.cmdSet)
+        Assert.Equal("B", Drive("PR DN"))
         Main.radRestoPrev.Checked = True
         Press(Main.cmdRestore)
+        Assert.Contains("DN=A", Main.txtDefaults.Text)
         Assert.Contains("RC=25", Main.txtDefaults.Text)
+        Assert.Equal("A", Main.txtDN.Text)
         Assert.Equal(25D, Main.nupdnRC.Value)
 
         Drive("RC=50")

@@ -103,9 +103,8 @@ Partial Public Class frmMain
                 Call msDelay(150)
                 txtDN.ForeColor = VerifyWrite("DN=", bytPrevStatus) '**** pass
                 txtDefaults.Text = txtDefaults.Text & "DN=" & Format(strDNprev) & vbCrLf
-                ' On a Blue result the current name is set from the saved value, which allows a
-                ' name made of white space.
-                If txtDN.ForeColor = Drawing.Color.Blue Then strDN = Chr(strDNprev) 'Accomodate writing of white space
+                ' On a Blue result the current name is set from the saved value.
+                If txtDN.ForeColor = Drawing.Color.Blue Then strDN = strDNprev
             End If
 
             If iEM <> iEMprev Then

@@ -10,8 +10,9 @@
 ' the last FT= mode, S saves (nothing to do), SC 0 and SC 1 (calibration and configuration test)
 ' set the status bits 32 and 64 in ST, and SL n slews. With PY=1 (party mode) a line ends with LF
 ' and is taken only when it starts with the name DN or *; with CK=1 or 2 (checksum mode) each
-' line carries a checksum byte before its end, the drive sends ACK (6) after the echo, or NAK (21)
-' for a wrong checksum, and a checksum byte after each reply.
+' line carries a checksum byte before its end, summed over the whole line with the name, the drive
+' sends ACK (6) after the echo, or NAK (21) for a wrong checksum, and a checksum byte after each
+' reply.
 Imports System.IO
 Imports System.Text
 
@@ -42,6 +43,7 @@ Module Controller
     ''' <summary>What the line's end brings: the answer in the drive's party and checksum modes.</summary>
     Function Reply(cmd As String) As String
         If Not Drive Then Return vbCrLf & Answer(cmd.Trim()) & ">"
+        Dim named As String = cmd
         If Mode("PY") = 1 Then
             Dim dn As String = Values("DN")
             If cmd.StartsWith("*") Then
@@ -54,7 +56,7 @@ Module Controller
         End If
         If Mode("CK") = 0 OrElse cmd = "" Then Return vbCrLf & Answer(cmd.Trim()) & ">"
         Dim body As String = cmd.Substring(0, cmd.Length - 1)
-        If AscW(cmd(cmd.Length - 1)) <> CheckSum(body) Then Return ChrW(21) & vbCrLf & ">"
+        If AscW(cmd(cmd.Length - 1)) <> CheckSum(named.Substring(0, named.Length - 1)) Then Return ChrW(21) & vbCrLf & ">"
         Dim ans As String = Answer(body.Trim())
         If ans.EndsWith(vbCrLf) Then ans = ans.Substring(0, ans.Length - 2) & ChrW(CheckSum(ans.Substring(0, ans.Length - 2))) & vbCrLf
         Return ChrW(6) & vbCrLf & ans & ">"
