@@ -537,6 +537,12 @@ Module StartUpModule
 
     ' Editor demands fullpaths to be used in opening/saving files
     Friend strApp_Dir As String
+    ' the About box (frmAbout, shared with the Ethernet interface) shows it as its location
+    Friend ReadOnly Property strInstDir As String
+        Get
+            Return strApp_Dir
+        End Get
+    End Property
 
     ' track the start-up directory
     Friend strStart_Dir As String

@@ -145,26 +145,26 @@ Partial Public Class frmVELLENOTerminal
             Me.Show()
 
 
-            ' The companion utilities are looked for in sibling folders of the application
-            ' directory. The working directory is set back to strApp_Dir afterwards. A menu item
+            ' The companion utilities are looked for in the other parts' build folders, under the
+            ' checkout's top folder. The working directory is set back to strApp_Dir afterwards. A menu item
             ' stays as the designer set it when its executable is absent.
             Directory.SetCurrentDirectory(strApp_Dir)
-            Directory.SetCurrentDirectory("..")
+            Directory.SetCurrentDirectory("../../../../..")
 
             mnuUtilities.Visible = True
 
-            If File.Exists(Directory.GetCurrentDirectory & "\LMDxP\Pulse Direction Interface.exe") Then
-                procLMDxP.FileName = Directory.GetCurrentDirectory & "\LMDxP\Pulse Direction Interface.exe"
+            If File.Exists(Directory.GetCurrentDirectory & "/005_prjPulseDirection/src/bin/Debug/net48/Pulse Direction Interface.exe") Then
+                procLMDxP.FileName = Directory.GetCurrentDirectory & "/005_prjPulseDirection/src/bin/Debug/net48/Pulse Direction Interface.exe"
                 mnuPulseAndDir.Enabled = True
             End If
 
-            If File.Exists(Directory.GetCurrentDirectory & "\LMDxE\Ethernet Interface.exe") Then
-                procLMDxE.FileName = Directory.GetCurrentDirectory & "\LMDxE\Ethernet Interface.exe"
+            If File.Exists(Directory.GetCurrentDirectory & "/002_EthernetInterface/src/bin/Debug/net48/EthernetInterface.exe") Then
+                procLMDxE.FileName = Directory.GetCurrentDirectory & "/002_EthernetInterface/src/bin/Debug/net48/EthernetInterface.exe"
                 mnuEthernet.Enabled = True
             End If
 
-            If File.Exists(Directory.GetCurrentDirectory & "\LMDxA\CANopen Interface.exe") Then
-                procLMDxA.FileName = Directory.GetCurrentDirectory & "\LMDxA\CANopen Interface.exe"
+            If File.Exists(Directory.GetCurrentDirectory & "/003_prgCyriRioCANopenUtility/src/bin/Debug/net48/prgCyriRioCANopenUtility.exe") Then
+                procLMDxA.FileName = Directory.GetCurrentDirectory & "/003_prgCyriRioCANopenUtility/src/bin/Debug/net48/prgCyriRioCANopenUtility.exe"
                 mnuCANopen.Enabled = True
             End If
             Directory.SetCurrentDirectory(strApp_Dir)

@@ -1,0 +1,95 @@
+Imports System.IO
+Imports MT = MOTION_Terminal
+
+''' <summary>
+''' 004 MOTIONTerminal: motion analyzer (T10), drive settings (T11), motor PWM settings (T12),
+''' firmware upgrade (T13), RAM viewer (T17), remap and shaft flat (T19), Utilities and About (T20).
+''' </summary>
+Public Class DriveToolsTests
+    ' The main window as the program starts it (its default instance), shown once for all tests.
+    Private Shared Function MainWindow() As MT.frmVELLENOTerminal
+        Dim f As MT.frmVELLENOTerminal = MT.My.MyProject.Forms.frmVELLENOTerminal
+        If Not f.Visible Then
+            MT.strApp_Dir = AppContext.BaseDirectory.TrimEnd("/"c)
+            MT.bSCurves = True
+            MT.bSet_EditorSettings(1)
+            f.Show()
+        End If
+        WaitFor(Function() f.MdiChildren.Length >= 2, 20)
+        Return f
+    End Function
+
+    ''' <summary>Runs a job while a timer closes its modal dialogs with the named button; returns their captions.</summary>
+    Private Shared Function Answering(button As String, job As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If Not f.Visible OrElse Not f.Modal Then Continue For
+                                   Dim all As New List(Of Control)
+                                   Dim walk As Action(Of Control) = Sub(c)
+                                                                         all.Add(c)
+                                                                         For Each k As Control In c.Controls : walk(k) : Next
+                                                                     End Sub
+                                   walk(f)
+                                   Dim b = all.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = button)
+                                   If b Is Nothing Then b = all.OfType(Of Button)().LastOrDefault()
+                                   seen.Add(f.Text)
+                                   If b IsNot Nothing Then f.BeginInvoke(New Action(AddressOf b.PerformClick))
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            job()
+        Finally
+            t.Stop()
+        End Try
+        Return seen
+    End Function
+
+    ''' <summary>Ids of the running processes whose command line names the file.</summary>
+    Private Shared Function Running(exe As String) As List(Of Integer)
+        Dim ids As New List(Of Integer)
+        For Each d As String In Directory.GetDirectories("/proc")
+            Dim id As Integer
+            If Not Integer.TryParse(Path.GetFileName(d), id) Then Continue For
+            Try
+                If File.ReadAllText(d & "/cmdline").Contains(exe) Then ids.Add(id)
+            Catch
+            End Try
+        Next
+        Return ids
+    End Function
+
+    ' T20: a Utilities item starts its program. The test host runs from a shadow copy, where the
+    ' start finds no builds of the other parts, so the item is pointed at 005's build as the start
+    ' does from 004's own folder.
+    <Fact>
+    Public Sub UtilitiesItemStartsTheOtherProgram()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim exe As String = Path.Combine(Top(), "005_prjPulseDirection", "src", "bin", "Debug", "net48", "Pulse Direction Interface.exe")
+        CType(GetType(MT.frmVELLENOTerminal).GetField("procLMDxP", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), ProcessStartInfo).FileName = exe
+        Dim before As List(Of Integer) = Running(exe)
+        f.mnuPulseAndDir.Enabled = True
+        f.mnuPulseAndDir.PerformClick()
+        Dim started As IEnumerable(Of Integer) = Nothing
+        Assert.True(WaitFor(Function()
+                                started = Running(exe).Except(before).ToList()
+                                Return started.Any()
+                            End Function, 10))
+        For Each id As Integer In started : Process.GetProcessById(id).Kill() : Next
+    End Sub
+
+    ' T20: Help > About shows the About box with this program's version.
+    <Fact>
+    Public Sub AboutShowsTheProgramsVersion()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim version As String = Nothing
+        Dim seen = Answering("Close", Sub()
+                                          AddHandler MT.My.MyProject.Forms.frmAbout.Shown, Sub(s, e) version = MT.My.MyProject.Forms.frmAbout.lblVersion.Text
+                                          GetType(ToolStripItem).GetMethod("OnMouseUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.mnuAbout, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+                                      End Sub)
+        Assert.Contains("About VELLENO Terminal", seen)
+        Assert.Equal("Assembly Version: 5.0.0.0", version)
+    End Sub
+End Class
