@@ -390,69 +390,69 @@ Module StartUpModule
     Friend DFLTView As EDITOR_WINDOW
 
     ' define the Global variable structures
-    Friend GlobalAccel As MOTION_VAR
-    Friend GlobalAType As MOTION_VAR
-    Friend GlobalAJerk As MOTION_VAR
-    Friend GlobalDecel As MOTION_VAR
-    Friend GlobalDType As MOTION_VAR
-    Friend GlobalDJerk As MOTION_VAR
-    Friend GlobalVI As MOTION_VAR
-    Friend GlobalVM As MOTION_VAR
-    Friend GlobalMsel As MOTION_VAR
-    Friend GlobalRC As MOTION_VAR
-    Friend GlobalHC As MOTION_VAR
-    Friend GlobalSA As MOTION_VAR
+    Friend GlobalAccel As New MOTION_VAR
+    Friend GlobalAType As New MOTION_VAR
+    Friend GlobalAJerk As New MOTION_VAR
+    Friend GlobalDecel As New MOTION_VAR
+    Friend GlobalDType As New MOTION_VAR
+    Friend GlobalDJerk As New MOTION_VAR
+    Friend GlobalVI As New MOTION_VAR
+    Friend GlobalVM As New MOTION_VAR
+    Friend GlobalMsel As New MOTION_VAR
+    Friend GlobalRC As New MOTION_VAR
+    Friend GlobalHC As New MOTION_VAR
+    Friend GlobalSA As New MOTION_VAR
 
-    Friend CurrentAccel As MOTION_VAR
-    Friend CurrentAType As MOTION_VAR
-    Friend CurrentAJerk As MOTION_VAR
-    Friend CurrentDecel As MOTION_VAR
-    Friend CurrentDType As MOTION_VAR
-    Friend CurrentDJerk As MOTION_VAR
-    Friend CurrentVI As MOTION_VAR
-    Friend CurrentVM As MOTION_VAR
-    Friend CurrentMsel As MOTION_VAR
-    Friend CurrentRC As MOTION_VAR
-    Friend CurrentHC As MOTION_VAR
-    Friend CurrentSA As MOTION_VAR
+    Friend CurrentAccel As New MOTION_VAR
+    Friend CurrentAType As New MOTION_VAR
+    Friend CurrentAJerk As New MOTION_VAR
+    Friend CurrentDecel As New MOTION_VAR
+    Friend CurrentDType As New MOTION_VAR
+    Friend CurrentDJerk As New MOTION_VAR
+    Friend CurrentVI As New MOTION_VAR
+    Friend CurrentVM As New MOTION_VAR
+    Friend CurrentMsel As New MOTION_VAR
+    Friend CurrentRC As New MOTION_VAR
+    Friend CurrentHC As New MOTION_VAR
+    Friend CurrentSA As New MOTION_VAR
 
-    Friend GlobalI5 As IO_PORT
-    Friend GlobalEI As IO_PORT
-    Friend GlobalI1 As IO_PORT
-    Friend GlobalI2 As IO_PORT
-    Friend GlobalI3 As IO_PORT
-    Friend GlobalI4 As IO_PORT
-    Friend StateI1 As IO_STATE
-    Friend StateI2 As IO_STATE
-    Friend StateI3 As IO_STATE
-    Friend StateI4 As IO_STATE
+    Friend GlobalI5 As New IO_PORT
+    Friend GlobalEI As New IO_PORT
+    Friend GlobalI1 As New IO_PORT
+    Friend GlobalI2 As New IO_PORT
+    Friend GlobalI3 As New IO_PORT
+    Friend GlobalI4 As New IO_PORT
+    Friend StateI1 As New IO_STATE
+    Friend StateI2 As New IO_STATE
+    Friend StateI3 As New IO_STATE
+    Friend StateI4 As New IO_STATE
 
-    Friend GlobalO1 As IO_PORT
-    Friend GlobalO2 As IO_PORT
-    Friend GlobalO3 As IO_PORT
-    Friend StateO1 As IO_STATE
-    Friend StateO2 As IO_STATE
-    Friend StateO3 As IO_STATE
+    Friend GlobalO1 As New IO_PORT
+    Friend GlobalO2 As New IO_PORT
+    Friend GlobalO3 As New IO_PORT
+    Friend StateO1 As New IO_STATE
+    Friend StateO2 As New IO_STATE
+    Friend StateO3 As New IO_STATE
 
-    Friend GlobalIO1 As IO_PORT
-    Friend GlobalIO2 As IO_PORT
-    Friend GlobalIO3 As IO_PORT
-    Friend GlobalIO4 As IO_PORT
-    Friend GlobalIO7 As IO_PORT
-    Friend GlobalIO8 As IO_PORT
-    Friend GlobalIO9 As IO_PORT
-    Friend GlobalIO10 As IO_PORT
-    Friend GlobalIO11 As IO_PORT
-    Friend GlobalIO12 As IO_PORT
-    Friend GlobalIO13 As IO_PORT
-    Friend StateIO1 As IO_STATE
-    Friend StateIO2 As IO_STATE
-    Friend StateIO3 As IO_STATE
-    Friend StateIO4 As IO_STATE
-    Friend StateIO9 As IO_STATE
-    Friend StateIO10 As IO_STATE
-    Friend StateIO11 As IO_STATE
-    Friend StateIO12 As IO_STATE
+    Friend GlobalIO1 As New IO_PORT
+    Friend GlobalIO2 As New IO_PORT
+    Friend GlobalIO3 As New IO_PORT
+    Friend GlobalIO4 As New IO_PORT
+    Friend GlobalIO7 As New IO_PORT
+    Friend GlobalIO8 As New IO_PORT
+    Friend GlobalIO9 As New IO_PORT
+    Friend GlobalIO10 As New IO_PORT
+    Friend GlobalIO11 As New IO_PORT
+    Friend GlobalIO12 As New IO_PORT
+    Friend GlobalIO13 As New IO_PORT
+    Friend StateIO1 As New IO_STATE
+    Friend StateIO2 As New IO_STATE
+    Friend StateIO3 As New IO_STATE
+    Friend StateIO4 As New IO_STATE
+    Friend StateIO9 As New IO_STATE
+    Friend StateIO10 As New IO_STATE
+    Friend StateIO11 As New IO_STATE
+    Friend StateIO12 As New IO_STATE
 
     ''' <summary>
     ''' Array fields in this module are Nothing until ReDim or assignment, so reading their Length
@@ -799,7 +799,7 @@ Module StartUpModule
     ' database debugger
     Friend iSimActDoc As Integer
     Friend iSimPrevActDoc As Integer
-    Friend PRTFMT As PR_FORMAT
+    Friend PRTFMT As New PR_FORMAT
     Friend Const TBL_MAX As Integer = 1002
     Friend TBL As TABLE()
 

@@ -261,6 +261,8 @@ Partial Public Class frmVELLENOTerminal
     End Sub
 
     Private Sub ReturnFocusToActiveWindow()
+        ' Mono leaves the owner disabled when a modal dialog disposes itself, as these do.
+        Enabled = True
         If ActiveWindow.Type = 1 Then
             ReturnFocusToEditor()
         Else

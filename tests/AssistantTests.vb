@@ -1,0 +1,113 @@
+Imports System.Reflection
+Imports MT = MOTION_Terminal
+
+''' <summary>004 MOTIONTerminal: the programming assistant's dialogs (T9).</summary>
+Public Class AssistantTests
+    ''' <summary>The text of each message box the answerer closed.</summary>
+    Private ReadOnly Boxes As New List(Of String)
+
+    ' The main window as the program starts it, with the assistant open for its first editor.
+    Private Shared Function EditorAssistant() As MT.frmVELLENOTerminal
+        Dim f As MT.frmVELLENOTerminal = MT.My.MyProject.Forms.frmVELLENOTerminal
+        If Not f.Visible Then
+            MT.strApp_Dir = AppContext.BaseDirectory.TrimEnd("/"c)
+            MT.bSCurves = True
+            MT.bSet_EditorSettings(1)
+            f.Show()
+        End If
+        WaitFor(Function() f.MdiChildren.Length >= 2, 20)
+        ' Mono raises no Activated for an MDI child clicked under Xvfb: raise the editor's here.
+        GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(MT.NE(1), {EventArgs.Empty})
+        If f.mnuAssistant.Checked Then f.mnuAssistant.PerformClick()
+        f.mnuAssistant.PerformClick()
+        MT.CTLe(1).rtbEditor.Clear()
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Clicks a panel button while a timer answers the dialog it opens: the dialog of type T is
+    ''' filled once, then its buttons named in presses are clicked one per tick; a message box is
+    ''' closed with its first button and its text kept in Boxes.
+    ''' </summary>
+    Private Sub Answering(Of T As Form)(button As Button, fill As Action(Of T), ParamArray presses() As String)
+        Dim filled As Boolean = False, n As Integer = 0
+        Dim tm As New Timer With {.Interval = 200}
+        AddHandler tm.Tick, Sub()
+                                Dim box = Application.OpenForms.OfType(Of MT.frmMDMsgBox).FirstOrDefault(Function(x) x.Visible)
+                                If box IsNot Nothing Then
+                                    Boxes.Add(box.lblMessage.Text)
+                                    box.BeginInvoke(New Action(AddressOf CType(box.flpButtons.Controls(0), Button).PerformClick))
+                                    Return
+                                End If
+                                Dim dlg = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
+                                If dlg Is Nothing OrElse n >= presses.Length Then Return
+                                If Not filled Then fill(dlg) : filled = True
+                                Dim b As Button = CType(dlg.Controls.Find(presses(n), True)(0), Button)
+                                n += 1
+                                dlg.BeginInvoke(New Action(AddressOf b.PerformClick))
+                            End Sub
+        tm.Start()
+        Try
+            button.PerformClick()
+        Finally
+            tm.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>The program's lines, without the comments MakeLoad_Cmd puts after them.</summary>
+    Private Shared Function Lines() As String()
+        Return MT.CTLe(1).rtbEditor.Lines.Select(Function(l) l.Split("'"c)(0).Trim()).Where(Function(l) l <> "").ToArray()
+    End Function
+
+    ' Branch and call: to a label, and on a condition of an input or a variable.
+    <Fact>
+    Public Sub BranchAndCallDialogsPutTheirLinesInTheProgram()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
+        Answering(Of MT.frmBranchTo)(f.btnBranchTo, Sub(d) d.cboDestinationLbl.Text = "sb", "btnSet")
+        Answering(Of MT.frmBranchToIf)(f.btnBranchIf, Sub(d)
+                                                           d.cboDestinationLbl.Text = "K1"
+                                                           d.cboIf.Text = "I2"
+                                                           d.cboCompare.Text = "<>"
+                                                           d.txtValue.Text = "0"
+                                                       End Sub, "btnSet")
+        Answering(Of MT.frmCallSub)(f.btnCallSub, Sub(d) d.cboDestinationLbl.Text = "K2", "btnSet")
+        Answering(Of MT.frmCallSubIf)(f.btnCallIf, Sub(d) d.cboDestinationLbl.Text = "K3", "btnSet")
+        Assert.Equal({"BR SB", "BR K1, I2 <> 0", "CL K2", "CL K3, I1 = 1"}, Lines())
+        Assert.Empty(Boxes)
+    End Sub
+
+    ' Trips: on an input and on the capture input, each calling a subroutine label.
+    <Fact>
+    Public Sub TripDialogsPutTheirLinesInTheProgram()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
+        Answering(Of MT.frmInpTrip)(f.btnInputTrip, Sub(d)
+                                                        d.cboInput.Text = "3"
+                                                        d.cboDestinationLbl.Text = "T1"
+                                                    End Sub, "btnSet")
+        Answering(Of MT.frmCaptureTrip)(f.btnTripOnCapture, Sub(d) d.cboDestinationLbl.Text = "T2", "btnSet")
+        Assert.Equal({"TI = 3, T1", "TC = T2"}, Lines())
+    End Sub
+
+    ' An input read into a variable, and the encoder switched off.
+    <Fact>
+    Public Sub InputToVariableAndEncoderDialogsPutTheirLinesInTheProgram()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
+        Answering(Of MT.frmInp2Var)(f.btnInpVar, Sub(d)
+                                                     d.cboVariable.Text = "v1"
+                                                     d.cboInput.Text = "I5"
+                                                 End Sub, "btnSet")
+        Answering(Of MT.frmEncoder)(f.btnEncoder, Sub(d) d.ckbEncoder.Checked = False, "btnSet")
+        Assert.Equal({"V1 = I5", "EE = 0"}, Lines())
+    End Sub
+
+    ' A branch with no label, or a label of the wrong form, is refused with the siblings' box and
+    ' the dialog stays; Cancel then leaves the program as it was.
+    <Fact>
+    Public Sub ABranchWithoutAValidLabelIsRefusedAndCancelLeavesTheProgram()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
+        Answering(Of MT.frmBranchTo)(f.btnBranchTo, Sub(d) d.cboDestinationLbl.Text = "", "btnSet", "btnCancel")
+        Answering(Of MT.frmBranchToIf)(f.btnBranchIf, Sub(d) d.cboDestinationLbl.Text = "SUBA", "btnSet", "btnCancel")
+        Assert.Equal({"One or more Values are Invalid!", "One or more Values are Invalid!"}, Boxes)
+        Assert.Empty(Lines())
+    End Sub
+End Class
