@@ -20,6 +20,32 @@ Public Class CANopenToolsTests
         Assert.Equal(&H27L, Node(&H6041, 0).Value)
     End Sub
 
+    ''' <summary>The remap through its menu item: the drive check, then the remap and its result.</summary>
+    Private Shared Function Remap(iM As Long) As Form2_Remap
+        Open()
+        Node(&H5162, 2).Value = iM
+        Simple.RemapToolStripMenuItem.PerformClick()
+        Dim f As Form2_Remap = Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form2_Remap
+        Assert.False(Adv.CheckMonitorSdo.Checked)
+        f.btnReMap.PerformClick()
+        Assert.Equal("Part Number = MDM-CAN-23", f.txtBoxResults.Text)
+        f.btnReMap.PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub N11_RemapSucceedsOnGoodEncoderValues_FailsOnOthers()
+        Dim f As Form2_Remap = Remap(11)
+        Assert.Equal("Successfully remapped!", f.lblMessage.Text)
+        Assert.Contains("New Map Value = 6", f.txtBoxResults.Text)
+        Assert.Equal(50000L, Node(&H6083, 0).Value)
+        f.btnCancel.PerformClick()
+        Assert.True(Adv.CheckMonitorSdo.Checked)
+        f = Remap(9)
+        Assert.StartsWith("Failed to remap!", f.lblMessage.Text)
+        f.btnCancel.PerformClick()
+    End Sub
+
     ''' <summary>Starts the program as the README does, hiding the test's own simple screen.</summary>
     Private Shared Function StartProgram() As Process
         Simple.Hide()

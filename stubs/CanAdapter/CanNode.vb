@@ -4,7 +4,8 @@
 ' downloads, aborts unknown objects, and moves 6041h through the CiA 402 states on 6040h writes.
 ' It sends nothing unprompted. Settings (environment): CANNODE_BAUD in kbit/s (default 250),
 ' CANNODE_ID in hex (default 41), CANNODE_INPUTS in hex (60FDh, default 0), CANNODE_LOG a file
-' that gets one line per SDO download.
+' that gets one line per SDO download, CANNODE_ENCODER the encoder's iP and iM (5162h.1/.2, default
+' 11) that a remap (5010h) reports.
 Imports System.IO
 
 Public Class CanNode
@@ -38,11 +39,18 @@ Public Class CanNode
         Add(&H5003, 1, 0, 0, "MDM-CAN-23")
         Add(&H5008, 1, 1, 3)
         Add(&H5008, 2, 1, 12)
+        Add(&H5010, 0, 1, 0)
+        Add(&H5161, 0, 2, 0)
+        Dim enc As Long = CLng(If(Environment.GetEnvironmentVariable("CANNODE_ENCODER"), "11"))
+        Add(&H5162, 1, 1, enc)
+        Add(&H5162, 2, 1, enc)
         Add(&H6040, 0, 2, 0)
         Add(&H6041, 0, 2, &H40)
         Add(&H6060, 0, 1, 1)
         Add(&H6061, 0, 1, 1)
         Add(&H607A, 0, 4, 0)
+        Add(&H6083, 0, 4, 50000)
+        Add(&H6084, 0, 4, 50000)
         Add(&H60FD, 0, 4, CLng("&H" & If(Environment.GetEnvironmentVariable("CANNODE_INPUTS"), "0")))
         Add(&H60FE, 1, 4, 0)
         Add(&H60FF, 0, 4, 0)
@@ -116,6 +124,7 @@ Public Class CanNode
                 If log <> "" Then File.AppendAllText(log, Hex(index) & "h." & d(3) & " = " & Hex(v) & "h" & Environment.NewLine)
                 If index = &H6040 Then Dict(&H604100).Value = NextState(Dict(&H604100).Value, v)
                 If index = &H6060 Then Dict(&H606100).Value = v
+                If index = &H5010 Then Dict(&H516100).Value = v                 ' map the encoder
                 r(0) = &H60
                 Return r
         End Select
