@@ -7,7 +7,7 @@ Public Class AssistantTests
     Private ReadOnly Boxes As New List(Of String)
 
     ' The main window as the program starts it, with the assistant open for its first editor.
-    Private Shared Function EditorAssistant() As MT.frmVELLENOTerminal
+    Private Shared Function EditorAssistant(Optional device As Integer = 1) As MT.frmVELLENOTerminal
         Dim f As MT.frmVELLENOTerminal = MT.My.MyProject.Forms.frmVELLENOTerminal
         If Not f.Visible Then
             MT.strApp_Dir = AppContext.BaseDirectory.TrimEnd("/"c)
@@ -17,6 +17,7 @@ Public Class AssistantTests
         End If
         WaitFor(Function() f.MdiChildren.Length >= 2, 20)
         ' Mono raises no Activated for an MDI child clicked under Xvfb: raise the editor's here.
+        MT.Doc_Win(1).Device = device
         GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(MT.NE(1), {EventArgs.Empty})
         If f.mnuAssistant.Checked Then f.mnuAssistant.PerformClick()
         f.mnuAssistant.PerformClick()
@@ -100,14 +101,92 @@ Public Class AssistantTests
         Assert.Equal({"V1 = I5", "EE = 0"}, Lines())
     End Sub
 
-    ' A branch with no label, or a label of the wrong form, is refused with the siblings' box and
-    ' the dialog stays; Cancel then leaves the program as it was.
+    ' A branch with no label or one of the wrong form, a variable named so, and an input type
+    ' another input has already are refused with the siblings' box and the dialog stays; Cancel
+    ' then leaves the program as it was.
     <Fact>
-    Public Sub ABranchWithoutAValidLabelIsRefusedAndCancelLeavesTheProgram()
+    Public Sub EntriesTheDialogsRefuseAreRefusedAndCancelLeavesTheProgram()
         Dim f As MT.frmVELLENOTerminal = EditorAssistant()
         Answering(Of MT.frmBranchTo)(f.btnBranchTo, Sub(d) d.cboDestinationLbl.Text = "", "btnSet", "btnCancel")
         Answering(Of MT.frmBranchToIf)(f.btnBranchIf, Sub(d) d.cboDestinationLbl.Text = "SUBA", "btnSet", "btnCancel")
-        Assert.Equal({"One or more Values are Invalid!", "One or more Values are Invalid!"}, Boxes)
+        Answering(Of MT.frmGlobalUserVars)(f.btnUserVariables, Sub(d) d.txtName.Text = "SPEED", "btnSet", "btnCancel")
+        MT.GlobalI1.IO_Type = 1
+        Answering(Of MT.frmConfigInput)(f.btnConfigInputs, Sub(d)
+                                                               d.cboLine.Text = "2"
+                                                               d.cboType.Text = "Home"
+                                                           End Sub, "btnSet", "btnCancel")
+        Assert.Equal(Enumerable.Repeat("One or more Values are Invalid!", 4), Boxes)
         Assert.Empty(Lines())
+        Assert.Equal(0, MT.GlobalI2.IO_Type)
+    End Sub
+
+    ' An input, an output and the analog input configured (on an MDSI drive, which shows all three).
+    <Fact>
+    Public Sub InputOutputAndAnalogDialogsPutTheirLinesInTheProgram()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant(MT.DEVICETYPE.DVC_MDSI)
+        Try
+            MT.InitSettings(1)
+            Answering(Of MT.frmConfigInput)(f.btnConfigInputs, Sub(d)
+                                                                   d.cboLine.Text = "3"
+                                                                   d.cboType.Text = "Limit Plus"
+                                                                   d.cboActive.Text = "High"
+                                                               End Sub, "btnSet")
+            Answering(Of MT.frmConfigOutput)(f.btnConfigOutputs, Sub(d) d.cboType.Text = "Moving", "btnSet")
+            Answering(Of MT.frmConfigAnalog)(f.btnConfigAnalog, Sub(d)
+                                                                    d.cboType.Text = "Analog Current"
+                                                                    d.cboLevel.Text = "4-20 mA"
+                                                                End Sub, "btnSet")
+            Assert.Equal({"IS = 3, 2, 1", "OS = 1, 17, 1", "IS = 5, 10, 1"}, Lines())
+            Assert.Equal(2, MT.GlobalI3.IO_Type)
+        Finally
+            EditorAssistant()
+        End Try
+    End Sub
+
+    ' The I/O lines of an MDI drive set at once.
+    <Fact>
+    Public Sub MdiIoSettingsPutEachLineInTheProgram()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant(MT.DEVICETYPE.DVC_MDI)
+        Try
+            Answering(Of MT.frmGlobalMDIIOSettings)(f.btnGlobal_IO, Sub(d)
+                                                                        d.cboType2.Text = "Home"
+                                                                        d.cboActive9.Text = "High"
+                                                                    End Sub, "btnSet")
+            Assert.Equal(8, Lines().Length)
+            Assert.Equal("S2 = 1, 0, 0", Lines()(1))
+            Assert.Equal("S9 = 0, 1, 0", Lines()(4))
+        Finally
+            EditorAssistant()
+        End Try
+    End Sub
+
+    ' User variables declared, and printed with a text.
+    <Fact>
+    Public Sub VariableAndPrintDialogsPutTheirLinesInTheProgram()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
+        Answering(Of MT.frmGlobalUserVars)(f.btnUserVariables, Sub(d)
+                                                                   d.txtName.Text = "v1"
+                                                                   d.txtValue.Text = "100"
+                                                               End Sub, "btnSet")
+        Answering(Of MT.frmLocalUserVar)(f.btnDeclareVar, Sub(d) d.txtName.Text = "C1", "btnSet")
+        Answering(Of MT.frmPrint)(f.btnPrint, Sub(d)
+                                                  d.txtText.Text = "Speed"
+                                                  d.cboVariable.Text = "V1"
+                                              End Sub, "btnSet")
+        Assert.Equal({"VA V1 = 100", "VA C1 = 0", "PR ""Speed"", V1"}, Lines())
+    End Sub
+
+    ' The I/O module's print, from its configuration panel.
+    <Fact>
+    Public Sub ModulePrintPutsItsLineInTheProgram()
+        MT.strApp_Dir = AppContext.BaseDirectory.TrimEnd("/"c)
+        MT.bSet_EditorSettings(MT.MAMs)        ' its reserved words, which the start reads beside the program
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant(MT.DEVICETYPE.DVC_NEXTMOVE_IO)
+        Try
+            Answering(Of MT.frmMAMPrint)(f.btnMAM_Print, Sub(d) d.cboVariable.Text = "FE", "btnSet")
+            Assert.Equal({"PR FE"}, Lines())
+        Finally
+            EditorAssistant()
+        End Try
     End Sub
 End Class

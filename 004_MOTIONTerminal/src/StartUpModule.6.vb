@@ -245,6 +245,25 @@ Partial Module StartUpModule
     End Sub
 
     ''' <summary>
+    ''' Fills a type list with the device's I/O types as the editor holds them (its *_IOTYPs.txt,
+    ''' the line number being the type code), the codes iFirst to iLast; blank lines are codes the
+    ''' device does not use.
+    ''' </summary>
+    Friend Sub FillIOTypes(ByRef cboType As ComboBox, ByVal iFirst As Integer, ByVal iLast As Integer)
+        Dim TYPs() As String = CTLe(iActiveDoc).TYPs
+        cboType.Items.Clear()
+        If IsNothing(TYPs) Then Exit Sub
+        For i As Integer = iFirst To Math.Min(iLast, UBound(TYPs))
+            If TYPs(i).Length > 0 Then cboType.Items.Add(TYPs(i))
+        Next
+    End Sub
+
+    ''' <summary>The type code of a name FillIOTypes listed: its line in the I/O-type file.</summary>
+    Friend Function iIOType(ByVal strType As String) As Integer
+        Return Array.IndexOf(CTLe(iActiveDoc).TYPs, strType)
+    End Function
+
+    ''' <summary>
     ''' DVF is rebuilt with the same upper bound as SVF, and each entry from 1 up is a new object
     ''' filled field by field. Slot 0 is not copied. SVF must already be loaded, since its Length is
     ''' read.

@@ -1,7 +1,7 @@
 ' Stand-in for a motion controller on a serial line: run behind socat as a serial port, it reads
 ' the bytes sent on its standard input and answers on its standard output. Each character is
 ' echoed as it comes; a carriage return ends a command line:
-'   NAME=value or NAME = value   stores the value
+'   NAME=value or NAME = value   stores the value (VA NAME = value declares it first)
 '   PR NAME                      answers the stored value, or ? for a name it does not know
 '   anything else                answers ?
 ' Each answer is CR LF, the reply, CR LF and the prompt >.
@@ -90,6 +90,8 @@ Module Controller
                 cmd = cmd.Replace("R1", "R1." & Values("FT"))
             End If
         End If
+        ' VA NAME = value declares a user variable NAME and sets it.
+        If cmd.StartsWith("VA ", StringComparison.OrdinalIgnoreCase) Then cmd = cmd.Substring(3)
         Dim eq As Integer = cmd.IndexOf("="c)
         If eq > 0 Then
             Values(cmd.Substring(0, eq).Trim()) = If(Drive, cmd.Substring(eq + 1).Trim().Trim(""""c), cmd.Substring(eq + 1).Trim())

@@ -1,0 +1,207 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class frmConfigOutput
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.txtLabel = New System.Windows.Forms.TextBox()
+        Me.Label11 = New System.Windows.Forms.Label()
+        Me.txtPgmComment = New System.Windows.Forms.TextBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.cboLine = New System.Windows.Forms.ComboBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.cboType = New System.Windows.Forms.ComboBox()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.cboActive = New System.Windows.Forms.ComboBox()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.txtComment = New System.Windows.Forms.TextBox()
+        Me.btnSet = New System.Windows.Forms.Button()
+        Me.btnCancel = New System.Windows.Forms.Button()
+        Me.SuspendLayout()
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(10, 10)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(33, 13)
+        Me.Label2.TabIndex = 100
+        Me.Label2.Text = "Label"
+        '
+        'txtLabel
+        '
+        Me.txtLabel.Location = New System.Drawing.Point(9, 26)
+        Me.txtLabel.Name = "txtLabel"
+        Me.txtLabel.Size = New System.Drawing.Size(44, 20)
+        Me.txtLabel.TabIndex = 101
+        Me.txtLabel.TextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'Label11
+        '
+        Me.Label11.AutoSize = True
+        Me.Label11.Location = New System.Drawing.Point(67, 10)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(51, 13)
+        Me.Label11.TabIndex = 102
+        Me.Label11.Text = "Comment"
+        '
+        'txtPgmComment
+        '
+        Me.txtPgmComment.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.txtPgmComment.Location = New System.Drawing.Point(66, 26)
+        Me.txtPgmComment.Name = "txtPgmComment"
+        Me.txtPgmComment.Size = New System.Drawing.Size(122, 20)
+        Me.txtPgmComment.TabIndex = 103
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(10, 58)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(45, 13)
+        Me.Label3.TabIndex = 104
+        Me.Label3.Text = "Output"
+        '
+        'cboLine
+        '
+        Me.cboLine.FormattingEnabled = True
+        Me.cboLine.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboLine.Items.AddRange(New Object() {"1", "2", "3"})
+        Me.cboLine.Location = New System.Drawing.Point(9, 74)
+        Me.cboLine.Name = "cboLine"
+        Me.cboLine.Size = New System.Drawing.Size(44, 21)
+        Me.cboLine.TabIndex = 105
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(66, 58)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(31, 13)
+        Me.Label4.TabIndex = 106
+        Me.Label4.Text = "Type"
+        '
+        'cboType
+        '
+        Me.cboType.FormattingEnabled = True
+        Me.cboType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboType.Location = New System.Drawing.Point(65, 74)
+        Me.cboType.Name = "cboType"
+        Me.cboType.Size = New System.Drawing.Size(123, 21)
+        Me.cboType.TabIndex = 107
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(10, 106)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(37, 13)
+        Me.Label5.TabIndex = 108
+        Me.Label5.Text = "Active"
+        '
+        'cboActive
+        '
+        Me.cboActive.FormattingEnabled = True
+        Me.cboActive.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboActive.Items.AddRange(New Object() {"Low", "High"})
+        Me.cboActive.Location = New System.Drawing.Point(9, 122)
+        Me.cboActive.Name = "cboActive"
+        Me.cboActive.Size = New System.Drawing.Size(60, 21)
+        Me.cboActive.TabIndex = 109
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Location = New System.Drawing.Point(10, 157)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(51, 13)
+        Me.Label6.TabIndex = 110
+        Me.Label6.Text = "Comment"
+        '
+        'txtComment
+        '
+        Me.txtComment.ForeColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.txtComment.Location = New System.Drawing.Point(9, 173)
+        Me.txtComment.Name = "txtComment"
+        Me.txtComment.Size = New System.Drawing.Size(179, 20)
+        Me.txtComment.TabIndex = 111
+        '
+        'btnSet
+        '
+        Me.btnSet.Location = New System.Drawing.Point(14, 207)
+        Me.btnSet.Name = "btnSet"
+        Me.btnSet.Size = New System.Drawing.Size(71, 23)
+        Me.btnSet.TabIndex = 112
+        Me.btnSet.Text = "Set"
+        Me.btnSet.UseVisualStyleBackColor = True
+        '
+        'btnCancel
+        '
+        Me.btnCancel.Location = New System.Drawing.Point(118, 207)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(71, 23)
+        Me.btnCancel.TabIndex = 113
+        Me.btnCancel.Text = "Cancel"
+        Me.btnCancel.UseVisualStyleBackColor = True
+        '
+        'frmConfigOutput
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.ClientSize = New System.Drawing.Size(197, 239)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.Label2)
+        Me.Controls.Add(Me.txtLabel)
+        Me.Controls.Add(Me.Label11)
+        Me.Controls.Add(Me.txtPgmComment)
+        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.cboLine)
+        Me.Controls.Add(Me.Label4)
+        Me.Controls.Add(Me.cboType)
+        Me.Controls.Add(Me.Label5)
+        Me.Controls.Add(Me.cboActive)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.txtComment)
+        Me.Controls.Add(Me.btnSet)
+        Me.Controls.Add(Me.btnCancel)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.Name = "frmConfigOutput"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
+        Me.Text = "Config. Output"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtLabel As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents txtPgmComment As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cboLine As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cboType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cboActive As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents txtComment As System.Windows.Forms.TextBox
+    Friend WithEvents btnSet As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+End Class
