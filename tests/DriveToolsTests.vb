@@ -61,6 +61,28 @@ Public Class DriveToolsTests
         Return ids
     End Function
 
+    ' T10: the analyzer computes the move for the values typed and charts velocity against
+    ' position: the slew runs at VM and the profile ends at the distance.
+    <Fact>
+    Public Sub MotionAnalyzerChartsTheProfileForTheTypedValues()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        f.mnuMotionAnalyzer.PerformClick()
+        Dim ma As MT.frmMotionAnalyzer = MT.My.MyProject.Forms.frmMotionAnalyzer
+        Try
+            ma.mnuVelVsPos.PerformClick()
+            ma.nudDist_Pos.Value = 100000
+            ma.nudVM.Value = 50000
+            ma.btnCalculate.PerformClick()
+            Dim pts = ma.chrtMotion.Series.SelectMany(Function(s) s.Points).ToList()
+            Assert.True(pts.Count > 100)
+            Assert.InRange(pts.Max(Function(p) p.YValues(0)), 49900.0, 50100.0)
+            Assert.InRange(pts.Max(Function(p) p.XValue), 99000.0, 100000.0)
+            Assert.Equal("100000", ma.txtDistTotal.Text)
+        Finally
+            f.mnuMotionAnalyzer.PerformClick()
+        End Try
+    End Sub
+
     ' T20: a Utilities item starts its program. The test host runs from a shadow copy, where the
     ' start finds no builds of the other parts, so the item is pointed at 005's build as the start
     ' does from 004's own folder.

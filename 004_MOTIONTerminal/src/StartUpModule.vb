@@ -741,8 +741,8 @@ Module StartUpModule
 #End Region
 
     ' arrays for TestMotion
-    Friend iATable As Integer()
-    Friend iDTable As Integer()
+    Friend iATable(255) As Integer
+    Friend iDTable(255) As Integer
     Friend dAFactor As Double
     Friend dDFactor As Double
     Friend iADPtr As Integer
@@ -869,10 +869,10 @@ Module StartUpModule
     Friend MA_S As Double
     Friend MA_AT As Integer
     Friend MA_AJ As Integer
-    Friend MA_ATweak As Double()
+    Friend MA_ATweak(5) As Double
     Friend MA_DT As Integer
     Friend MA_DJ As Integer
-    Friend MA_DTweak As Double()
+    Friend MA_DTweak(5) As Double
     Friend MA_SC As Boolean
     Friend MA_SA As Double
 
@@ -890,7 +890,8 @@ Module StartUpModule
     Friend MA_ENCEN As Boolean
     Friend MA_MTRENC As Double
     Friend MA_DRVTYP As Integer
-    Friend MSELs As Integer()
+    ' the microstep resolutions, in the order iGetMselIndex numbers them
+    Friend MSELs As Integer() = {1, 2, 4, 5, 8, 10, 16, 25, 32, 50, 64, 100, 108, 125, 127, 128, 180, 200, 250, 256}
     Friend MA_LMMENCLINES As Integer
 
 #End Region
