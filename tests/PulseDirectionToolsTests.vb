@@ -25,4 +25,30 @@ Public Class PulseDirectionToolsTests
         T.Drive("PY=0")
         T.Press(Main.cmdFindCom)
     End Sub
+
+    ' P14: the Utilities menu starts the other programs built beside this one; About shows; the tooltip menus switch the tips.
+    <Fact>
+    Public Sub UtilitiesStartTheOtherProgramsAndHelpShows()
+        Assert.True(Main.mnuMotionControlInterface.Enabled And Main.mnuEthernInterface.Enabled)
+        Dim exe As String = Path.Combine(Top(), "003_prgCyriRioCANopenUtility/src/bin/Debug/net48/prgCyriRioCANopenUtility.exe")
+        Dim started As Process = Nothing
+        Main.mnuCANopenInterface.PerformClick()
+        Assert.True(WaitFor(Function()
+                                started = Process.GetProcesses().FirstOrDefault(Function(p) File.Exists("/proc/" & p.Id & "/cmdline") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains(exe))
+                                Return started IsNot Nothing
+                            End Function))
+        started.Kill()
+
+        T.Answering("Close", AddressOf Main.mnuAbout.PerformClick)
+        Assert.Equal({"About Pulse Direction Interface"}, T.Dialogs)
+
+        Dim tips As ToolTip = Main.GetType().GetField("tooltip1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Main)
+        Main.mnuToolOff.PerformClick()
+        Assert.False(tips.Active Or Main.mnuToolOn.Checked)
+        Main.mnuToolOn.PerformClick()
+        Assert.True(tips.Active And Main.mnuToolOn.Checked And Not Main.mnuToolOff.Checked)
+        Main.mnuToolBalloonType.PerformClick()
+        Assert.True(tips.IsBalloon)
+        Main.mnuToolBalloonType.PerformClick()
+    End Sub
 End Class

@@ -566,7 +566,12 @@ Partial Public Class frmMain
     Private Sub mnuOnlineManual_Click(sender As Object, e As EventArgs) Handles mnuOnlineManual.Click
         Dim PageLink As String = "https://manuals.example/dloads/product-literature/manuals-3/"
         Dim ps As New ProcessStartInfo(PageLink)
-        Process.Start(ps)
+        ' Without a browser (on Mono, no xdg-open) Start throws; it is reported, not left to end the program.
+        Try
+            Process.Start(ps)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
     End Sub
 
 #Region "Toolbar Strip Menu"

@@ -44,6 +44,20 @@ Partial Public Class frmMain
         iApplicationIndex = My.Settings.Application
         SetPARAview(iApplicationIndex)
         If Not blnFactory Then tabMain.TabPages.Remove(tbgFactory)
+        mnuFactory.Visible = blnFactory
+
+        ' The Utilities menu offers each other program of the project found built under the top
+        ' folder, the one holding this part's folder; a missing one stays greyed.
+        strWrprInstallDir = AppDomain.CurrentDomain.BaseDirectory
+        Do Until strWrprInstallDir Is Nothing OrElse IO.Directory.Exists(strWrprInstallDir & "/005_prjPulseDirection")
+            strWrprInstallDir = IO.Path.GetDirectoryName(strWrprInstallDir)
+        Loop
+        procLMDxM.FileName = strWrprInstallDir & strLMD_Mpath
+        procLMDxA.FileName = strWrprInstallDir & strLMD_Apath
+        procLMDxE.FileName = strWrprInstallDir & strLMD_Epath
+        mnuMotionControlInterface.Enabled = IO.File.Exists(procLMDxM.FileName)
+        mnuCANopenInterface.Enabled = IO.File.Exists(procLMDxA.FileName)
+        mnuEthernInterface.Enabled = IO.File.Exists(procLMDxE.FileName)
     End Sub
 
     Private Sub frmMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

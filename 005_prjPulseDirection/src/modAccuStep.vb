@@ -87,12 +87,12 @@ Module modAccuStep
     'CST File extensions to install the LMD application
     Public Const LMDXP_DEFPATH As String = "\LMDxP\Pulse Direction Interface.exe"
     ''' <summary>
-    ''' Each default path starts with a backslash. Joining one to a directory that already ends in a
-    ''' separator gives a doubled backslash.
+    ''' Each default path starts with a separator. Joining one to a directory that already ends in a
+    ''' separator gives a doubled one. The other programs are built under the checkout's top folder.
     ''' </summary>
-    Public Const LMDXM_DEFPATH As String = "\LMDxM\Motion Terminal.exe" 'LMDxM will go there
-    Public Const LMDXA_DEFPATH As String = "\LMDxA\CANopen Interface.exe" 'LMDxA will go there
-    Public Const LMDXE_DEFPATH As String = "\LMDxE\Ethernet Interface.exe" 'LMDxE will go there when it is ready
+    Public Const LMDXM_DEFPATH As String = "/004_MOTIONTerminal/src/bin/Debug/net48/MOTIONTerminal.exe"
+    Public Const LMDXA_DEFPATH As String = "/003_prgCyriRioCANopenUtility/src/bin/Debug/net48/prgCyriRioCANopenUtility.exe"
+    Public Const LMDXE_DEFPATH As String = "/002_EthernetInterface/src/bin/Debug/net48/EthernetInterface.exe"
 
     ' Default setting for the LMD app paths
     Public strLMD_Ppath As String = LMDXP_DEFPATH
