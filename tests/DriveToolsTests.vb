@@ -83,6 +83,29 @@ Public Class DriveToolsTests
         End Try
     End Sub
 
+    ' T17: the RAM viewer shows the last read bytes by address, two to a column in reversed order
+    ' here, and offers its print items while it is open.
+    <Fact>
+    Public Sub RamViewerShowsTheBytesByAddressWhileItsPrintItemsAreOffered()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        MT.strRAM_View_Response = "ABCD" : MT.iRV_ColBytes = 1 : MT.iRV_Endian = 1
+        f.mnuRamViewer.PerformClick()
+        Try
+            Dim g As DataGridView = MT.My.MyProject.Forms.frmRamViewer.dgRamViewer
+            Assert.Equal(8, g.ColumnCount)
+            Assert.Equal(16, g.RowCount)
+            Assert.Equal("00F0", g.Rows(15).HeaderCell.Value)
+            Assert.Equal("0E", g.Columns(7).HeaderText)
+            Assert.Equal("4241", g.Item(0, 0).Value)
+            Assert.Equal("4443", g.Item(1, 0).Value)
+            Assert.True(f.mnuPrintRamViewer.Available And f.mnuPrintRamVwrPreview.Available)
+        Finally
+            f.mnuRamViewer.PerformClick()
+            MT.strRAM_View_Response = Nothing : MT.iRV_ColBytes = 0 : MT.iRV_Endian = 0
+        End Try
+        Assert.False(f.mnuPrintRamViewer.Available)
+    End Sub
+
     ' T20: a Utilities item starts its program. The test host runs from a shadow copy, where the
     ' start finds no builds of the other parts, so the item is pointed at 005's build as the start
     ' does from 004's own folder.
