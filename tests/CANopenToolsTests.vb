@@ -46,6 +46,63 @@ Public Class CANopenToolsTests
         f.btnCancel.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Shows the advanced screen, clicks its button if one is given, and runs its monitor (the
+    ''' poller stays in its loop while Form1 shows and monitors) until the condition holds or 20 s
+    ''' pass; then unchecks Monitor SDO to end it.
+    ''' </summary>
+    Private Shared Function Advanced(cond As Func(Of Boolean), Optional click As Button = Nothing) As Boolean
+        Dim until As Date = Now.AddSeconds(20), met As Boolean
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               met = cond()
+                               If met OrElse Now > until Then Adv.CheckMonitorSdo.Checked = False
+                           End Sub
+        Adv.Show()
+        If click IsNot Nothing Then click.PerformClick()
+        Adv.CheckMonitorSdo.Checked = True
+        t.Start()
+        Background_Form00_All()
+        t.Dispose()
+        Adv.Hide()
+        Return met
+    End Function
+
+    <Fact>
+    Public Sub N13_SavedValueSurvivesTheNodesReset_RestoreBringsTheDefaultBack()
+        Open()
+        Node(&H6083, 0).Value = 7000
+        Assert.True(Advanced(Function() Adv.Text1Idx1010h1Status.Text = "00000001", Adv.Cmd1SaveWindow))
+        Node(&H6083, 0).Value = 1
+        Dim reset As New TCLightMsg With {.ID = 0, .Len = 2}
+        reset.DATA(0) = &H81
+        CANLight.Write(reset)
+        Assert.Equal(7000L, Node(&H6083, 0).Value)
+        Adv.Text1Idx1010h1Status.Text = ""
+        Assert.True(Advanced(Function() Adv.Text1Idx1010h1Status.Text = "00000001", Adv.Cmd1LoadWindow))
+        CANLight.Write(reset)
+        Assert.Equal(50000L, Node(&H6083, 0).Value)
+    End Sub
+
+    <Fact>
+    Public Sub N14_AdvancedMonitorFollowsTheNode_ExerciseAlternatesMoves()
+        Open()
+        Node(&H6040, 0).Value = &HF
+        Node(&H6041, 0).Value = &H27
+        Assert.True(Advanced(Function() Adv.Text402State(0).Text.StartsWith("0027h = ")))
+        Assert.Equal("Bit4  = Voltage Enabled, NOT", Adv.Text6041Bit(0).Text)
+        Node(&H6041, 0).Value = &H37
+        Node(&H5246, 0).Value = &H1F
+        Assert.True(Advanced(Function() Adv.Text6041Bit(0).Text = "Bit4  = Voltage Enabled"))
+        Assert.Equal("1Fh = At Speed", Adv.List2MotorState.Items(Adv.List2MotorState.Items.Count - 1))
+        Adv.Text1CycleTimeS.Text = "1"
+        Adv.TextExerciseValue.Text = "500"
+        Assert.True(Advanced(Function() Node(&H607A, 0).Value = &HFFFFFE0CL, Adv.Cmd1Exercise))
+        Assert.True(Advanced(Function() Node(&H607A, 0).Value = 500))
+        Assert.Equal(-500L + 500, Node(&H6064, 0).Value)
+        Advanced(Function() True, Adv.Cmd1Exercise)
+    End Sub
+
     ''' <summary>Starts the program as the README does, hiding the test's own simple screen.</summary>
     Private Shared Function StartProgram() As Process
         Simple.Hide()

@@ -43,6 +43,14 @@ Partial Class Form1
         Me.Text5246 = New System.Windows.Forms.TextBox()
         Me.List2MotorState = New System.Windows.Forms.ListBox()
         Me.List1 = New System.Windows.Forms.ListBox()
+        Me._Text6041Bit_0 = New System.Windows.Forms.TextBox()
+        Me._Text6041Bit_1 = New System.Windows.Forms.TextBox()
+        Me._Text6041Bit_2 = New System.Windows.Forms.TextBox()
+        Me._Text6041Bit_3 = New System.Windows.Forms.TextBox()
+        Me._Text6041Bit_4 = New System.Windows.Forms.TextBox()
+        Me._Text6041Bit_5 = New System.Windows.Forms.TextBox()
+        Me._Text6041Bit_6 = New System.Windows.Forms.TextBox()
+        Me._Text6041Bit_7 = New System.Windows.Forms.TextBox()
         Me.Text402State = New Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray()
         Me.Text6041Bit = New Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray()
         Me.SuspendLayout()
@@ -338,9 +346,81 @@ Partial Class Form1
         Me.Text402State.Add(Me._Text402State_0)
         Me.Text402State.Add(Me._Text402State_1)
         '
+        '_Text6041Bit_0
+        '
+        Me._Text6041Bit_0.Location = New System.Drawing.Point(400, 405)
+        Me._Text6041Bit_0.Name = "_Text6041Bit_0"
+        Me._Text6041Bit_0.Size = New System.Drawing.Size(165, 20)
+        Me._Text6041Bit_0.Text = "Bit4"
+        Me.Controls.Add(Me._Text6041Bit_0)
+        Me.Text6041Bit.Add(Me._Text6041Bit_0)
+        '
+        '_Text6041Bit_1
+        '
+        Me._Text6041Bit_1.Location = New System.Drawing.Point(400, 430)
+        Me._Text6041Bit_1.Name = "_Text6041Bit_1"
+        Me._Text6041Bit_1.Size = New System.Drawing.Size(165, 20)
+        Me._Text6041Bit_1.Text = "Bit5"
+        Me.Controls.Add(Me._Text6041Bit_1)
+        Me.Text6041Bit.Add(Me._Text6041Bit_1)
+        '
+        '_Text6041Bit_2
+        '
+        Me._Text6041Bit_2.Location = New System.Drawing.Point(400, 455)
+        Me._Text6041Bit_2.Name = "_Text6041Bit_2"
+        Me._Text6041Bit_2.Size = New System.Drawing.Size(165, 20)
+        Me._Text6041Bit_2.Text = "Bit7"
+        Me.Controls.Add(Me._Text6041Bit_2)
+        Me.Text6041Bit.Add(Me._Text6041Bit_2)
+        '
+        '_Text6041Bit_3
+        '
+        Me._Text6041Bit_3.Location = New System.Drawing.Point(400, 480)
+        Me._Text6041Bit_3.Name = "_Text6041Bit_3"
+        Me._Text6041Bit_3.Size = New System.Drawing.Size(165, 20)
+        Me._Text6041Bit_3.Text = "Bit9"
+        Me.Controls.Add(Me._Text6041Bit_3)
+        Me.Text6041Bit.Add(Me._Text6041Bit_3)
+        '
+        '_Text6041Bit_4
+        '
+        Me._Text6041Bit_4.Location = New System.Drawing.Point(575, 405)
+        Me._Text6041Bit_4.Name = "_Text6041Bit_4"
+        Me._Text6041Bit_4.Size = New System.Drawing.Size(165, 20)
+        Me._Text6041Bit_4.Text = "Bit10"
+        Me.Controls.Add(Me._Text6041Bit_4)
+        Me.Text6041Bit.Add(Me._Text6041Bit_4)
+        '
+        '_Text6041Bit_5
+        '
+        Me._Text6041Bit_5.Location = New System.Drawing.Point(575, 430)
+        Me._Text6041Bit_5.Name = "_Text6041Bit_5"
+        Me._Text6041Bit_5.Size = New System.Drawing.Size(165, 20)
+        Me._Text6041Bit_5.Text = "Bit11"
+        Me.Controls.Add(Me._Text6041Bit_5)
+        Me.Text6041Bit.Add(Me._Text6041Bit_5)
+        '
+        '_Text6041Bit_6
+        '
+        Me._Text6041Bit_6.Location = New System.Drawing.Point(575, 455)
+        Me._Text6041Bit_6.Name = "_Text6041Bit_6"
+        Me._Text6041Bit_6.Size = New System.Drawing.Size(165, 20)
+        Me._Text6041Bit_6.Text = "Bit12"
+        Me.Controls.Add(Me._Text6041Bit_6)
+        Me.Text6041Bit.Add(Me._Text6041Bit_6)
+        '
+        '_Text6041Bit_7
+        '
+        Me._Text6041Bit_7.Location = New System.Drawing.Point(575, 480)
+        Me._Text6041Bit_7.Name = "_Text6041Bit_7"
+        Me._Text6041Bit_7.Size = New System.Drawing.Size(165, 20)
+        Me._Text6041Bit_7.Text = "Bit13"
+        Me.Controls.Add(Me._Text6041Bit_7)
+        Me.Text6041Bit.Add(Me._Text6041Bit_7)
+        '
         'Form1
         '
-        Me.ClientSize = New System.Drawing.Size(760, 520)
+        Me.ClientSize = New System.Drawing.Size(760, 530)
         Me.Name = "Form1"
         Me.Text = "CANopen Utility - Advanced"
         Me.ResumeLayout(False)
@@ -383,6 +463,14 @@ Partial Class Form1
     Friend WithEvents Text5246 As System.Windows.Forms.TextBox
     Friend WithEvents List2MotorState As System.Windows.Forms.ListBox
     Friend WithEvents List1 As System.Windows.Forms.ListBox
+    Friend WithEvents _Text6041Bit_0 As System.Windows.Forms.TextBox
+    Friend WithEvents _Text6041Bit_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _Text6041Bit_2 As System.Windows.Forms.TextBox
+    Friend WithEvents _Text6041Bit_3 As System.Windows.Forms.TextBox
+    Friend WithEvents _Text6041Bit_4 As System.Windows.Forms.TextBox
+    Friend WithEvents _Text6041Bit_5 As System.Windows.Forms.TextBox
+    Friend WithEvents _Text6041Bit_6 As System.Windows.Forms.TextBox
+    Friend WithEvents _Text6041Bit_7 As System.Windows.Forms.TextBox
     Friend Text402State As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
     Friend Text6041Bit As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
 End Class

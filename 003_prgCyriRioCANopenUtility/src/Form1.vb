@@ -47,6 +47,42 @@ Public Class Form1
         If Not Uri.IsHexDigit(e.KeyChar) And Not Char.IsControl(e.KeyChar) Then e.Handled = True
     End Sub
 
+    Private Sub cmdHalt_Click(sender As Object, e As EventArgs) Handles cmdHalt.Click
+        cmdHalt.Text = If(cmdHalt.Text = "Motion", "Halt", "Motion")
+        cmdHalt.Tag = "W"
+    End Sub
+
+    Private Sub cmdOperToggle_Click(sender As Object, e As EventArgs) Handles cmdOperToggle.Click
+        cmdOperToggle.Tag = "W"
+    End Sub
+
+    Private Sub cmdImed_Click(sender As Object, e As EventArgs) Handles cmdImed.Click
+        cmdImed.Text = If(cmdImed.Text = "Immediate", "Buffered", "Immediate")
+    End Sub
+
+    Private Sub cmdRelAbsN_Click(sender As Object, e As EventArgs) Handles cmdRelAbsN.Click
+        cmdRelAbsN.Text = If(cmdRelAbsN.Text = "Relative", "Absolute", "Relative")
+    End Sub
+
+    ''' <summary>The exercise cycle starts counting afresh each time it is switched on.</summary>
+    Private Sub Cmd1Exercise_Click(sender As Object, e As EventArgs) Handles Cmd1Exercise.Click
+        Cmd1Exercise.Text = If(Cmd1Exercise.Text = "Exercise On", "Exercise Off", "Exercise On")
+        glbElapsedTimeS = -1
+    End Sub
+
+    Private Sub Cmd1DisplayForm2_Click(sender As Object, e As EventArgs) Handles Cmd1DisplayForm2.Click
+        Cmd1DisplayForm2.Text = If(Cmd1DisplayForm2.Text = "Remove Graph", "Display Graph", "Remove Graph")
+    End Sub
+
+    ''' <summary>The next monitor pass saves (1010h) or restores (1011h) the parameters and shows the status.</summary>
+    Private Sub Cmd1SaveWindow_Click(sender As Object, e As EventArgs) Handles Cmd1SaveWindow.Click
+        Cmd1SaveWindow.Tag = "W"
+    End Sub
+
+    Private Sub Cmd1LoadWindow_Click(sender As Object, e As EventArgs) Handles Cmd1LoadWindow.Click
+        Cmd1LoadWindow.Tag = "W"
+    End Sub
+
     ''' <summary>Called once both screens are hidden, before the program ends.</summary>
     Public Sub EndThis()
         CheckMonitorSdo.Checked = False

@@ -435,7 +435,7 @@ Partial Module Module1
                     cycleNumBFrms = cycleNumBFrms + 1
                     If cycleNumBFrms = 9 Then cycleNumBFrms = 10
                     If cycleNumBFrms >= 15 Then cycleNumBFrms = 1
-                    cycleNumBFrms = 0
+                    If Not Form1.Visible Then cycleNumBFrms = 0 ' the simple screen has only Form00
 
                     If Not Form3Loc.Visible Then
                         Background_Variable_ReadWrite(cycleNumBFrms)

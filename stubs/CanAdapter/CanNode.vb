@@ -4,7 +4,8 @@
 ' downloads, aborts unknown objects, and moves 6041h through the CiA 402 states on 6040h writes.
 ' It sends nothing unprompted. Settings (environment): CANNODE_BAUD in kbit/s (default 250),
 ' CANNODE_ID in hex (default 41), CANNODE_INPUTS in hex (60FDh, default 0), CANNODE_LOG a file
-' that gets one line per SDO download, CANNODE_ENCODER the encoder's iP and iM (5162h.1/.2, default
+' that gets one line per SDO download, 1010h/1011h save and restore its numbers for the next NMT
+' reset, CANNODE_ENCODER the encoder's iP and iM (5162h.1/.2, default
 ' 11) that a remap (5010h) reports.
 Imports System.IO
 
@@ -32,8 +33,11 @@ Public Class CanNode
         BaudCode = codes(kbit)
         Id = CInt("&H" & If(Environment.GetEnvironmentVariable("CANNODE_ID"), "41"))
         Add(&H1009, 0, 0, 0, "HW-REV-C")
+        Add(&H1010, 1, 4, 1)
+        Add(&H1011, 1, 4, 1)
         Add(&H100A, 0, 0, 0, "V5.43")
         Add(&H1018, 1, 4, &H21B)
+        Add(&H2212, 0, 4, 0)
         Add(&H5001, 1, 4, 5)
         Add(&H5002, 1, 0, 0, "SN0042317")
         Add(&H5003, 1, 0, 0, "MDM-CAN-23")
@@ -44,17 +48,35 @@ Public Class CanNode
         Dim enc As Long = CLng(If(Environment.GetEnvironmentVariable("CANNODE_ENCODER"), "11"))
         Add(&H5162, 1, 1, enc)
         Add(&H5162, 2, 1, enc)
+        Add(&H5215, 0, 4, 0)
+        Add(&H5216, 0, 4, 0)
+        Add(&H5246, 0, 1, 0)
         Add(&H6040, 0, 2, 0)
         Add(&H6041, 0, 2, &H40)
         Add(&H6060, 0, 1, 1)
         Add(&H6061, 0, 1, 1)
+        Add(&H6064, 0, 4, 0)
+        Add(&H606C, 0, 4, 0)
         Add(&H607A, 0, 4, 0)
         Add(&H6083, 0, 4, 50000)
         Add(&H6084, 0, 4, 50000)
         Add(&H60FD, 0, 4, CLng("&H" & If(Environment.GetEnvironmentVariable("CANNODE_INPUTS"), "0")))
         Add(&H60FE, 1, 4, 0)
         Add(&H60FF, 0, 4, 0)
+        Defaults = Values()
+        Nvm = Values()
     End Sub
+
+    ''' <summary>The numbers kept in non-volatile memory (1010h "save"), and the factory defaults (1011h "load").</summary>
+    Private Nvm, Defaults As Dictionary(Of Integer, Long)
+
+    Private Function Values() As Dictionary(Of Integer, Long)
+        Dim v As New Dictionary(Of Integer, Long)
+        For Each p As KeyValuePair(Of Integer, Entry) In Dict
+            v(p.Key) = p.Value.Value
+        Next
+        Return v
+    End Function
 
     Public Sub Add(index As Integer, subIndex As Integer, size As Integer, value As Long, Optional text As String = Nothing)
         Dict(index * 256 + subIndex) = New Entry With {.Size = size, .Value = value, .Text = text}
@@ -64,7 +86,12 @@ Public Class CanNode
     Public Function Hear(f As TCLightMsg) As List(Of TCLightMsg)
         Dim out As New List(Of TCLightMsg)
         Dim d As Byte() = f.DATA
-        If f.ID = 0 AndAlso d(0) = &H82 AndAlso (d(1) = 0 OrElse d(1) = Id) Then
+        If f.ID = 0 AndAlso (d(0) = &H81 OrElse d(0) = &H82) AndAlso (d(1) = 0 OrElse d(1) = Id) Then
+            For Each k As Integer In Nvm.Keys                               ' a reset reloads the NVM
+                If Dict.ContainsKey(k) Then Dict(k).Value = Nvm(k)
+            Next
+            Dict(&H604000).Value = 0
+            Dict(&H604100).Value = &H40
             out.Add(Frame(&H700 + Id, New Byte() {0}))
         ElseIf f.ID = &H600 + Id Then
             out.Add(Frame(&H580 + Id, Sdo(d)))
@@ -125,6 +152,15 @@ Public Class CanNode
                 If index = &H6040 Then Dict(&H604100).Value = NextState(Dict(&H604100).Value, v)
                 If index = &H6060 Then Dict(&H606100).Value = v
                 If index = &H5010 Then Dict(&H516100).Value = v                 ' map the encoder
+                If index = &H1010 AndAlso v = &H65766173 Then Nvm = Values()    ' "save"
+                If index = &H1011 AndAlso v = &H64616F6C Then Nvm = New Dictionary(Of Integer, Long)(Defaults) ' "load"
+                If index = &H1010 OrElse index = &H1011 Then e.Value = 1         ' saves/restores on command
+                If index = &H6040 AndAlso (v And &H10) <> 0 AndAlso Dict(&H604100).Value = &H27 Then
+                    Dim p As Long = Dict(&H607A00).Value                        ' new set-point: move there
+                    If p > &H7FFFFFFF Then p -= &H100000000
+                    Dict(&H606400).Value = If((v And &H40) <> 0, Dict(&H606400).Value + p, p)
+                    Dict(&H221200).Value = Dict(&H606400).Value
+                End If
                 r(0) = &H60
                 Return r
         End Select
