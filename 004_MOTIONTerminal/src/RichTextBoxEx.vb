@@ -17,9 +17,55 @@ Public Class RichTextBoxEx
     End Sub
 
     Private Sub SetSelectionStyle(ByVal style As FontStyle, ByVal bOn As Boolean)
-        Dim f As Font = If(SelectionFont, Font)
-        SelectionFont = New Font(f, If(bOn, f.Style Or style, f.Style And Not style))
+        If SelectionLength = 0 Then
+            styNext = If(bOn, styNext Or style, styNext And Not style)
+        Else
+            Dim f As Font = If(SelectionFont, Font)
+            SelectionFont = New Font(f, If(bOn, f.Style Or style, f.Style And Not style))
+        End If
     End Sub
+
+    ' Mono gives inserted text the format of the character before it, not the one set at the caret,
+    ' and breaks its drawing when a format is set on an empty selection: what is set with nothing
+    ' selected is kept here and put on the text SelectedText inserts.
+    Private clrNext As Color = Color.Empty
+    Private clrNextBack As Color = Color.Empty
+    Private styNext As FontStyle = FontStyle.Regular
+
+    Public Shadows Property SelectionColor As Color
+        Get
+            Return MyBase.SelectionColor
+        End Get
+        Set(ByVal value As Color)
+            If SelectionLength = 0 Then clrNext = value Else MyBase.SelectionColor = value
+        End Set
+    End Property
+
+    Public Shadows Property SelectionBackColor As Color
+        Get
+            Return MyBase.SelectionBackColor
+        End Get
+        Set(ByVal value As Color)
+            If SelectionLength = 0 Then clrNextBack = value Else MyBase.SelectionBackColor = value
+        End Set
+    End Property
+
+    Public Overrides Property SelectedText As String
+        Get
+            Return MyBase.SelectedText
+        End Get
+        Set(ByVal value As String)
+            Dim iStart As Integer = SelectionStart
+            MyBase.SelectedText = value
+            If value.Length > 0 Then
+                Me.Select(iStart, value.Length)
+                If Not clrNext.IsEmpty Then MyBase.SelectionColor = clrNext
+                If Not clrNextBack.IsEmpty Then MyBase.SelectionBackColor = clrNextBack
+                SelectionFont = New Font(Font, styNext)
+                Me.Select(iStart + value.Length, 0)
+            End If
+        End Set
+    End Property
 
     ''' <summary>
     ''' Fits the text from charFrom up to charTo into the page's margins and draws it unless

@@ -92,6 +92,7 @@ Public Class frmEdit
         Me.Size = New Size(CInt(Doc_Win(iDocCt).Width), CInt(Doc_Win(iDocCt).Height))
         CTLe(iDocCt) = New userctlEditor
         Controls.Add(CTLe(iDocCt))
+        AddHandler CTLe(iDocCt).rtbEditor.GotFocus, AddressOf frmEdit_GotFocus ' Mono does not always activate the window on a click in it
         CTLe(iDocCt).Size = Me.ClientSize
         Me.Show()
         bLoading = False

@@ -247,9 +247,9 @@ Partial Public Class frmVELLENOTerminal
       Dim iTotal As Integer
       Dim iOffset As Integer
       Dim I As Integer
-      ' The File menu holds 13 fixed items at indexes 0 to 12; everything from index 13 on is
-      ' history and is rebuilt on each call.
-      iTotal = 13 'starting at zero
+      ' The File menu holds 16 fixed items at indexes 0 to 15, the last the history separator;
+      ' everything from index 16 on is history and is rebuilt on each call.
+      iTotal = 16 'starting at zero
       On Error GoTo FillFileHistoryErr
 
       With mnuFile.DropDownItems
@@ -265,7 +265,7 @@ Partial Public Class frmVELLENOTerminal
             End If
             tssFileHistory.Enabled = True
             tssFileHistory.Visible = True
-            ' Trims the menu back to the 13 fixed items so earlier history entries are not listed
+            ' Trims the menu back to the 16 fixed items so earlier history entries are not listed
             ' twice.
             If .Count >= iTotal Then
                'Clean-up
@@ -281,7 +281,7 @@ Partial Public Class frmVELLENOTerminal
                tsmiCurrent.Name = I.ToString
                .Add(tsmiCurrent)
                ' iTotal - 1 is the index of the item just added, so the first entry lands at index
-               ' 13.
+               ' 16.
                .Item(iTotal - 1).Visible = True
                ' Entries whose file no longer exists stay listed but are disabled.
                If System.IO.File.Exists(strFile_History(I)) Then
@@ -291,8 +291,8 @@ Partial Public Class frmVELLENOTerminal
                End If
             Next
          Else
-            .Item(iTotal).Enabled = False
-            .Item(iTotal).Visible = False
+            .Item(iTotal - 1).Enabled = False
+            .Item(iTotal - 1).Visible = False
          End If
       End With
       Exit Sub
@@ -622,6 +622,14 @@ FillFileHistoryErr:
                System.Windows.Forms.Clipboard.SetText(strTerm, TextDataFormat.Text)
             End If
          End With
+      End If
+   End Sub
+
+   ' Delete and Select All are the editor's own menu items of the same names.
+   Private Sub delete_Click(ByVal sender As Object, ByVal e As EventArgs) _
+   Handles delete.Click, selall.Click
+      If ActiveWindow.Type = WinType.Editor Then
+         CTLe(iActiveDoc).mnuEdit_ItemClicked(sender, New ToolStripItemClickedEventArgs(sender))
       End If
    End Sub
 

@@ -185,7 +185,7 @@ Public Class userctlEditor
                                  MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "WARNING!", False, "")
                                 bSU_Warning = True
                             End If
-                            e.Handled = True
+                            e.SuppressKeyPress = True ' Mono would add its own line break
                         Case 46 'Delete
                             If bSHIFT_KEY Then
                                 .Cut()
