@@ -1,0 +1,110 @@
+Imports System.IO
+Imports CanAdapter
+Imports prgCyriRioCANopenUtility
+Imports prgCyriRioCANopenUtility.Module1
+Imports Tests.CANopenTests
+
+''' <summary>
+''' Part 003's tools (remap, firmware upgrade, NVM, advanced monitor, encoder sync tests, menus)
+''' through its own screens against the simulated node, with the helpers of CANopenTests.
+''' </summary>
+Public Class CANopenToolsTests
+    <Fact>
+    Public Sub N7_PositionMoveFromOperationEnabledKeepsTheDriveEnabled()
+        Open()
+        Node(&H6040, 0).Value = &HF
+        Node(&H6041, 0).Value = &H27
+        Simple.TextBox_Set_Pos_Vel.Text = "500"
+        Simple.Button_Go.PerformClick()
+        Assert.True(Pump(Function() Node(&H607A, 0).Value = 500))
+        Assert.Equal(&H27L, Node(&H6041, 0).Value)
+    End Sub
+
+    ''' <summary>The remap through its menu item: the drive check, then the remap and its result.</summary>
+    Private Shared Function Remap(iM As Long) As Form2_Remap
+        Open()
+        Node(&H5162, 2).Value = iM
+        Simple.RemapToolStripMenuItem.PerformClick()
+        Dim f As Form2_Remap = Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form2_Remap
+        Assert.False(Adv.CheckMonitorSdo.Checked)
+        f.btnReMap.PerformClick()
+        Assert.Equal("Part Number = MDM-CAN-23", f.txtBoxResults.Text)
+        f.btnReMap.PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub N11_RemapSucceedsOnGoodEncoderValues_FailsOnOthers()
+        Dim f As Form2_Remap = Remap(11)
+        Assert.Equal("Successfully remapped!", f.lblMessage.Text)
+        Assert.Contains("New Map Value = 6", f.txtBoxResults.Text)
+        Assert.Equal(50000L, Node(&H6083, 0).Value)
+        f.btnCancel.PerformClick()
+        Assert.True(Adv.CheckMonitorSdo.Checked)
+        f = Remap(9)
+        Assert.StartsWith("Failed to remap!", f.lblMessage.Text)
+        f.btnCancel.PerformClick()
+    End Sub
+
+    ''' <summary>Starts the program as the README does, hiding the test's own simple screen.</summary>
+    Private Shared Function StartProgram() As Process
+        Simple.Hide()
+        Dim exe As String = Path.Combine(Top(), "003_prgCyriRioCANopenUtility/src/bin/Debug/net48/prgCyriRioCANopenUtility.exe")
+        Return Process.Start(New ProcessStartInfo("mono", exe) With {.UseShellExecute = False, .WorkingDirectory = Path.GetTempPath()})
+    End Function
+
+    Private Shared Function Window(name As String) As String
+        Dim w As String = ""
+        WaitFor(Function()
+                    w = X("search --onlyvisible --name ""^" & name & "$""")
+                    Return w <> ""
+                End Function, 30)
+        Return w
+    End Function
+
+    <Fact>
+    Public Sub N16_UtilitiesStartsItsProgram_AboutNamesThisOne()
+        Dim p As Process = StartProgram()
+        Try
+            Dim screen As String = Window("CANopen Interface")
+            Threading.Thread.Sleep(2000)
+            X("mousemove --window " & screen & " 276 13 click 1")
+            Threading.Thread.Sleep(1000)
+            X("mousemove --window " & screen & " 345 37 click 1")
+            Assert.NotEqual("", Window("Pulse and Direction Interface"))
+            EndStartedPrograms(p)
+            X("mousemove --window " & screen & " 342 13 click 1")
+            Threading.Thread.Sleep(1000)
+            X("mousemove --window " & screen & " 362 37 click 1")
+            Assert.NotEqual("", Window("About CyriRio CANopen Utility"))
+        Finally
+            EndStartedPrograms(p)
+            p.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>Ends the programs the program under test started (its child processes).</summary>
+    Private Shared Sub EndStartedPrograms(p As Process)
+        For Each d As String In Directory.GetDirectories("/proc")
+            Dim stat As String = ""
+            Try : stat = File.ReadAllText(d & "/stat") : Catch : End Try
+            If stat <> "" AndAlso stat.Substring(stat.LastIndexOf(")") + 2).Split(" "c)(1) = p.Id.ToString() Then Process.GetProcessById(CInt(Path.GetFileName(d))).Kill()
+        Next
+        Threading.Thread.Sleep(1000)
+    End Sub
+
+    <Fact>
+    Public Sub FileExitEndsTheProgram()
+        Dim p As Process = StartProgram()
+        Try
+            Dim shell As String = Window("LMD CanOpen")
+            Window("CANopen Interface")
+            X("mousemove --window " & shell & " 29 14 click 1")
+            Threading.Thread.Sleep(1000)
+            X("mousemove --window " & shell & " 61 134 click 1")
+            Assert.True(p.WaitForExit(15000))
+        Finally
+            If Not p.HasExited Then p.Kill()
+        End Try
+    End Sub
+End Class
