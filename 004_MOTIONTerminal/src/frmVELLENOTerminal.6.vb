@@ -625,6 +625,14 @@ FillFileHistoryErr:
       End If
    End Sub
 
+   ' Delete and Select All are the editor's own menu items of the same names.
+   Private Sub delete_Click(ByVal sender As Object, ByVal e As EventArgs) _
+   Handles delete.Click, selall.Click
+      If ActiveWindow.Type = WinType.Editor Then
+         CTLe(iActiveDoc).mnuEdit_ItemClicked(sender, New ToolStripItemClickedEventArgs(sender))
+      End If
+   End Sub
+
    Private Sub mnuUpgrade_MouseUp(ByVal sender As Object, ByVal e As EventArgs) _
    Handles mnuUpgrade.MouseUp
       Dim strMsg As String = ""
