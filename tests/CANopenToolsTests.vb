@@ -103,6 +103,30 @@ Public Class CANopenToolsTests
         Advanced(Function() True, Adv.Cmd1Exercise)
     End Sub
 
+    <Fact>
+    Public Sub N15_AutoSyncTestsFromTheToolsMenuPrintPassAndFailLines()
+        Open()
+        Adv.CheckMonitorSdo.Checked = False
+        Dim shell As frmMDImain = Global.prgCyriRioCANopenUtility.My.MyProject.Forms.frmMDImain
+        shell.AutoSyncToolStripMenuItem.PerformClick()
+        Dim f As Form15 = Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form15
+        Assert.True(f.IsMdiChild)
+        f.MdiParent = Nothing                        ' the shell is not shown here: show it on its own
+        f.Show()
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub() If f.CmdContinue.Tag = "wait" Then f.CmdContinue.PerformClick()
+        t.Start()
+        f.Cmd2EncoderAutoSyncTiming.PerformClick()
+        Assert.StartsWith("1  Pass: Expect =-10000, Actual =-10000", f.RichTextBox1.Text)
+        Assert.Contains("8  Fail: Expect =300", f.RichTextBox1.Text)
+        f.Cmd1EncoderSyncMethods.PerformClick()
+        t.Dispose()
+        Assert.Contains("3  Pass: Expect =56, Actual =56", f.RichTextBox1.Text)
+        Assert.Contains("5  Fail: Expect =10500, Actual =0", f.RichTextBox1.Text)
+        Assert.Contains("7  Pass: Expect =-10000, Actual =-10000", f.RichTextBox1.Text)
+        f.Hide()
+    End Sub
+
     ''' <summary>Starts the program as the README does, hiding the test's own simple screen.</summary>
     Private Shared Function StartProgram() As Process
         Simple.Hide()

@@ -52,6 +52,7 @@ Partial Class frmMDImain
         Me.ToolsMenu = New System.Windows.Forms.ToolStripMenuItem
         Me.OptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.AdvancedToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.AutoSyncToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.WindowsMenu = New System.Windows.Forms.ToolStripMenuItem
         Me.CascadeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.TileVerticalToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -281,7 +282,7 @@ Partial Class frmMDImain
         '
         'ToolsMenu
         '
-        Me.ToolsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OptionsToolStripMenuItem, Me.AdvancedToolStripMenuItem})
+        Me.ToolsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OptionsToolStripMenuItem, Me.AdvancedToolStripMenuItem, Me.AutoSyncToolStripMenuItem})
         Me.ToolsMenu.Name = "ToolsMenu"
         Me.ToolsMenu.Size = New System.Drawing.Size(46, 20)
         Me.ToolsMenu.Text = "&Tools"
@@ -299,6 +300,12 @@ Partial Class frmMDImain
         Me.AdvancedToolStripMenuItem.Name = "AdvancedToolStripMenuItem"
         Me.AdvancedToolStripMenuItem.Size = New System.Drawing.Size(161, 22)
         Me.AdvancedToolStripMenuItem.Text = "&Advanced mode"
+        '
+        'AutoSyncToolStripMenuItem
+        '
+        Me.AutoSyncToolStripMenuItem.Name = "AutoSyncToolStripMenuItem"
+        Me.AutoSyncToolStripMenuItem.Size = New System.Drawing.Size(161, 22)
+        Me.AutoSyncToolStripMenuItem.Text = "Encoder auto-sync &tests"
         '
         'WindowsMenu
         '
@@ -553,5 +560,6 @@ Partial Class frmMDImain
     Friend WithEvents StatusBarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolsMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AdvancedToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AutoSyncToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
 End Class

@@ -213,6 +213,11 @@ Public Class frmMDImain
         End If
     End Sub
 
+    ''' <summary>Form15 is a child of this window and tests the node whose id the advanced screen holds.</summary>
+    Private Sub AutoSyncToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoSyncToolStripMenuItem.Click
+        Form15.Show()
+    End Sub
+
     Private Sub HelpToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripButton.Click
         Call AboutToolStripMenuItem_Click(sender, e)
     End Sub

@@ -1,7 +1,9 @@
 ' Stand-in for the CANopen motor node on the far side of the adapter: a plain simulated node with
 ' an object dictionary in memory. It answers only at its own bit rate and node id, sends its
 ' boot-up frame on an NMT reset, serves SDO expedited and segmented uploads and expedited
-' downloads, aborts unknown objects, and moves 6041h through the CiA 402 states on 6040h writes.
+' downloads, aborts unknown objects, and moves 6041h through the CiA 402 states on 6040h writes;
+' with operation enabled, a rising controlword bit 4 moves 6064h to the set-point (607Ah), or homes
+' it in mode 6 (at minus 607Ch, the encoder count 5231h a 25th of it).
 ' It sends nothing unprompted. Settings (environment): CANNODE_BAUD in kbit/s (default 250),
 ' CANNODE_ID in hex (default 41), CANNODE_INPUTS in hex (60FDh, default 0), CANNODE_LOG a file
 ' that gets one line per SDO download, 1010h/1011h save and restore its numbers for the next NMT
@@ -37,6 +39,7 @@ Public Class CanNode
         Add(&H1011, 1, 4, 1)
         Add(&H100A, 0, 0, 0, "V5.43")
         Add(&H1018, 1, 4, &H21B)
+        Add(&H2031, 0, 1, 0)
         Add(&H2212, 0, 4, 0)
         Add(&H5001, 1, 4, 5)
         Add(&H5002, 1, 0, 0, "SN0042317")
@@ -50,6 +53,8 @@ Public Class CanNode
         Add(&H5162, 2, 1, enc)
         Add(&H5215, 0, 4, 0)
         Add(&H5216, 0, 4, 0)
+        Add(&H522D, 0, 4, 0)
+        Add(&H5231, 0, 4, 0)
         Add(&H5246, 0, 1, 0)
         Add(&H6040, 0, 2, 0)
         Add(&H6041, 0, 2, &H40)
@@ -60,6 +65,8 @@ Public Class CanNode
         Add(&H607A, 0, 4, 0)
         Add(&H6083, 0, 4, 50000)
         Add(&H6084, 0, 4, 50000)
+        Add(&H607C, 0, 4, 0)
+        Add(&H6098, 0, 1, 0)
         Add(&H60FD, 0, 4, CLng("&H" & If(Environment.GetEnvironmentVariable("CANNODE_INPUTS"), "0")))
         Add(&H60FE, 1, 4, 0)
         Add(&H60FF, 0, 4, 0)
@@ -156,9 +163,14 @@ Public Class CanNode
                 If index = &H1011 AndAlso v = &H64616F6C Then Nvm = New Dictionary(Of Integer, Long)(Defaults) ' "load"
                 If index = &H1010 OrElse index = &H1011 Then e.Value = 1         ' saves/restores on command
                 If index = &H6040 AndAlso (v And &H10) <> 0 AndAlso Dict(&H604100).Value = &H27 Then
-                    Dim p As Long = Dict(&H607A00).Value                        ' new set-point: move there
+                    Dim p As Long = Dict(If(Dict(&H606100).Value = 6, &H607C00, &H607A00)).Value
                     If p > &H7FFFFFFF Then p -= &H100000000
-                    Dict(&H606400).Value = If((v And &H40) <> 0, Dict(&H606400).Value + p, p)
+                    If Dict(&H606100).Value = 6 Then                            ' homing: home at minus the offset
+                        Dict(&H606400).Value = -p
+                        Dict(&H523100).Value = -p \ 25                            ' 25 position units per encoder count
+                    Else                                                        ' new set-point: move there
+                        Dict(&H606400).Value = If((v And &H40) <> 0, Dict(&H606400).Value + p, p)
+                    End If
                     Dict(&H221200).Value = Dict(&H606400).Value
                 End If
                 r(0) = &H60
