@@ -1,10 +1,32 @@
 Imports System.IO
+Imports System.Reflection
 Imports MT = MOTION_Terminal
+
+''' <summary>
+''' The controller stand-in behind a pty linked as Com9 in the folder the program works in (its
+''' own, once the main window has loaded).
+''' </summary>
+Public Class ControllerOnCom9
+    Implements IDisposable
+    Public ReadOnly Socat As Process
+    Public Sub New()
+        TerminalTests.MainWindow()
+        Socat = StartSerial(Path.Combine(Environment.CurrentDirectory, "Com9"), ControllerExe)
+    End Sub
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Socat.Kill()
+    End Sub
+End Class
 
 ''' <summary>004 MOTIONTerminal: the close and restart (T1, T14) and the terminal window (T2-T6).</summary>
 Public Class TerminalTests
+    Implements IClassFixture(Of ControllerOnCom9)
+
+    Public Sub New(standIn As ControllerOnCom9)
+    End Sub
+
     ' The main window as the program starts it (its default instance).
-    Private Shared Function MainWindow() As MT.frmVELLENOTerminal
+    Friend Shared Function MainWindow() As MT.frmVELLENOTerminal
         Dim f As MT.frmVELLENOTerminal = MT.My.MyProject.Forms.frmVELLENOTerminal
         If Not f.Visible Then
             MT.strApp_Dir = AppContext.BaseDirectory.TrimEnd("/"c)
@@ -54,5 +76,58 @@ Public Class TerminalTests
                                              End Sub)
         Assert.Empty(shown)
         Assert.Equal(before, Titles(f))
+    End Sub
+
+    ' A protected event raiser of a control or item (OnDoubleClick, OnKeyPress, ...).
+    Private Shared Sub Raise(target As Object, name As String, e As EventArgs)
+        target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+        Application.DoEvents()
+    End Sub
+
+    ' The first terminal window, its port opened on Com9 through the settings dialog (T2).
+    Private Shared Function ConnectedTerminal() As MT.userctlTerminal
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim t As MT.userctlTerminal = MT.NT(1).CTLt
+        If MT.ANSI_Win(1).Connected Then Return t
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim d As MT.frmCommSettings = MT.My.MyProject.Forms.frmCommSettings
+                                    If d.Visible Then
+                                        answer.Stop()
+                                        d.cboPort.SelectedItem = "COM9"
+                                        d.btnOK.PerformClick()
+                                    End If
+                                End Sub
+        answer.Start()
+        Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+        Return t
+    End Function
+
+    ' Typed keys as the terminal box gets them: Enter as a key down, the rest as characters.
+    Private Shared Sub Type(t As MT.userctlTerminal, text As String)
+        For Each c As Char In text
+            If c = vbCr Then
+                Raise(t.vellenoComm.rtfTerm, "OnKeyDown", New KeyEventArgs(Keys.Return))
+            Else
+                Raise(t.vellenoComm.rtfTerm, "OnKeyPress", New KeyPressEventArgs(c))
+            End If
+        Next
+    End Sub
+
+    Private Shared Function Shown(t As MT.userctlTerminal) As String
+        Return t.vellenoComm.rtfTerm.Text.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf)
+    End Function
+
+    ' T2/T3: the settings dialog lists the stand-in's port, the terminal opens it, typed commands
+    ' go out and the controller's replies are shown.
+    <Fact>
+    Public Sub TerminalOpensThePortChosenInItsSettingsAndShowsTheReplies()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Assert.Equal(9, MT.ANSI_Win(1).Port)
+        Assert.Equal("Port Open", t.tsslPortConnect.Text)
+        Assert.True(MainWindow().Enabled)          ' the dialog closed, not left the program disabled
+        Type(t, "X=7" & vbCr & "PR X" & vbCr)
+        Assert.True(WaitFor(Function() Shown(t).Contains("PR X" & vbLf & "7" & vbLf)), Shown(t))
     End Sub
 End Class

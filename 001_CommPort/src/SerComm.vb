@@ -1699,8 +1699,8 @@ WriteDisp_Error:
                 If SerPort.BytesToRead > 0 Then SerPort_DataReceived(SerPort, e)
                 Threading.Thread.Sleep(10)
             Loop
-        Catch ex As InvalidOperationException
-            ' The port was closed between the checks.
+        Catch ex As Exception
+            ' The port was closed between the checks, or its device is gone (IOException).
         End Try
     End Sub
 

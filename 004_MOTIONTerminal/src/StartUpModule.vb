@@ -617,7 +617,7 @@ Module StartUpModule
     Friend bTimer_OK As Boolean
 
     ' define global COMM setup variables for SEMA registry
-    Friend CommSettings As COMM_SETTINGS
+    Friend CommSettings As New COMM_SETTINGS
 
     ' used when connection has been initialized
     Friend bInitConn As Boolean

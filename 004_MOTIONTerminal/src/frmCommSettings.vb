@@ -68,6 +68,9 @@ Public Class frmCommSettings
         'Fill the Ports such as cboport.
         cboPort.Items.Clear()
         Dim strPorts() As String = System.IO.Ports.SerialPort.GetPortNames()
+        ' Mono lists /dev/tty* names, but a port opens as "Com" & number in the working folder:
+        ' the Com links there are listed too, and only names that give "COM" plus digits are kept.
+        strPorts = strPorts.Concat(IO.Directory.GetFiles(".", "Com*").Select(AddressOf IO.Path.GetFileName)).Where(Function(s) UCase(s) Like "COM#*").ToArray()
         For iIndex = 0 To strPorts.Length - 1
             strTemp = strPorts(iIndex)
             ' iSERct counts the ports found. Zero makes OK leave Port and Settings untouched.
@@ -216,7 +219,7 @@ Public Class frmCommSettings
         Dim strData As String = ""
 
         'Will parse the string and extract the port number.
-        strData = Mid(strPort, 1, 3)    'The first three characters are "COM".
+        strData = UCase(Mid(strPort, 1, 3))    'The first three characters are "COM".
         iEnd = strPort.Length
         For iIndex = 4 To iEnd
             strChar = Mid(strPort, iIndex, 1)
@@ -248,7 +251,7 @@ Public Class frmCommSettings
 
     'Change events
     Private Sub cboPort_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboPort.TextChanged, cboPort.SelectedIndexChanged
-        If cboPort.SelectedItem.ToString = "COM" & LocalCommSettings.Port.ToString Then
+        If cboPort.Text = "COM" & LocalCommSettings.Port.ToString Then
             '0xFFFFFFFE, Set Bit 1 to 0
             lChanges = lChanges And &HFFFFFFFEL
             cboPort.ForeColor = Black
@@ -785,8 +788,9 @@ Public Class frmCommSettings
         If WinSock.IsConnected Then
             WinSock.Disconnect(False)
         End If
-        ' btnOK has no DialogResult, so this Dispose is what closes the dialog.
-        Me.Dispose() 'clean up and close
+        ' btnOK has no DialogResult, so this Close is what closes the dialog. Disposing it inside its
+        ' modal loop leaves Mono's windows disabled and without keyboard; the caller disposes it.
+        Me.Close() 'clean up and close
     End Sub
 
     ''' <summary>
@@ -798,7 +802,7 @@ Public Class frmCommSettings
         CommSettings.Changed = False
         ''Main program will re-connect if required. 
         ANSI_Win(iActiveCom).Connected = bConnected
-        Me.Dispose() 'clean up and close
+        Me.Close() 'clean up and close
     End Sub
 
     Private Sub txtTermName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTermName.TextChanged

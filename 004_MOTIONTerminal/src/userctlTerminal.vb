@@ -282,6 +282,7 @@ Public Class userctlTerminal
             CommSettings.Changed = False
         End With
         frmCommSettings.ShowDialog(NT(iTComCt))
+        frmCommSettings.Dispose() ' the dialog closes itself; a disposed one is made new at the next show
         If CommSettings.Changed = True Then
             strCap = ANSI_Win(iTComCt).Window.Name
             ANSI_Win(iTComCt).Window.Name = CommSettings.Name
