@@ -127,6 +127,31 @@ Public Class CANopenToolsTests
         f.Hide()
     End Sub
 
+    <Fact>
+    Public Sub N12_FirmwareFileIsSentKeptAndReportsItsVersion_BadRecordRefused()
+        Open()
+        Simple.Button2.PerformClick()
+        Dim f As Form3 = Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form3
+        Assert.True(f.Visible)
+        Dim good As String = Path.Combine(Path.GetTempPath(), "CAN_MDI_V5.50.velleno")
+        File.WriteAllText(good, "S008000056352E3530D9" & vbCrLf & "S10B10000102030405060708C0" & vbCrLf & "S9031000EC" & vbCrLf)
+        f.txtFile.Text = good
+        f.cmdUpgrade.PerformClick()
+        Assert.EndsWith("Application version: V5.50" & vbCrLf, f.txtStatus.Text)
+        Assert.Equal(File.ReadAllText(good), Node(&H1F50, 1).Text)
+        Dim bad As String = Path.Combine(Path.GetTempPath(), "CAN_MDI_V5.51.velleno")
+        File.WriteAllText(bad, "S008000056352E3531D9" & vbCrLf & "S10B10000102030405060708C0" & vbCrLf)
+        f.txtFile.Text = bad
+        f.cmdUpgrade.PerformClick()
+        Assert.Contains("Upgrade failed", f.txtStatus.Text)
+        Assert.Equal("V5.50", Node(&H100A, 0).Text)
+        f.txtFile.Text = good
+        f.Close()
+        Assert.True(Adv.CheckMonitorSdo.Checked)
+        Simple.LoadInfoFromIniFile()
+        Assert.Equal(good, Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form3.txtFile.Text)
+    End Sub
+
     ''' <summary>Starts the program as the README does, hiding the test's own simple screen.</summary>
     Private Shared Function StartProgram() As Process
         Simple.Hide()

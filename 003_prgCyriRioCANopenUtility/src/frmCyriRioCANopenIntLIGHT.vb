@@ -371,7 +371,7 @@ Public Class frmCyriRioCANopenIntLIGHT
 
     ''' <summary>
     ''' Reads CANupgrader.ini from the user data folder and skips lines until the "[Start]Form3"
-    ''' marker. Keys are parsed until a blank line, but none are applied yet.
+    ''' marker. Keys are parsed until a blank line: Form3's place and file.
     ''' </summary>
     Public Sub LoadInfoFromIniFile()
 
@@ -417,9 +417,12 @@ Public Class frmCyriRioCANopenIntLIGHT
 
             Select Case sKeyWord
                 Case "Left" 'Left side of window
+                    Form3.Left = Val(sRightStr)
                 Case "Top" 'Top side of window
+                    Form3.Top = Val(sRightStr)
                 Case "PgmList" 'List of programs on screen of this form
                 Case "PgmText" 'Content of programs on screen of this form
+                    Form3.txtFile.Text = sRightStr
 
             End Select
         Loop Until sLine = ""  '  'Repeat until the last text line

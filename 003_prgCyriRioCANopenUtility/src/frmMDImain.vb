@@ -24,6 +24,11 @@ Public Class frmMDImain
         ChildForm.Show()
     End Sub
 
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+        Form3.Show()
+        Form3.cmdOpen_Click(sender, e)
+    End Sub
+
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         Dim SaveFileDialog As New SaveFileDialog
         Dim FileName As String

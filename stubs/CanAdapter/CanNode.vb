@@ -3,7 +3,9 @@
 ' boot-up frame on an NMT reset, serves SDO expedited and segmented uploads and expedited
 ' downloads, aborts unknown objects, and moves 6041h through the CiA 402 states on 6040h writes;
 ' with operation enabled, a rising controlword bit 4 moves 6064h to the set-point (607Ah), or homes
-' it in mode 6 (at minus 607Ch, the encoder count 5231h a 25th of it).
+' it in mode 6 (at minus 607Ch, the encoder count 5231h a 25th of it). A firmware upgrade is an
+' S-record text downloaded (segmented) to 1F50h.1; 1F51h.1 = 1 starts it: good records make their
+' S0 header the application version (100Ah), bad ones are refused.
 ' It sends nothing unprompted. Settings (environment): CANNODE_BAUD in kbit/s (default 250),
 ' CANNODE_ID in hex (default 41), CANNODE_INPUTS in hex (60FDh, default 0), CANNODE_LOG a file
 ' that gets one line per SDO download, 1010h/1011h save and restore its numbers for the next NMT
@@ -26,6 +28,8 @@ Public Class CanNode
     Public ReadOnly Dict As New Dictionary(Of Integer, Entry)
 
     Private Upload As Byte()
+    Private Download As List(Of Byte)
+    Private DownloadKey As Integer
     Private UploadAt As Integer
 
     Public Sub New()
@@ -39,6 +43,8 @@ Public Class CanNode
         Add(&H1011, 1, 4, 1)
         Add(&H100A, 0, 0, 0, "V5.43")
         Add(&H1018, 1, 4, &H21B)
+        Add(&H1F50, 1, 0, 0, "")
+        Add(&H1F51, 1, 1, 0)
         Add(&H2031, 0, 1, 0)
         Add(&H2212, 0, 4, 0)
         Add(&H5001, 1, 4, 5)
@@ -145,7 +151,21 @@ Public Class CanNode
                     Array.Copy(BitConverter.GetBytes(e.Value), 0, r, 4, e.Size)
                 End If
                 Return r
-            Case &H20   ' expedited download, size in bits 2-3
+            Case &H0    ' download segment: 7 bytes less the unused ones, bit 0 ends it
+                If Download Is Nothing Then Return Abort(r, &H5040001)
+                Download.AddRange(d.Skip(1).Take(7 - ((d(0) >> 1) And 7)))
+                If (d(0) And 1) <> 0 Then
+                    Dict(DownloadKey).Text = Text.Encoding.ASCII.GetString(Download.ToArray())
+                    Download = Nothing
+                End If
+                Return New Byte() {CByte(&H20 Or (d(0) And &H10)), 0, 0, 0, 0, 0, 0, 0}
+            Case &H20   ' expedited download, size in bits 2-3; or a segmented one's start
+                If (d(0) And 2) = 0 AndAlso Dict.TryGetValue(key, e) AndAlso e.Size = 0 Then
+                    Download = New List(Of Byte)
+                    DownloadKey = key
+                    r(0) = &H60
+                    Return r
+                End If
                 If (d(0) And 3) <> 3 Then Return Abort(r, &H5040001)
                 If Not Dict.TryGetValue(key, e) OrElse e.Size = 0 Then Return Abort(r, &H6020000)
                 Dim n As Integer = 4 - ((d(0) >> 2) And 3)
@@ -153,6 +173,11 @@ Public Class CanNode
                 For i As Integer = n - 1 To 0 Step -1
                     v = v * 256 + d(4 + i)
                 Next
+                If index = &H1F51 AndAlso v = 1 Then                            ' start the downloaded program
+                    Dim version As String = Firmware(Dict(&H1F5001).Text)
+                    If version Is Nothing Then Return Abort(r, &H8000020)
+                    Dict(&H100A00).Text = version
+                End If
                 e.Value = v
                 Dim log As String = Environment.GetEnvironmentVariable("CANNODE_LOG")
                 If log <> "" Then File.AppendAllText(log, Hex(index) & "h." & d(3) & " = " & Hex(v) & "h" & Environment.NewLine)
@@ -177,6 +202,23 @@ Public Class CanNode
                 Return r
         End Select
         Return Abort(r, &H5040001)
+    End Function
+
+    ''' <summary>The S0 header of an S-record image, or Nothing if a record is bad or none holds data.</summary>
+    Private Shared Function Firmware(s19 As String) As String
+        Dim version As String = Nothing, data As Boolean
+        For Each line As String In s19.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            If line.Length < 10 OrElse line.Length Mod 2 = 1 OrElse line(0) <> "S"c Then Return Nothing
+            Dim b As New List(Of Integer), x As Integer
+            For i As Integer = 2 To line.Length - 2 Step 2
+                If Not Integer.TryParse(line.Substring(i, 2), Globalization.NumberStyles.HexNumber, Nothing, x) Then Return Nothing
+                b.Add(x)
+            Next
+            If b(0) <> b.Count - 1 OrElse (b.Sum() And &HFF) <> &HFF Then Return Nothing
+            If line(1) = "0"c Then version = String.Concat(b.Skip(3).Take(b.Count - 4).Select(Function(c) ChrW(c)))
+            If "123".Contains(line(1)) Then data = True
+        Next
+        Return If(data, version, Nothing)
     End Function
 
     Private Shared Function Abort(r As Byte(), code As Integer) As Byte()
