@@ -98,4 +98,61 @@ Public Class CommPortTests
         Assert.Contains("Q" & vbCrLf & "?", Encoding.ASCII.GetString(Term.Input))
         Term.PortOpen = False
     End Sub
+
+    ' Runs the job and closes the message boxes it shows; returns how many there were.
+    Private Shared Function Boxes(job As Action) As Integer
+        Dim n As Integer = 0
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
+                                   n += 1
+                                   f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        job()
+        Application.DoEvents()
+        t.Dispose()
+        Return n
+    End Function
+
+    Private Sub Show(text As String)
+        Term.Disp = Encoding.ASCII.GetBytes(text.Replace("ESC", Chr(27)))
+    End Sub
+
+    ' C3: text and sequences in one call act in their order; cursor moves without a ';' or to the
+    ' last row, and tabs, give no error; Input holds just the bytes received.
+    <Fact>
+    Public Sub ShowsTextAndSequencesOfOneCallInTheirOrder()
+        Term.TerminalVisible = True
+        Term.ScrollRows = 100
+        Term.TabSize = 4
+        Show("ESC[1;31mRED ESC[0m plain")
+        Assert.Equal("RED  plain", Term.ctlText)
+        Term.rtfTerm.Select(1, 1)
+        Assert.Equal(Color.FromArgb(128, 0, 0).ToArgb(), Term.rtfTerm.SelectionColor.ToArgb())
+        Term.rtfTerm.Select(6, 1)
+        Assert.NotEqual(Color.FromArgb(128, 0, 0).ToArgb(), Term.rtfTerm.SelectionColor.ToArgb())
+
+        Assert.Equal(0, Boxes(Sub()
+                                  Term.rtfTerm.Clear()
+                                  Show("abc ESC[1;1H X")
+                                  Assert.Equal(" Xabc ", Term.ctlText)
+                                  Term.rtfTerm.Clear()
+                                  Show("ab" & vbTab & "c")
+                                  Assert.Equal("ab  c", Term.ctlText)
+                                  Term.rtfTerm.Clear()
+                                  Show("one" & vbCr & "two" & vbCr & "three")
+                                  Show("ESC[HY ESC[2HZ ESC[3;2HW")
+                              End Sub))
+        Assert.Equal("Y one  " & vbLf & "Z two" & vbLf & "tWhree", Lines(Term.ctlText))
+
+        Term.CommPort = 7
+        Term.AutoProcess = SerComm.VELLENO_AUTOPROCESS.KEYBOARD
+        Term.PortOpen = True
+        Term.Output = "X=5" & vbCr
+        Assert.True(WaitFor(Function() Term.InBufferCount >= 6))
+        Assert.Equal("X=5" & vbCrLf & ">", Encoding.ASCII.GetString(Term.Input))
+        Term.PortOpen = False
+    End Sub
 End Class

@@ -84,22 +84,28 @@ Public Class TerminalTests
         Application.DoEvents()
     End Sub
 
-    ' The first terminal window, its port opened on Com9 through the settings dialog (T2).
-    Private Shared Function ConnectedTerminal() As MT.userctlTerminal
-        Dim f As MT.frmVELLENOTerminal = MainWindow()
-        Dim t As MT.userctlTerminal = MT.NT(1).CTLt
-        If MT.ANSI_Win(1).Connected Then Return t
+    ' Answers the terminal settings dialog that open() shows: change() sets its controls, then Set.
+    Private Shared Sub Settings(change As Action(Of MT.frmCommSettings), open As Action)
         Dim answer As New Timer With {.Interval = 200}
         AddHandler answer.Tick, Sub()
                                     Dim d As MT.frmCommSettings = MT.My.MyProject.Forms.frmCommSettings
                                     If d.Visible Then
                                         answer.Stop()
-                                        d.cboPort.SelectedItem = "COM9"
+                                        change(d)
                                         d.btnOK.PerformClick()
                                     End If
                                 End Sub
         answer.Start()
-        Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        open()
+        answer.Dispose()
+    End Sub
+
+    ' The first terminal window, its port opened on Com9 through the settings dialog (T2).
+    Private Shared Function ConnectedTerminal() As MT.userctlTerminal
+        MainWindow()
+        Dim t As MT.userctlTerminal = MT.NT(1).CTLt
+        If MT.ANSI_Win(1).Connected Then Return t
+        Settings(Sub(d) d.cboPort.SelectedItem = "COM9", Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty))
         Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         Return t
     End Function
@@ -129,5 +135,22 @@ Public Class TerminalTests
         Assert.True(MainWindow().Enabled)          ' the dialog closed, not left the program disabled
         Type(t, "X=7" & vbCr & "PR X" & vbCr)
         Assert.True(WaitFor(Function() Shown(t).Contains("PR X" & vbLf & "7" & vbLf)), Shown(t))
+    End Sub
+
+    ' T3: the display options set in Edit > Preferences > Terminal Settings apply to the replies:
+    ' control characters shown as hex.
+    <Fact>
+    Public Sub RepliesShowTheDisplayOptionsSetInThePreferences()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim menu As Action = Sub() Raise(f.tsmTerminal, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Settings(Sub(d) d.ckbCtlCharsDecode.Checked = True, menu)
+        Try
+            Type(t, "X=7" & vbCr & "PR X" & vbCr)
+            Assert.True(WaitFor(Function() Shown(t).Contains("PR X<0D><0A>7<0D><0A>>")), Shown(t))
+        Finally
+            Settings(Sub(d) d.ckbCtlCharsDecode.Checked = False, menu)
+        End Try
+        Assert.True(MT.ANSI_Win(1).Connected)
     End Sub
 End Class

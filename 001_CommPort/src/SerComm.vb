@@ -504,7 +504,7 @@ Public Class SerComm
   <System.ComponentModel.Browsable(False)> _
     Public ReadOnly Property Input() As Byte()
         Get
-            Dim b(SerPort.BytesToRead) As Byte
+            Dim b(SerPort.BytesToRead - 1) As Byte
             SerPort.Read(b, 0, b.Length)
             Return b
         End Get
@@ -843,6 +843,7 @@ Public Class SerComm
                 If _iAutoProcess = VELLENO_AUTOPROCESS.SERIAL Or _iAutoProcess = VELLENO_AUTOPROCESS.BOTH Then
                     b = u.GetBytes(Chr(e.KeyCode))
                     If SerPort.IsOpen Then SerPort.Write(b, 0, b.Length)
+                    e.SuppressKeyPress = True ' sent here, not again by KeyPress
                 Else
                     RaiseEvent KeyDown(sender, e)
                 End If
@@ -1028,8 +1029,8 @@ Public Class SerComm
     End Function
     ''' <summary>
     ''' Writes received bytes into the terminal window at the tracked position TP. Printable
-    ''' characters are collected in strChars and inserted in one step at the end. Control characters
-    ''' and ESC [ commands act on the box as they are met. The escape state lives in fields, so a
+    ''' characters are collected in strChars and inserted before a backspace, tab or ESC acts and at
+    ''' the end. Control characters and ESC [ commands act on the box as they are met. The escape state lives in fields, so a
     ''' command split across two calls is continued by the next call. Nothing is done while
     ''' TerminalVisible is False.
     ''' </summary>
@@ -1081,6 +1082,7 @@ Public Class SerComm
                         Case 8 ' Backspace
                             ' The character before the caret is removed at once through the RTF
                             ' selection, not buffered like printable text.
+                            InsertChars()
                             .SelectionStart -= 1
                             .SelectionLength = 1
                             .SelectedRtf = ""
@@ -1092,8 +1094,10 @@ Public Class SerComm
                             ' start of the text. Caret 5 with tab size 4 gives 5 Mod 4 = 1, so 3
                             ' spaces. TabSize is 0 until set, and Mod 0 raises an error that the
                             ' handler reports.
+                            InsertChars()
                             iTempVal = (.SelectionStart - iLastCol) Mod iTabSize
                             .SelectedText = Space(iTabSize - iTempVal)
+                            strX = ""
                         Case 12 ' form feed
                         ' The LF itself is never inserted. Line breaks come from CR, which falls
                         ' to Case Else and is printed. When the box holds ScrollRows lines or
@@ -1117,6 +1121,7 @@ Public Class SerComm
                         ' ESC drops any unfinished command and starts a new one. strESC_Cmd keeps
                         ' the ESC itself, so after ESC [ the parameters start at character 3.
                         Case 27 ' Escape initiates a Terminal Screen Control Command
+                            InsertChars()
                             bESC_Seq = True
                             bESC_Rdy = False
                             strESC_Cmd = strX
@@ -1229,6 +1234,8 @@ Public Class SerComm
                                         SetCursor(TP)
 
                                     Case 72, 70 ' H, F
+                                        ' ESC [ H is row 1, column 1; ESC [ 3 H is row 3, column 1.
+                                        If InStr(strESC_Cmd, ";") = 0 Then strESC_Cmd = Replace(strESC_Cmd, strX, If(Len(strESC_Cmd) = 3, "1", "") & ";1" & strX)
                                         FindSemi(strESC_Cmd)
                                         If iSemi(1) > 3 Then
 
@@ -1244,10 +1251,13 @@ Public Class SerComm
                                             End If
                                             TP.RowNo = iNumRows
 
-                                            iTotalChars = .GetFirstCharIndexFromLine(TP.RowNo + 1) - .GetFirstCharIndexFromLine(TP.RowNo) - 1
+                                            ' The last row has no next row (-1): its end is the text's end.
+                                            m = .GetFirstCharIndexFromLine(TP.RowNo + 1)
+                                            If m < 0 Then m = .TextLength + 1
+                                            iTotalChars = m - .GetFirstCharIndexFromLine(TP.RowNo) - 1
 
                                             If TP.ColNo + iNumChars > iTotalChars Then
-                                                .SelectionStart = .GetFirstCharIndexFromLine(TP.RowNo + 1) - 1
+                                                .SelectionStart = m - 1
                                                 .SelectionLength = 0
                                                 .SelectedText = Space(TP.ColNo + iNumChars - iTotalChars)
                                             End If
@@ -1465,20 +1475,7 @@ Public Class SerComm
                     strChars = strChars & strX
                 Next iChar
 
-                ' True converts to -1, with all bits set, so this And gives the text length when
-                ' nothing is selected and 0 otherwise. Buffered text is inserted only while the
-                ' selection is empty.
-                If Len(strChars) And (.SelectionLength = 0) Then
-
-                    .SelectedText = strChars
-
-                    ' TP follows the caret after the insert, so the next call continues where this
-                    ' one stopped.
-                    lLastChar = .GetFirstCharIndexOfCurrentLine()
-                    TP.RowNo = .GetLineFromCharIndex(.SelectionStart)
-                    TP.ColNo = .SelectionStart - lLastChar
-
-                End If
+                InsertChars()
 
             End With
         End If
@@ -1492,6 +1489,28 @@ WriteDisp_Error:
         ' error partway through a command.
         rtfTerm.SelectionLength = 0
         Resume Next
+    End Sub
+
+    ''' <summary>
+    ''' Inserts the text collected in strChars at the caret and empties it.
+    ''' </summary>
+    Private Sub InsertChars()
+        With rtfTerm
+            ' True converts to -1, with all bits set, so this And gives the text length when
+            ' nothing is selected and 0 otherwise. Buffered text is inserted only while the
+            ' selection is empty.
+            If Len(strChars) And (.SelectionLength = 0) Then
+
+                .SelectedText = strChars
+
+                ' TP follows the caret after the insert, so the next call continues where this
+                ' one stopped.
+                TP.RowNo = .GetLineFromCharIndex(.SelectionStart)
+                TP.ColNo = .SelectionStart - .GetFirstCharIndexOfCurrentLine()
+
+            End If
+        End With
+        strChars = ""
     End Sub
 
     ''' <summary>
