@@ -153,4 +153,36 @@ Public Class TerminalTests
         End Try
         Assert.True(MT.ANSI_Win(1).Connected)
     End Sub
+
+    ' T5: F1 set in its dialog (right click) to PR X^M sends PR X and CR when pressed, and the
+    ' preferences keep it.
+    <Fact>
+    Public Sub FunctionKeySetInItsDialogSendsItsTextAndIsSaved()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim d As MT.frmFuncKeys = MT.My.MyProject.Forms.frmFuncKeys
+                                    If d.Visible Then
+                                        answer.Stop()
+                                        d.txtF0Caption.Text = "Print X"
+                                        d.txtF0Contents.Text = "PR X^M"
+                                        d.btnDone.PerformClick()
+                                    End If
+                                End Sub
+        answer.Start()
+        Raise(t.tsbF1, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        answer.Dispose()
+        Assert.Equal("Print X", t.tsbF1.Text)
+        Assert.True(MainWindow().Enabled)
+        Type(t, "X=8" & vbCr)
+        Raise(t.tsbF1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.True(WaitFor(Function() Shown(t).Contains("PR X" & vbLf & "8" & vbLf)), Shown(t))
+
+        MT.strINI_FileName = Path.Combine(Path.GetTempPath(), "fkeys_" & Guid.NewGuid.ToString("N") & ".ltm")
+        MT.WriteSetupInfo()
+        MT.ANSI_Win(1).FuncKey(0).Data = ""
+        MT.ReadSetupInfo()
+        Assert.Equal("PR X^M", MT.ANSI_Win(1).FuncKey(0).Data)
+        File.Delete(MT.strINI_FileName)
+    End Sub
 End Class

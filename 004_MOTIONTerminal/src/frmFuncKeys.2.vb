@@ -11,7 +11,7 @@ Partial Public Class frmFuncKeys
     End Sub
 
     Private Sub btnCancel_Click1(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
-        Dispose()
+        Close()
     End Sub
 
     ''' <summary>
@@ -33,7 +33,7 @@ Partial Public Class frmFuncKeys
             ' half-copied group.
             NT(iActiveCom).CTLt.Fill_Func_Keys()
         End With
-        Dispose()
+        Close() ' FormClosing disposes it; disposed inside its modal loop Mono leaves the windows disabled
 
     End Sub
 
