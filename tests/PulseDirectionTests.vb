@@ -37,7 +37,7 @@ Public Class PulseDirectionTests
 
     ''' <summary>
     ''' Runs a job while a timer answers its modal dialogs: it types the file name where one is
-    ''' asked and clicks the named button, or else the last one.
+    ''' asked and clicks the named button (one of several names split by |), or else the last one.
     ''' </summary>
     Friend Sub Answering(button As String, job As Action, Optional fileName As String = Nothing)
         Dim t As New Timer With {.Interval = 300}
@@ -53,7 +53,7 @@ Public Class PulseDirectionTests
                                    If fileName IsNot Nothing Then
                                        For Each c In all.OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle <> ComboBoxStyle.DropDownList).Take(1) : c.Text = fileName : Next
                                    End If
-                                   Dim b = all.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = button)
+                                   Dim b = all.OfType(Of Button)().FirstOrDefault(Function(x) button.Split("|"c).Contains(x.Text.Replace("&", "")))
                                    Dialogs.Add(f.Text & If(b Is Nothing, " (unanswered)", ""))
                                    If b Is Nothing Then b = all.OfType(Of Button)().LastOrDefault()
                                    If b IsNot Nothing Then f.BeginInvoke(New Action(AddressOf b.PerformClick)) ' so the tick ends and answers a dialog this click opens

@@ -51,4 +51,44 @@ Public Class PulseDirectionToolsTests
         Assert.True(tips.IsBalloon)
         Main.mnuToolBalloonType.PerformClick()
     End Sub
+
+    ''' <summary>Writes an Intel-HEX file whose data holds the firmware id and version, and returns its path.</summary>
+    Private Function FirmwareFile(version As String, Optional badLine As Integer = 0) As String
+        Dim image As Byte() = Text.Encoding.ASCII.GetBytes("boot" & Chr(0) & version & " pulse/direction firmware")
+        Dim lines As New List(Of String)
+        For a As Integer = 0 To image.Length - 1 Step 16
+            lines.Add(HexRecord(a, 0, image.Skip(a).Take(16).ToArray()))
+        Next
+        lines.Add(HexRecord(0, 1, {}))
+        If badLine > 0 Then lines(badLine - 1) = lines(badLine - 1).Substring(0, lines(badLine - 1).Length - 2) & "00"
+        Dim file As String = Path.Combine(Path.GetTempPath(), "i11-" & version & ".LMD")
+        IO.File.WriteAllLines(file, lines)
+        Return file
+    End Function
+
+    Private Function HexRecord(address As Integer, type As Integer, data As Byte()) As String
+        Dim rec As New List(Of Integer) From {data.Length, address >> 8, address And 255, type}
+        rec.AddRange(data.Select(Function(d) CInt(d)))
+        rec.Add(-rec.Sum() And 255)
+        Return ":" & String.Concat(rec.Select(Function(r) r.ToString("X2")))
+    End Function
+
+    ' P12: the file's records go to the drive with the progress shown, and the new version is read back.
+    <Fact>
+    Public Sub UpgradesTheFirmwareAndReadsTheNewVersion()
+        T.Answering("Update Firmware|Open|OK", AddressOf Main.mnuUpgrade.PerformClick, FirmwareFile("MDM1.020"))
+        Assert.Equal({"Update Firmware", "Select Firmware File to Download", "Update Firmware"}, T.Dialogs)
+        Assert.Equal(100, Main.ssbProgBar.Value)
+        Assert.Equal("1.020", Main.txtFWVer.Text)
+        Assert.Equal("MDM1.020", T.Drive("PR VR"))
+    End Sub
+
+    ' P12: a line that is not a record (its checksum is wrong) is reported, and nothing is sent.
+    <Fact>
+    Public Sub RejectsABadHexLineBeforeSendingAnything()
+        T.Answering("Update Firmware|Open|OK", AddressOf Main.mnuUpgrade.PerformClick, FirmwareFile("MDM1.030", 2))
+        Assert.Equal({"Update Firmware", "Select Firmware File to Download", "Update Firmware"}, T.Dialogs)
+        Assert.Equal("1.014", Main.txtFWVer.Text)
+        Assert.Equal("MDM1.014", T.Drive("PR VR"))
+    End Sub
 End Class

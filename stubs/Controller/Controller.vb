@@ -12,7 +12,7 @@
 ' and is taken only when it starts with the name DN or *; with CK=1 or 2 (checksum mode) each
 ' line carries a checksum byte before its end, summed over the whole line with the name, the drive
 ' sends ACK (6) after the echo, or NAK (21) for a wrong checksum, and a checksum byte after each
-' reply.
+' reply. UG 2956102 enters the upgrade mode of Upgrade.vb.
 Imports System.IO
 Imports System.Text
 
@@ -42,6 +42,7 @@ Module Controller
 
     ''' <summary>What the line's end brings: the answer in the drive's party and checksum modes.</summary>
     Function Reply(cmd As String) As String
+        If Upgrading Then Return UpgradeReply(cmd)
         If Not Drive Then Return vbCrLf & Answer(cmd.Trim()) & ">"
         Dim named As String = cmd
         If Mode("PY") = 1 Then
@@ -79,6 +80,7 @@ Module Controller
     ''' <summary>The reply to one command line, ending in CR LF; empty for a stored value.</summary>
     Function Answer(cmd As String) As String
         If cmd = "" Then Return ""
+        If cmd.Equals("UG 2956102", StringComparison.OrdinalIgnoreCase) Then Upgrading = True : Return ""
         If Drive Then
             Select Case cmd.ToUpperInvariant()
                 Case "FD", "FD 1" : Reset() : Return ""
