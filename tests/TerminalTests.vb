@@ -84,22 +84,28 @@ Public Class TerminalTests
         Application.DoEvents()
     End Sub
 
-    ' The first terminal window, its port opened on Com9 through the settings dialog (T2).
-    Private Shared Function ConnectedTerminal() As MT.userctlTerminal
-        Dim f As MT.frmVELLENOTerminal = MainWindow()
-        Dim t As MT.userctlTerminal = MT.NT(1).CTLt
-        If MT.ANSI_Win(1).Connected Then Return t
+    ' Answers the terminal settings dialog that open() shows: change() sets its controls, then Set.
+    Private Shared Sub Settings(change As Action(Of MT.frmCommSettings), open As Action)
         Dim answer As New Timer With {.Interval = 200}
         AddHandler answer.Tick, Sub()
                                     Dim d As MT.frmCommSettings = MT.My.MyProject.Forms.frmCommSettings
                                     If d.Visible Then
                                         answer.Stop()
-                                        d.cboPort.SelectedItem = "COM9"
+                                        change(d)
                                         d.btnOK.PerformClick()
                                     End If
                                 End Sub
         answer.Start()
-        Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        open()
+        answer.Dispose()
+    End Sub
+
+    ' The first terminal window, its port opened on Com9 through the settings dialog (T2).
+    Private Shared Function ConnectedTerminal() As MT.userctlTerminal
+        MainWindow()
+        Dim t As MT.userctlTerminal = MT.NT(1).CTLt
+        If MT.ANSI_Win(1).Connected Then Return t
+        Settings(Sub(d) d.cboPort.SelectedItem = "COM9", Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty))
         Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         Return t
     End Function
@@ -129,5 +135,54 @@ Public Class TerminalTests
         Assert.True(MainWindow().Enabled)          ' the dialog closed, not left the program disabled
         Type(t, "X=7" & vbCr & "PR X" & vbCr)
         Assert.True(WaitFor(Function() Shown(t).Contains("PR X" & vbLf & "7" & vbLf)), Shown(t))
+    End Sub
+
+    ' T3: the display options set in Edit > Preferences > Terminal Settings apply to the replies:
+    ' control characters shown as hex.
+    <Fact>
+    Public Sub RepliesShowTheDisplayOptionsSetInThePreferences()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim menu As Action = Sub() Raise(f.tsmTerminal, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Settings(Sub(d) d.ckbCtlCharsDecode.Checked = True, menu)
+        Try
+            Type(t, "X=7" & vbCr & "PR X" & vbCr)
+            Assert.True(WaitFor(Function() Shown(t).Contains("PR X<0D><0A>7<0D><0A>>")), Shown(t))
+        Finally
+            Settings(Sub(d) d.ckbCtlCharsDecode.Checked = False, menu)
+        End Try
+        Assert.True(MT.ANSI_Win(1).Connected)
+    End Sub
+
+    ' T5: F1 set in its dialog (right click) to PR X^M sends PR X and CR when pressed, and the
+    ' preferences keep it.
+    <Fact>
+    Public Sub FunctionKeySetInItsDialogSendsItsTextAndIsSaved()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim d As MT.frmFuncKeys = MT.My.MyProject.Forms.frmFuncKeys
+                                    If d.Visible Then
+                                        answer.Stop()
+                                        d.txtF0Caption.Text = "Print X"
+                                        d.txtF0Contents.Text = "PR X^M"
+                                        d.btnDone.PerformClick()
+                                    End If
+                                End Sub
+        answer.Start()
+        Raise(t.tsbF1, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        answer.Dispose()
+        Assert.Equal("Print X", t.tsbF1.Text)
+        Assert.True(MainWindow().Enabled)
+        Type(t, "X=8" & vbCr)
+        Raise(t.tsbF1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.True(WaitFor(Function() Shown(t).Contains("PR X" & vbLf & "8" & vbLf)), Shown(t))
+
+        MT.strINI_FileName = Path.Combine(Path.GetTempPath(), "fkeys_" & Guid.NewGuid.ToString("N") & ".ltm")
+        MT.WriteSetupInfo()
+        MT.ANSI_Win(1).FuncKey(0).Data = ""
+        MT.ReadSetupInfo()
+        Assert.Equal("PR X^M", MT.ANSI_Win(1).FuncKey(0).Data)
+        File.Delete(MT.strINI_FileName)
     End Sub
 End Class
