@@ -133,6 +133,9 @@ Public Class CANopenToolsTests
         Simple.Button2.PerformClick()
         Dim f As Form3 = Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form3
         Assert.True(f.Visible)
+        Adv.CheckMonitorSdo.Checked = True
+        Assert.True(Pump(Function() Simple.TextBoxBackgroundForm.Text = "0"))  ' no monitoring while it shows
+        Adv.CheckMonitorSdo.Checked = False
         Dim good As String = Path.Combine(Path.GetTempPath(), "CAN_MDI_V5.50.velleno")
         File.WriteAllText(good, "S008000056352E3530D9" & vbCrLf & "S10B10000102030405060708C0" & vbCrLf & "S9031000EC" & vbCrLf)
         f.txtFile.Text = good
