@@ -133,7 +133,7 @@ Public Class PulseDirectionTests
         Drive("RC=33")
         Press(Main.cmdRecall)
         Assert.Equal(33D, Main.nupdnRC.Value)
-        Assert.Equal("PD-0001", Main.txtPartno.Text)
+        Assert.Equal("LMDCP421", Main.txtPartno.Text)
         Assert.Equal("1.014", Main.txtFWVer.Text)
         Assert.Equal("Status: Ready", Main.lblDLstatus.Text)
         Assert.Empty(Dialogs)

@@ -91,4 +91,15 @@ Public Class PulseDirectionToolsTests
         Assert.Equal("1.014", Main.txtFWVer.Text)
         Assert.Equal("MDM1.014", T.Drive("PR VR"))
     End Sub
+
+    ' P13: the remap runs its exchange, sends the start values back, reports success, then reads everything back.
+    <Fact>
+    Public Sub RemapsTheEncoderAndReportsTheResult()
+        T.Drive("RC=40")
+        T.Answering("OK", AddressOf Main.mnuReMap.PerformClick)
+        Assert.Equal({"Encoder Remap Utility", "Encoder Remap Utility", "Encoder Remap Utility"}, T.Dialogs)
+        Assert.Equal("0", T.Drive("PR FT"))
+        Assert.Equal("256", T.Drive("PR MS"))
+        Assert.Equal(40D, Main.nupdnRC.Value)
+    End Sub
 End Class

@@ -44,6 +44,29 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
+#Region "Encoder remap"
+    ''' <summary>
+    ''' Encoder Remap Utility: the remap shared with 002 (EncoderRemap), over the serial port. After a
+    ''' remap everything is read back, so the screen shows what it left.
+    ''' </summary>
+    Private Sub mnuReMap_Click(sender As Object, e As EventArgs) Handles mnuReMap.Click
+        If Not SerialPort1.IsOpen Then
+            MsgBox("COM Port is closed.", MsgBoxStyle.Critical, "Check COM Port!")
+            Exit Sub
+        End If
+        Me.UseWaitCursor = True
+        If RemapEncoder(AddressOf RemapQuery) Then cmdRecall_Click(0, e)
+        Me.UseWaitCursor = False
+    End Sub
+
+    Private Function RemapQuery(ByVal strCmd As String, ByVal iWait As Integer) As String
+        Garbage = serRead()
+        serWrite(strCmd & Chr(iMsgTerm))
+        msDelay(iWait)
+        Return SendToScript(serRead, strCmd, False, False)
+    End Function
+#End Region
+
 #Region "Firmware upgrade"
     ''' <summary>
     ''' Update Firmware: after the caution box (Dialog1) is answered with its OK button, the chosen

@@ -8,7 +8,7 @@
 ' Started with the argument "drive" it stands in for the pulse/direction drive of part 005: it
 ' starts with the drive's settings (FD and FD 1 put them back), keeps NAME="text" without quotes, PR R1 answers the value kept for
 ' the last FT= mode, S saves (nothing to do), SC 0 and SC 1 (calibration and configuration test)
-' set the status bits 32 and 64 in ST, and SL n slews. With PY=1 (party mode) a line ends with LF
+' set the status bits 32 and 64 in ST, SL n slews, FT=16 remaps the encoder. With PY=1 (party mode) a line ends with LF
 ' and is taken only when it starts with the name DN or *; with CK=1 or 2 (checksum mode) each
 ' line carries a checksum byte before its end, summed over the whole line with the name, the drive
 ' sends ACK (6) after the echo, or NAK (21) for a wrong checksum, and a checksum byte after each
@@ -86,6 +86,9 @@ Module Controller
                 Case "FD", "FD 1" : Reset() : Return ""
                 Case "S" : Return ""
                 Case "SC 0", "SC 1" : Values("ST") = CStr(CInt(Val(Values("ST"))) Or 96) : Return ""
+                ' The encoder remap (FT=16): the stand-in's encoder shows all four states turning each
+                ' way, so PR R1 then tells P: 15 (plus) and M: 15 (minus).
+                Case "FT=16" : Values("FT") = "16" : Values("R1.16") = "P: 15 M: 15 A: 0" : Return ""
             End Select
             If cmd.StartsWith("SL ", StringComparison.OrdinalIgnoreCase) Then Values("SL") = cmd.Substring(3).Trim() : Return ""
             If cmd.StartsWith("R1", StringComparison.OrdinalIgnoreCase) OrElse cmd.StartsWith("PR R1", StringComparison.OrdinalIgnoreCase) Then
@@ -109,7 +112,7 @@ Module Controller
     ''' <summary>The drive's factory settings: its firmware id, options and versions by FT mode.</summary>
     Sub Reset()
         For Each kv As String In ("VR=MDM1.014 R1.7=5,254,255 R1.10=2.0 R1.9=1.03 R1.0=0 FT=0 PW=204,90,170,34 EM=0 BD=96 DN=! " &
-                                  "PN=PD-0001 SN=000123 PY=0 QD=0 CE=1 CK=0 DG=1 ES=1 C1=0 C2=0 RC=25 HC=5 HT=500 MS=256 DE=3 " &
+                                  "PN=LMDCP421 SN=000123 PY=0 QD=0 CE=1 CK=0 DG=1 ES=1 C1=0 C2=0 RC=25 HC=5 HT=500 MS=256 DE=3 " &
                                   "A=1000000 D=1000000 MT=0 VI=1000 VM=768000 V=0 MV=0 VC=0 SL=0 VF=100 FE=0 FM=2 CM=0 CI=0 ID=0 DD=0 " &
                                   "SD=0 IT=25,30 EA=1 IA=0 AO=8 SP=1 WT=80 AS=0 EL=1000 CB=1 LL=0 LD=102400 LG=102400 MU=0 MF=768000 " &
                                   "TQ=25 T=0 TS=2500000 LT=2000 LR=0 ST=0 AF=4095 AC=0 AD=0 AA=1 AM=0 AI=0 VT=24 ER=0 FX=0 MM=1").Split(" "c)
