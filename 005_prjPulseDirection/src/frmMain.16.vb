@@ -80,7 +80,8 @@ Partial Public Class frmMain
         If Dialog1.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
         ofdOpenUpgrade.Filter = "Firmware Files(" & strUpgrd_SafeFile & ")|" & strUpgrd_SafeFile
         ofdOpenUpgrade.FileName = ""
-        If strUpgFileDir <> "" Then ofdOpenUpgrade.InitialDirectory = strUpgFileDir
+        ' A folder of its own: Mono's dialog otherwise may open on its virtual Desktop, where Open does nothing.
+        ofdOpenUpgrade.InitialDirectory = If(strUpgFileDir <> "", strUpgFileDir, Application.StartupPath)
         If ofdOpenUpgrade.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
         strUpgd_File = ofdOpenUpgrade.FileName
         strUpgFileDir = IO.Path.GetDirectoryName(strUpgd_File)
