@@ -5,7 +5,41 @@ Imports MT = MOTION_Terminal
 ''' 004 MOTIONTerminal: motion analyzer (T10), drive settings (T11), motor PWM settings (T12),
 ''' firmware upgrade (T13), RAM viewer (T17), remap and shaft flat (T19), Utilities and About (T20).
 ''' </summary>
+Public Class ControllerOnCom17
+    Implements IDisposable
+    ''' <summary>socat joining the controller stand-in to a pty linked as Com17, once a test needs it.</summary>
+    Public Socat As Process
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Socat Is Nothing Then Exit Sub
+        MT.NT(1).CTLt.Connect_Comm(False)
+        Socat.Kill()
+    End Sub
+End Class
+
 Public Class DriveToolsTests
+    Implements IClassFixture(Of ControllerOnCom17)
+    Private ReadOnly StandIn As ControllerOnCom17
+
+    Public Sub New(c As ControllerOnCom17)
+        StandIn = c
+    End Sub
+
+    ' The first terminal window, joined to the controller stand-in: port 17 opens the pty linked as
+    ' Com17 in the working folder, as SerComm opens "Com" & CommPort.
+    Private Function Terminal() As MT.userctlTerminal
+        MainWindow()
+        If StandIn.Socat Is Nothing Then StandIn.Socat = StartSerial(Path.Combine(Environment.CurrentDirectory, "Com17"), ControllerExe)
+        MT.iActiveCom = 1
+        If Not MT.ANSI_Win(1).Connected OrElse MT.ANSI_Win(1).Port <> 17 Then
+            MT.NT(1).CTLt.Connect_Comm(False)
+            MT.ANSI_Win(1).Port = 17
+            MT.NT(1).CTLt.vellenoComm.CommPort = 17
+            MT.NT(1).CTLt.Connect_Comm(True)
+        End If
+        Assert.True(MT.ANSI_Win(1).Connected)
+        Return MT.NT(1).CTLt
+    End Function
+
     ' The main window as the program starts it (its default instance), shown once for all tests.
     Private Shared Function MainWindow() As MT.frmVELLENOTerminal
         Dim f As MT.frmVELLENOTerminal = MT.My.MyProject.Forms.frmVELLENOTerminal
@@ -80,6 +114,38 @@ Public Class DriveToolsTests
             Assert.Equal("100000", ma.txtDistTotal.Text)
         Finally
             f.mnuMotionAnalyzer.PerformClick()
+        End Try
+    End Sub
+
+    ' T11: drive settings read the drive's options, part and serial number, and a part number
+    ' written from its tab is what the drive gives back; the colours dialog recolours the rows.
+    <Fact>
+    Public Sub DriveSettingsReadAndWriteTheDrivesValues()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Terminal()
+        f.mnuDriveSettings.PerformClick()
+        Dim d As MT.frmDriveSettings = MT.My.MyProject.Forms.frmDriveSettings
+        Try
+            d.cboTerminal.SelectedIndex = 0
+            Assert.Equal("005, 012, 000, 031, 007, 000, 002", d.txtOptions.Text)
+            Assert.Equal("LMDCM57", d.txtPN.Text)
+            Assert.Equal("123456", d.txtSN.Text)
+            d.tbcOptions.SelectedIndex = 1
+            d.txtPN.Text = "LMDCM57-X"
+            d.btnSend.PerformClick()
+            f.mnuDriveSettings.PerformClick()
+            f.mnuDriveSettings.PerformClick()
+            d = MT.My.MyProject.Forms.frmDriveSettings
+            d.cboTerminal.SelectedIndex = 0
+            Assert.Equal("LMDCM57-X", d.txtPN.Text)
+            Answering("OK", Sub()
+                                AddHandler MT.My.MyProject.Forms.frmColors.Shown, Sub() MT.My.MyProject.Forms.frmColors.cboBack.SelectedItem = "Gold"
+                                d.tsmnuColors.PerformClick()
+                            End Sub)
+            Assert.True(d.bAccept)
+            Assert.Equal(Color.Gold.ToArgb, d.BColor.ToArgb)
+        Finally
+            f.mnuDriveSettings.PerformClick()
         End Try
     End Sub
 

@@ -612,7 +612,7 @@ Module StartUpModule
     Friend bCapture_OK As Boolean
     Friend strCOMM_FileName As String
     Friend bParty As Boolean
-    Friend strTerminator As String
+    Friend strTerminator As String = vbCr     ' CR until a party name (LF) is chosen
     Friend strCr As String
     Friend bTimer_OK As Boolean
 

@@ -1,7 +1,7 @@
 ' Stand-in for a motion controller on a serial line: run behind socat as a serial port, it reads
 ' the bytes sent on its standard input and answers on its standard output. Each character is
 ' echoed as it comes; a carriage return ends a command line:
-'   NAME=value or NAME = value   stores the value (VA NAME = value declares it first)
+'   NAME=value or NAME = value   stores the value (VA NAME = value declares it first), a "text" without quotes
 '   PR NAME                      answers the stored value, or ? for a name it does not know
 '   anything else                answers ?
 ' Each answer is CR LF, the reply, CR LF and the prompt >.
@@ -16,18 +16,20 @@
 Imports System.IO
 Imports System.Text
 
-Module Controller
+Partial Module Controller
     ReadOnly Values As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
     Dim Drive As Boolean
 
     Sub Main(args As String())
         Drive = args.Length > 0 AndAlso args(0) = "drive"
         If Drive Then Reset()
+        If Not Drive Then Factory()
         Dim inp As Stream = Console.OpenStandardInput()
         Dim outp As Stream = Console.OpenStandardOutput()
         Dim line As New StringBuilder
         Dim b As Integer = inp.ReadByte()
         Do While b >= 0
+            If Upgrading Then Boot(b, line, outp) : b = inp.ReadByte() : Continue Do
             If b = 13 OrElse (b = 10 AndAlso Mode("PY") = 1) Then
                 Send(outp, Reply(line.ToString()))
                 line.Clear()
@@ -79,6 +81,7 @@ Module Controller
     ''' <summary>The reply to one command line, ending in CR LF; empty for a stored value.</summary>
     Function Answer(cmd As String) As String
         If cmd = "" Then Return ""
+        If Not Drive AndAlso FactoryCommand(cmd) Then Return ""
         If Drive Then
             Select Case cmd.ToUpperInvariant()
                 Case "FD", "FD 1" : Reset() : Return ""
@@ -94,7 +97,7 @@ Module Controller
         If cmd.StartsWith("VA ", StringComparison.OrdinalIgnoreCase) Then cmd = cmd.Substring(3)
         Dim eq As Integer = cmd.IndexOf("="c)
         If eq > 0 Then
-            Values(cmd.Substring(0, eq).Trim()) = If(Drive, cmd.Substring(eq + 1).Trim().Trim(""""c), cmd.Substring(eq + 1).Trim())
+            Values(cmd.Substring(0, eq).Trim()) = cmd.Substring(eq + 1).Trim().Trim(""""c)
             Return ""
         End If
         If cmd.StartsWith("PR ", StringComparison.OrdinalIgnoreCase) Then
