@@ -1,10 +1,15 @@
 ' Stand-in for the CANopen motor node on the far side of the adapter: a plain simulated node with
 ' an object dictionary in memory. It answers only at its own bit rate and node id, sends its
 ' boot-up frame on an NMT reset, serves SDO expedited and segmented uploads and expedited
-' downloads, aborts unknown objects, and moves 6041h through the CiA 402 states on 6040h writes.
+' downloads, aborts unknown objects, and moves 6041h through the CiA 402 states on 6040h writes;
+' with operation enabled, a rising controlword bit 4 moves 6064h to the set-point (607Ah), or homes
+' it in mode 6 (at minus 607Ch, the encoder count 5231h a 25th of it). A firmware upgrade is an
+' S-record text downloaded (segmented) to 1F50h.1; 1F51h.1 = 1 starts it: good records make their
+' S0 header the application version (100Ah), bad ones are refused.
 ' It sends nothing unprompted. Settings (environment): CANNODE_BAUD in kbit/s (default 250),
 ' CANNODE_ID in hex (default 41), CANNODE_INPUTS in hex (60FDh, default 0), CANNODE_LOG a file
-' that gets one line per SDO download, CANNODE_ENCODER the encoder's iP and iM (5162h.1/.2, default
+' that gets one line per SDO download, 1010h/1011h save and restore its numbers for the next NMT
+' reset, CANNODE_ENCODER the encoder's iP and iM (5162h.1/.2, default
 ' 11) that a remap (5010h) reports.
 Imports System.IO
 
@@ -23,6 +28,8 @@ Public Class CanNode
     Public ReadOnly Dict As New Dictionary(Of Integer, Entry)
 
     Private Upload As Byte()
+    Private Download As List(Of Byte)
+    Private DownloadKey As Integer
     Private UploadAt As Integer
 
     Public Sub New()
@@ -32,8 +39,14 @@ Public Class CanNode
         BaudCode = codes(kbit)
         Id = CInt("&H" & If(Environment.GetEnvironmentVariable("CANNODE_ID"), "41"))
         Add(&H1009, 0, 0, 0, "HW-REV-C")
+        Add(&H1010, 1, 4, 1)
+        Add(&H1011, 1, 4, 1)
         Add(&H100A, 0, 0, 0, "V5.43")
         Add(&H1018, 1, 4, &H21B)
+        Add(&H1F50, 1, 0, 0, "")
+        Add(&H1F51, 1, 1, 0)
+        Add(&H2031, 0, 1, 0)
+        Add(&H2212, 0, 4, 0)
         Add(&H5001, 1, 4, 5)
         Add(&H5002, 1, 0, 0, "SN0042317")
         Add(&H5003, 1, 0, 0, "MDM-CAN-23")
@@ -44,17 +57,39 @@ Public Class CanNode
         Dim enc As Long = CLng(If(Environment.GetEnvironmentVariable("CANNODE_ENCODER"), "11"))
         Add(&H5162, 1, 1, enc)
         Add(&H5162, 2, 1, enc)
+        Add(&H5215, 0, 4, 0)
+        Add(&H5216, 0, 4, 0)
+        Add(&H522D, 0, 4, 0)
+        Add(&H5231, 0, 4, 0)
+        Add(&H5246, 0, 1, 0)
         Add(&H6040, 0, 2, 0)
         Add(&H6041, 0, 2, &H40)
         Add(&H6060, 0, 1, 1)
         Add(&H6061, 0, 1, 1)
+        Add(&H6064, 0, 4, 0)
+        Add(&H606C, 0, 4, 0)
         Add(&H607A, 0, 4, 0)
         Add(&H6083, 0, 4, 50000)
         Add(&H6084, 0, 4, 50000)
+        Add(&H607C, 0, 4, 0)
+        Add(&H6098, 0, 1, 0)
         Add(&H60FD, 0, 4, CLng("&H" & If(Environment.GetEnvironmentVariable("CANNODE_INPUTS"), "0")))
         Add(&H60FE, 1, 4, 0)
         Add(&H60FF, 0, 4, 0)
+        Defaults = Values()
+        Nvm = Values()
     End Sub
+
+    ''' <summary>The numbers kept in non-volatile memory (1010h "save"), and the factory defaults (1011h "load").</summary>
+    Private Nvm, Defaults As Dictionary(Of Integer, Long)
+
+    Private Function Values() As Dictionary(Of Integer, Long)
+        Dim v As New Dictionary(Of Integer, Long)
+        For Each p As KeyValuePair(Of Integer, Entry) In Dict
+            v(p.Key) = p.Value.Value
+        Next
+        Return v
+    End Function
 
     Public Sub Add(index As Integer, subIndex As Integer, size As Integer, value As Long, Optional text As String = Nothing)
         Dict(index * 256 + subIndex) = New Entry With {.Size = size, .Value = value, .Text = text}
@@ -64,7 +99,12 @@ Public Class CanNode
     Public Function Hear(f As TCLightMsg) As List(Of TCLightMsg)
         Dim out As New List(Of TCLightMsg)
         Dim d As Byte() = f.DATA
-        If f.ID = 0 AndAlso d(0) = &H82 AndAlso (d(1) = 0 OrElse d(1) = Id) Then
+        If f.ID = 0 AndAlso (d(0) = &H81 OrElse d(0) = &H82) AndAlso (d(1) = 0 OrElse d(1) = Id) Then
+            For Each k As Integer In Nvm.Keys                               ' a reset reloads the NVM
+                If Dict.ContainsKey(k) Then Dict(k).Value = Nvm(k)
+            Next
+            Dict(&H604000).Value = 0
+            Dict(&H604100).Value = &H40
             out.Add(Frame(&H700 + Id, New Byte() {0}))
         ElseIf f.ID = &H600 + Id Then
             out.Add(Frame(&H580 + Id, Sdo(d)))
@@ -111,7 +151,21 @@ Public Class CanNode
                     Array.Copy(BitConverter.GetBytes(e.Value), 0, r, 4, e.Size)
                 End If
                 Return r
-            Case &H20   ' expedited download, size in bits 2-3
+            Case &H0    ' download segment: 7 bytes less the unused ones, bit 0 ends it
+                If Download Is Nothing Then Return Abort(r, &H5040001)
+                Download.AddRange(d.Skip(1).Take(7 - ((d(0) >> 1) And 7)))
+                If (d(0) And 1) <> 0 Then
+                    Dict(DownloadKey).Text = Text.Encoding.ASCII.GetString(Download.ToArray())
+                    Download = Nothing
+                End If
+                Return New Byte() {CByte(&H20 Or (d(0) And &H10)), 0, 0, 0, 0, 0, 0, 0}
+            Case &H20   ' expedited download, size in bits 2-3; or a segmented one's start
+                If (d(0) And 2) = 0 AndAlso Dict.TryGetValue(key, e) AndAlso e.Size = 0 Then
+                    Download = New List(Of Byte)
+                    DownloadKey = key
+                    r(0) = &H60
+                    Return r
+                End If
                 If (d(0) And 3) <> 3 Then Return Abort(r, &H5040001)
                 If Not Dict.TryGetValue(key, e) OrElse e.Size = 0 Then Return Abort(r, &H6020000)
                 Dim n As Integer = 4 - ((d(0) >> 2) And 3)
@@ -119,16 +173,52 @@ Public Class CanNode
                 For i As Integer = n - 1 To 0 Step -1
                     v = v * 256 + d(4 + i)
                 Next
+                If index = &H1F51 AndAlso v = 1 Then                            ' start the downloaded program
+                    Dim version As String = Firmware(Dict(&H1F5001).Text)
+                    If version Is Nothing Then Return Abort(r, &H8000020)
+                    Dict(&H100A00).Text = version
+                End If
                 e.Value = v
                 Dim log As String = Environment.GetEnvironmentVariable("CANNODE_LOG")
                 If log <> "" Then File.AppendAllText(log, Hex(index) & "h." & d(3) & " = " & Hex(v) & "h" & Environment.NewLine)
                 If index = &H6040 Then Dict(&H604100).Value = NextState(Dict(&H604100).Value, v)
                 If index = &H6060 Then Dict(&H606100).Value = v
                 If index = &H5010 Then Dict(&H516100).Value = v                 ' map the encoder
+                If index = &H1010 AndAlso v = &H65766173 Then Nvm = Values()    ' "save"
+                If index = &H1011 AndAlso v = &H64616F6C Then Nvm = New Dictionary(Of Integer, Long)(Defaults) ' "load"
+                If index = &H1010 OrElse index = &H1011 Then e.Value = 1         ' saves/restores on command
+                If index = &H6040 AndAlso (v And &H10) <> 0 AndAlso Dict(&H604100).Value = &H27 Then
+                    Dim p As Long = Dict(If(Dict(&H606100).Value = 6, &H607C00, &H607A00)).Value
+                    If p > &H7FFFFFFF Then p -= &H100000000
+                    If Dict(&H606100).Value = 6 Then                            ' homing: home at minus the offset
+                        Dict(&H606400).Value = -p
+                        Dict(&H523100).Value = -p \ 25                            ' 25 position units per encoder count
+                    Else                                                        ' new set-point: move there
+                        Dict(&H606400).Value = If((v And &H40) <> 0, Dict(&H606400).Value + p, p)
+                    End If
+                    Dict(&H221200).Value = Dict(&H606400).Value
+                End If
                 r(0) = &H60
                 Return r
         End Select
         Return Abort(r, &H5040001)
+    End Function
+
+    ''' <summary>The S0 header of an S-record image, or Nothing if a record is bad or none holds data.</summary>
+    Private Shared Function Firmware(s19 As String) As String
+        Dim version As String = Nothing, data As Boolean
+        For Each line As String In s19.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            If line.Length < 10 OrElse line.Length Mod 2 = 1 OrElse line(0) <> "S"c Then Return Nothing
+            Dim b As New List(Of Integer), x As Integer
+            For i As Integer = 2 To line.Length - 2 Step 2
+                If Not Integer.TryParse(line.Substring(i, 2), Globalization.NumberStyles.HexNumber, Nothing, x) Then Return Nothing
+                b.Add(x)
+            Next
+            If b(0) <> b.Count - 1 OrElse (b.Sum() And &HFF) <> &HFF Then Return Nothing
+            If line(1) = "0"c Then version = String.Concat(b.Skip(3).Take(b.Count - 4).Select(Function(c) ChrW(c)))
+            If "123".Contains(line(1)) Then data = True
+        Next
+        Return If(data, version, Nothing)
     End Function
 
     Private Shared Function Abort(r As Byte(), code As Integer) As Byte()

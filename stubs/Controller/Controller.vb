@@ -12,11 +12,12 @@
 ' and is taken only when it starts with the name DN or *; with CK=1 or 2 (checksum mode) each
 ' line carries a checksum byte before its end, summed over the whole line with the name, the drive
 ' sends ACK (6) after the echo, or NAK (21) for a wrong checksum, and a checksum byte after each
-' reply.
+' reply. UG 2956102 enters the upgrade mode of Upgrade.vb. ControllerFactory.vb holds the factory
+' values of part 004's drive tools and the boot loader's own commands.
 Imports System.IO
 Imports System.Text
 
-Partial Module Controller
+Module Controller
     ReadOnly Values As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
     Dim Drive As Boolean
 
@@ -29,7 +30,7 @@ Partial Module Controller
         Dim line As New StringBuilder
         Dim b As Integer = inp.ReadByte()
         Do While b >= 0
-            If Upgrading Then Boot(b, line, outp) : b = inp.ReadByte() : Continue Do
+            If b = 3 AndAlso (Upgrading OrElse Not Drive) Then CtrlC(line, outp) : b = inp.ReadByte() : Continue Do
             If b = 13 OrElse (b = 10 AndAlso Mode("PY") = 1) Then
                 Send(outp, Reply(line.ToString()))
                 line.Clear()
@@ -44,6 +45,7 @@ Partial Module Controller
 
     ''' <summary>What the line's end brings: the answer in the drive's party and checksum modes.</summary>
     Function Reply(cmd As String) As String
+        If Upgrading Then Return If(BootReply(cmd), UpgradeReply(cmd))
         If Not Drive Then Return vbCrLf & Answer(cmd.Trim()) & ">"
         Dim named As String = cmd
         If Mode("PY") = 1 Then
@@ -81,7 +83,8 @@ Partial Module Controller
     ''' <summary>The reply to one command line, ending in CR LF; empty for a stored value.</summary>
     Function Answer(cmd As String) As String
         If cmd = "" Then Return ""
-        If Not Drive AndAlso FactoryCommand(cmd) Then Return ""
+        If Not Drive Then FactoryCommand(cmd)
+        If cmd.Equals("UG 2956102", StringComparison.OrdinalIgnoreCase) Then Upgrading = True : Return ""
         If Drive Then
             Select Case cmd.ToUpperInvariant()
                 Case "FD", "FD 1" : Reset() : Return ""

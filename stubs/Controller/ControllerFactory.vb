@@ -1,20 +1,19 @@
-' The controller stand-in's factory side, for part 004's drive tools (the rest is Controller.vb):
-' the values a drive holds from the factory (options R1, part and serial number PN and SN, firmware
+' The controller stand-in's factory side, for part 004's drive tools (a part of Controller.vb): the
+' values a drive holds from the factory (options R1, part and serial number PN and SN, firmware
 ' version VR, motor PWM values PW, error ER), the encoder remap (FT=16 leaves its phase counts in
-' R1) and the upgrade mode. "UG 2956102" enters the upgrade mode, where nothing is echoed and each
-' line ending in CR is a boot command, answered ACK XON CR LF (NAK XON CR LF for one it does not
-' know):
-'   Ctrl-C              answers $; after a finished upgrade it also leaves the mode, on the new firmware
+' R1), and the boot loader's own commands in the upgrade mode of Upgrade.vb. There Ctrl-C answers $,
+' and each line is echoed with its CR before the answer, ACK XON CR LF:
 '   :VELLENOInc         opens the boot loader
-'   ::c  ::v  ::s       the boot version (hex text), the firmware version (binary, low byte first), the serial number
+'   ::c  ::v  ::s       then the boot version (hex text), the firmware version (binary, low byte
+'                       first) or the serial number
 '   ::e  ::E26,33       erase: the records kept so far are dropped
-'   :...  S...          an Intel-HEX or S-record line, kept; an S3 record at FFFF7FB8 holds the drive
-'                       type (5 letters), one at FFFF7FC0 the version; S7 or an empty HEX record ends it
+'   S...                an S-record, kept: an S3 record at FFFF7FB8 holds the drive type (5
+'                       letters), one at FFFF7FC0 the version (low byte first); S7 ends the mode
+'                       and the drive runs the new firmware (PR VR)
 Imports System.IO
 Imports System.Text
 
 Partial Module Controller
-    Dim Upgrading, Finished As Boolean
     ReadOnly Records As New List(Of String)
     Dim FwType As String = "LMDxM"
     Dim FwMajor As Integer = 1, FwMinor As Integer = 0
@@ -30,61 +29,44 @@ Partial Module Controller
         Values("VR") = FwType & " " & FwMajor & "." & FwMinor.ToString("000") & ", 6.000"
     End Sub
 
-    ''' <summary>
-    ''' UG 2956102 enters the upgrade mode (True: nothing more to do); the remap (FT=16) measures
-    ''' the encoder's phases and leaves their counts in R1.
-    ''' </summary>
-    Function FactoryCommand(cmd As String) As Boolean
-        If cmd.Equals("UG 2956102", StringComparison.OrdinalIgnoreCase) Then Upgrading = True : Return True
+    ''' <summary>The remap (FT=16) measures the encoder's phases and leaves their counts in R1.</summary>
+    Sub FactoryCommand(cmd As String)
         If cmd.Replace(" ", "").Equals("FT=16", StringComparison.OrdinalIgnoreCase) Then Values("R1") = "P: 13 M: 14 A: 0"
-        Return False
-    End Function
-
-    ''' <summary>One byte in the upgrade mode.</summary>
-    Sub Boot(b As Integer, line As StringBuilder, outp As Stream)
-        Dim ack As String = ChrW(6) & ChrW(17) & vbCrLf
-        If b = 3 Then
-            line.Clear()
-            Send(outp, "$")
-            If Finished Then Upgrading = False : Finished = False : Version()
-            Return
-        End If
-        If b = 10 Then Return
-        If b <> 13 Then line.Append(ChrW(b)) : Return
-        Dim cmd As String = line.ToString()
-        line.Clear()
-        Select Case cmd
-            Case ":VELLENOInc", "::E26,33" : Send(outp, ack)
-            Case "::e" : Records.Clear() : Send(outp, ack)
-            Case "::c" : Send(outp, ":c  00060000" & ack)
-            Case "::v" : Send(outp, ":v  " & ChrW(FwMajor And 255) & ChrW(FwMajor >> 8) & ChrW(FwMinor And 255) & ChrW(FwMinor >> 8) & ack)
-            Case "::s" : Send(outp, ":s  " & Values("SN") & ack)
-            Case Else
-                If cmd.StartsWith(":") OrElse cmd.StartsWith("S") Then
-                    Records.Add(cmd)
-                    Take(cmd)
-                    Send(outp, ack)
-                Else
-                    Send(outp, ChrW(21) & ChrW(17) & vbCrLf)
-                End If
-        End Select
     End Sub
 
-    ''' <summary>What a kept record changes: the drive type, the version, the end of the upgrade.</summary>
-    Sub Take(rec As String)
-        If rec.StartsWith("S3") AndAlso rec.Length >= 22 Then
-            Select Case rec.Substring(4, 8)
+    ''' <summary>Ctrl-C drops the line typed so far; the boot loader answers it with $.</summary>
+    Sub CtrlC(line As StringBuilder, outp As Stream)
+        line.Clear()
+        If Upgrading Then Send(outp, "$")
+    End Sub
+
+    ''' <summary>The answer to a boot loader command or an S-record; Nothing for a line of Upgrade.vb.</summary>
+    Function BootReply(cmd As String) As String
+        Dim ack As String = ChrW(6) & ChrW(17) & vbCrLf
+        Select Case cmd
+            Case ":VELLENOInc", "::E26,33" : Return ack
+            Case "::e" : Records.Clear() : Return ack
+            Case "::c" : Return vbCr & "00060000" & ack
+            Case "::v" : Return vbCr & ChrW(FwMajor And 255) & ChrW(FwMajor >> 8) & ChrW(FwMinor And 255) & ChrW(FwMinor >> 8) & ack
+            Case "::s" : Return vbCr & Values("SN") & ack
+        End Select
+        If Not cmd.StartsWith("S") Then Return Nothing
+        Records.Add(cmd)
+        If cmd.StartsWith("S3") AndAlso cmd.Length >= 22 Then
+            Select Case cmd.Substring(4, 8)
                 Case "FFFF7FB8"
                     FwType = ""
                     For i As Integer = 0 To 4
-                        FwType &= ChrW(Convert.ToInt32(rec.Substring(12 + i * 2, 2), 16))
+                        FwType &= ChrW(Convert.ToInt32(cmd.Substring(12 + i * 2, 2), 16))
                     Next
                 Case "FFFF7FC0"
-                    FwMajor = Convert.ToInt32(rec.Substring(14, 2) & rec.Substring(12, 2), 16)
-                    FwMinor = Convert.ToInt32(rec.Substring(18, 2) & rec.Substring(16, 2), 16)
+                    FwMajor = Convert.ToInt32(cmd.Substring(14, 2) & cmd.Substring(12, 2), 16)
+                    FwMinor = Convert.ToInt32(cmd.Substring(18, 2) & cmd.Substring(16, 2), 16)
             End Select
-        ElseIf rec.StartsWith("S7") OrElse rec.StartsWith(":00") Then
-            Finished = True
+        ElseIf cmd.StartsWith("S7") Then
+            Upgrading = False
+            Version()
         End If
-    End Sub
+        Return ack
+    End Function
 End Module
