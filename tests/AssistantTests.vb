@@ -31,7 +31,7 @@ Public Class AssistantTests
     ''' closed with its first button and its text kept in Boxes.
     ''' </summary>
     Private Sub Answering(Of T As Form)(button As Button, fill As Action(Of T), ParamArray presses() As String)
-        Dim filled As Boolean = False, n As Integer = 0
+        Dim filled As Boolean = False, n As Integer = 0, ticks As Integer = 0
         Dim tm As New Timer With {.Interval = 200}
         AddHandler tm.Tick, Sub()
                                 Dim box = Application.OpenForms.OfType(Of MT.frmMDMsgBox).FirstOrDefault(Function(x) x.Visible)
@@ -41,6 +41,13 @@ Public Class AssistantTests
                                     Return
                                 End If
                                 Dim dlg = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
+                                ticks += 1
+                                If dlg Is Nothing And ticks > 50 Then      ' not the dialog expected: close what is open
+                                    For Each other In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                                        Boxes.Add(other.Name & " (unexpected)")
+                                        other.Close()
+                                    Next
+                                End If
                                 If dlg Is Nothing OrElse n >= presses.Length Then Return
                                 If Not filled Then fill(dlg) : filled = True
                                 Dim b As Button = CType(dlg.Controls.Find(presses(n), True)(0), Button)
@@ -123,7 +130,7 @@ Public Class AssistantTests
     ' An input, an output and the analog input configured (on an MDSI drive, which shows all three).
     <Fact>
     Public Sub InputOutputAndAnalogDialogsPutTheirLinesInTheProgram()
-        Dim f As MT.frmVELLENOTerminal = EditorAssistant(MT.DEVICETYPE.DVC_MDSI)
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
         Try
             MT.InitSettings(1)
             Answering(Of MT.frmConfigInput)(f.btnConfigInputs, Sub(d)

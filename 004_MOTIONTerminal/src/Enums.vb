@@ -46,14 +46,17 @@ Partial Module StartUpModule
         ACE = 5
         MOTION = 6
         Phoenix_LDN = 8
-        DVC_MDI = 2
-        DVC_MDI_MAI = 3
-        DVC_mDS2 = 4
+        ' The assistant's names of the device codes: InitSettings gives 1, 2 and 4 the IS/OS I/O,
+        ' 5 and 6 the MDI I/O lines (frmConfigIO: IO 7/8 on 6, hybrid types on 5), 3 and 7 the
+        ' I/O module settings of the configuration panel.
+        DVC_MDSI = LMDxM
+        DVC_MDSI2 = LMDAM
+        DVC_IMC = LMDxP
+        DVC_mDS2 = LMMxM
+        DVC_MDI = ASDRIVE
+        DVC_MDI_MAI = CYRIRIO
+        DVC_NEXTMOVE_IO = MAMs
         DVC_LNX = LYNX
-        DVC_MDSI = 9
-        DVC_MDSI2 = 10
-        DVC_IMC = 11
-        DVC_NEXTMOVE_IO = 12
     End Enum
     Friend Enum ControllerTypes
         LMDxM = StartUpModule.LMDxM

@@ -552,7 +552,7 @@ Public Class frmMoveTo
 
     Private Sub tscboUserVar_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tscboUserVar.KeyUp
         If e.KeyCode = Keys.Enter Then
-            txtPos_Dist.Text = tscboVariable.Text
+            txtPos_Dist.Text = tscboUserVar.Text
             mnuChoices.Hide()
         End If
     End Sub
