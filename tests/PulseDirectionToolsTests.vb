@@ -25,4 +25,70 @@ Public Class PulseDirectionToolsTests
         T.Drive("PY=0")
         T.Press(Main.cmdFindCom)
     End Sub
+
+    ' P14: the Utilities menu starts the other programs built beside this one; About shows; the tooltip menus switch the tips.
+    <Fact>
+    Public Sub UtilitiesStartTheOtherProgramsAndHelpShows()
+        Assert.True(Main.mnuMotionControlInterface.Enabled And Main.mnuEthernInterface.Enabled)
+        Dim exe As String = Path.Combine(Top(), "003_prgCyriRioCANopenUtility/src/bin/Debug/net48/prgCyriRioCANopenUtility.exe")
+        Dim started As Process = Nothing
+        Main.mnuCANopenInterface.PerformClick()
+        Assert.True(WaitFor(Function()
+                                started = Process.GetProcesses().FirstOrDefault(Function(p) File.Exists("/proc/" & p.Id & "/cmdline") AndAlso File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains(exe))
+                                Return started IsNot Nothing
+                            End Function))
+        started.Kill()
+
+        T.Answering("Close", AddressOf Main.mnuAbout.PerformClick)
+        Assert.Equal({"About Pulse Direction Interface"}, T.Dialogs)
+
+        Dim tips As ToolTip = Main.GetType().GetField("tooltip1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Main)
+        Main.mnuToolOff.PerformClick()
+        Assert.False(tips.Active Or Main.mnuToolOn.Checked)
+        Main.mnuToolOn.PerformClick()
+        Assert.True(tips.Active And Main.mnuToolOn.Checked And Not Main.mnuToolOff.Checked)
+        Main.mnuToolBalloonType.PerformClick()
+        Assert.True(tips.IsBalloon)
+        Main.mnuToolBalloonType.PerformClick()
+    End Sub
+
+    ''' <summary>Writes an Intel-HEX file whose data holds the firmware id and version, and returns its path.</summary>
+    Private Function FirmwareFile(version As String, Optional badLine As Integer = 0) As String
+        Dim image As Byte() = Text.Encoding.ASCII.GetBytes("boot" & Chr(0) & version & " pulse/direction firmware")
+        Dim lines As New List(Of String)
+        For a As Integer = 0 To image.Length - 1 Step 16
+            lines.Add(HexRecord(a, 0, image.Skip(a).Take(16).ToArray()))
+        Next
+        lines.Add(HexRecord(0, 1, {}))
+        If badLine > 0 Then lines(badLine - 1) = lines(badLine - 1).Substring(0, lines(badLine - 1).Length - 2) & "00"
+        Dim file As String = Path.Combine(Path.GetTempPath(), "i11-" & version & ".LMD")
+        IO.File.WriteAllLines(file, lines)
+        Return file
+    End Function
+
+    Private Function HexRecord(address As Integer, type As Integer, data As Byte()) As String
+        Dim rec As New List(Of Integer) From {data.Length, address >> 8, address And 255, type}
+        rec.AddRange(data.Select(Function(d) CInt(d)))
+        rec.Add(-rec.Sum() And 255)
+        Return ":" & String.Concat(rec.Select(Function(r) r.ToString("X2")))
+    End Function
+
+    ' P12: the file's records go to the drive with the progress shown, and the new version is read back.
+    <Fact>
+    Public Sub UpgradesTheFirmwareAndReadsTheNewVersion()
+        T.Answering("Update Firmware|Open|OK", AddressOf Main.mnuUpgrade.PerformClick, FirmwareFile("MDM1.020"))
+        Assert.Equal({"Update Firmware", "Select Firmware File to Download", "Update Firmware"}, T.Dialogs)
+        Assert.Equal(100, Main.ssbProgBar.Value)
+        Assert.Equal("1.020", Main.txtFWVer.Text)
+        Assert.Equal("MDM1.020", T.Drive("PR VR"))
+    End Sub
+
+    ' P12: a line that is not a record (its checksum is wrong) is reported, and nothing is sent.
+    <Fact>
+    Public Sub RejectsABadHexLineBeforeSendingAnything()
+        T.Answering("Update Firmware|Open|OK", AddressOf Main.mnuUpgrade.PerformClick, FirmwareFile("MDM1.030", 2))
+        Assert.Equal({"Update Firmware", "Select Firmware File to Download", "Update Firmware"}, T.Dialogs)
+        Assert.Equal("1.014", Main.txtFWVer.Text)
+        Assert.Equal("MDM1.014", T.Drive("PR VR"))
+    End Sub
 End Class
