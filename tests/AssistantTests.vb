@@ -3,8 +3,22 @@ Imports MT = MOTION_Terminal
 
 ''' <summary>004 MOTIONTerminal: the programming assistant's dialogs (T9).</summary>
 Public Class AssistantTests
+    Implements IDisposable
     ''' <summary>The text of each message box the answerer closed.</summary>
     Private ReadOnly Boxes As New List(Of String)
+
+    ' Each test leaves the program as it found it: empty, unchanged, with no user variables and
+    ' the assistant closed.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        With MT.CTLe(1)
+            .rtbEditor.Clear()
+            .rtbEditor.Modified = False
+            .GlobalUV = Nothing : .iGlobalUV_Ct = 0
+            .LocalUV = Nothing : .iLocalUV_Ct = 0
+        End With
+        Dim f As MT.frmVELLENOTerminal = MT.My.MyProject.Forms.frmVELLENOTerminal
+        If f.mnuAssistant.Checked Then f.mnuAssistant.PerformClick()
+    End Sub
 
     ' The main window as the program starts it, with the assistant open for its first editor.
     Private Shared Function EditorAssistant(Optional device As Integer = 1) As MT.frmVELLENOTerminal
