@@ -1,7 +1,7 @@
 ' Stand-in for the CANopen motor node on the far side of the adapter: a plain simulated node with
 ' an object dictionary in memory. It answers only at its own bit rate and node id, sends its
-' boot-up frame on an NMT reset, serves SDO expedited and segmented uploads and expedited
-' downloads, aborts unknown objects, and moves 6041h through the CiA 402 states on 6040h writes;
+' boot-up frame on an NMT reset, serves SDO expedited and segmented uploads and downloads,
+' aborts unknown objects, and moves 6041h through the CiA 402 states on 6040h writes;
 ' with operation enabled, a rising controlword bit 4 moves 6064h to the set-point (607Ah), or homes
 ' it in mode 6 (at minus 607Ch, the encoder count 5231h a 25th of it). A firmware upgrade is an
 ' S-record text downloaded (segmented) to 1F50h.1; 1F51h.1 = 1 starts it: good records make their
