@@ -185,4 +185,53 @@ Public Class TerminalTests
         Assert.Equal("PR X^M", MT.ANSI_Win(1).FuncKey(0).Data)
         File.Delete(MT.strINI_FileName)
     End Sub
+
+    ' Runs the job while the file dialog it opens is answered with the file name and Save.
+    Private Shared Sub SaveAs(fileName As String, job As Action)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each d As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                                   Dim all As New List(Of Control)
+                                   Dim walk As Action(Of Control) = Sub(c)
+                                                                         all.Add(c)
+                                                                         For Each k As Control In c.Controls : walk(k) : Next
+                                                                     End Sub
+                                   walk(d)
+                                   all.OfType(Of ComboBox)().First(Function(x) x.DropDownStyle <> ComboBoxStyle.DropDownList).Text = fileName
+                                   Dim b As Button = all.OfType(Of Button)().First(Function(x) x.Text.Replace("&", "") = "Save")
+                                   d.BeginInvoke(New Action(AddressOf b.PerformClick))
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            job()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    ' T6: File > Capture writes what the terminal receives to the file chosen; Pause stops the
+    ' writing until Resume; Stop closes the file.
+    <Fact>
+    Public Sub CaptureWritesWhatTheTerminalReceivesToTheChosenFile()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim mouseUp As Action(Of ToolStripItem) = Sub(i) Raise(i, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Dim file As String = Path.Combine(Path.GetTempPath(), "capture_" & Guid.NewGuid.ToString("N") & ".txt")
+        SaveAs(file, Sub() mouseUp(f.mnuCapture))
+        Assert.Equal("Capture ON", t.tsslCapture.Text)
+        Type(t, "X=3" & vbCr & "PR X" & vbCr)
+        Assert.True(WaitFor(Function() Shown(t).EndsWith("PR X" & vbLf & "3" & vbLf & ">")), Shown(t))
+        mouseUp(f.mnuPauseCapture)
+        Assert.Equal("Capture Paused", t.tsslCapture.Text)
+        Type(t, "PR Q" & vbCr)
+        Assert.True(WaitFor(Function() Shown(t).EndsWith("PR Q" & vbLf & "?" & vbLf & ">")), Shown(t))
+        mouseUp(f.mnuPauseCapture)
+        Type(t, "Z=1" & vbCr)
+        Assert.True(WaitFor(Function() Shown(t).EndsWith("Z=1" & vbLf & ">")), Shown(t))
+        mouseUp(f.mnuStopCapture)
+        Assert.Equal("Capture", t.tsslCapture.Text)
+        Assert.Equal("X=3" & vbCrLf & ">PR X" & vbCrLf & "3" & vbCrLf & ">Z=1" & vbCrLf & ">", IO.File.ReadAllText(file))
+        IO.File.Delete(file)
+    End Sub
 End Class
