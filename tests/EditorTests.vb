@@ -31,6 +31,70 @@ Public Class EditorTests
         Return ed
     End Function
 
+    ' A menu item's MouseUp, which is where the program handles most of its menus.
+    Private Shared Sub MouseUpOn(item As ToolStripItem)
+        GetType(ToolStripItem).GetMethod("OnMouseUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(item, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Runs a job while a timer answers its modal dialogs: it types the file name where one is
+    ''' asked and clicks the named button; the captions answered are returned.
+    ''' </summary>
+    Private Shared Function Answering(button As String, job As Action, Optional fileName As String = Nothing) As List(Of String)
+        Dim answered As New List(Of String)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If Not f.Visible OrElse Not f.Modal Then Continue For
+                                   Dim all As New List(Of Control)
+                                   Dim walk As Action(Of Control) = Sub(c)
+                                                                         all.Add(c)
+                                                                         For Each k As Control In c.Controls : walk(k) : Next
+                                                                     End Sub
+                                   walk(f)
+                                   If fileName IsNot Nothing Then
+                                       For Each c In all.OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle <> ComboBoxStyle.DropDownList).Take(1) : c.Text = fileName : Next
+                                   End If
+                                   Dim b = all.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = button)
+                                   answered.Add(f.Text & If(b Is Nothing, " (unanswered)", ""))
+                                   If b Is Nothing Then b = all.OfType(Of Button)().LastOrDefault()
+                                   If b IsNot Nothing Then f.BeginInvoke(New Action(AddressOf b.PerformClick))
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            job()
+        Finally
+            t.Stop()
+        End Try
+        Return answered
+    End Function
+
+    ' Save as, then open it again from the recent files: the same lines, in the colours of their words.
+    <Fact>
+    Public Sub SavedProgramReopensColouredFromTheRecentFiles()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim ed As MT.userctlEditor = Editor("VM = 2000", "MA 100 'move")
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "prog_" & Guid.NewGuid.ToString("N") & ".ixt")
+        Answering("Save", Sub() MouseUpOn(f.mnuSaveAs), strFile)
+        Assert.Equal({"VM = 2000", "MA 100 'move"}, File.ReadAllLines(strFile))
+        ed.rtbEditor.Text = "" : ed.rtbEditor.Modified = False
+        ' A click on an item of the File menu, as the menu reports it (PerformClick raises the item's Click only).
+        Dim itm As ToolStripItem = f.mnuFile.DropDownItems.OfType(Of ToolStripMenuItem).Last(Function(i) i.Text = strFile)
+        GetType(ToolStripDropDownItem).GetMethod("OnDropDownItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.mnuFile, {New ToolStripItemClickedEventArgs(itm)})
+        Assert.Equal({"VM = 2000", "MA 100 'move", ""}, ed.rtbEditor.Lines)
+        With ed.rtbEditor
+            .Select(0, 2)
+            Assert.Equal(ed.DOCView.KWdFGnd, .SelectionColor)
+            .Select(5, 4)
+            Assert.Equal(ed.DOCView.NumFGnd, .SelectionColor)
+            .Select(17, 5)
+            Assert.Equal(ed.DOCView.CmtFGnd, .SelectionColor)
+        End With
+        File.Delete(strFile)
+    End Sub
+
     ' Find and replace: Replace All puts the new word for each one found; a missing word is reported.
     <Fact>
     Public Sub ReplaceAllReplacesEachWordAndAMissingOneIsReported()

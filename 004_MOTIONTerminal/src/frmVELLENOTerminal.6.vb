@@ -418,6 +418,8 @@ FillFileHistoryErr:
       For Each TSMI As ToolStripItem In mnuFile.DropDownItems
          If TSMI.Text = strOldName Then
             TSMI.Text = strNewName
+            ' A recent-file item opens the history entry its Name points at, so that is renamed too.
+            If IsNumeric(TSMI.Name) Then strFile_History(Val(TSMI.Name)) = strNewName
             Exit For
          End If
       Next
