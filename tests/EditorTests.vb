@@ -41,7 +41,7 @@ Public Class EditorTests
     ''' Runs a job while a timer answers its modal dialogs: it types the file name where one is
     ''' asked and clicks the named button; the captions answered are returned.
     ''' </summary>
-    Private Shared Function Answering(button As String, job As Action, Optional fileName As String = Nothing) As List(Of String)
+    Private Shared Function Answering(button As String, job As Action, Optional fileName As String = Nothing, Optional fill As Action(Of Form) = Nothing) As List(Of String)
         Dim answered As New List(Of String)
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
@@ -53,6 +53,7 @@ Public Class EditorTests
                                                                          For Each k As Control In c.Controls : walk(k) : Next
                                                                      End Sub
                                    walk(f)
+                                   If fill IsNot Nothing Then fill(f)
                                    If fileName IsNot Nothing Then
                                        For Each c In all.OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle <> ComboBoxStyle.DropDownList).Take(1) : c.Text = fileName : Next
                                    End If
@@ -71,11 +72,18 @@ Public Class EditorTests
         Return answered
     End Function
 
-    ' Save as, then open it again from the recent files: the same lines, in the colours of their words.
+    ' A new program in a new window, saved under a name, opened again from the recent files: the same
+    ' lines, in the colours of their words.
     <Fact>
-    Public Sub SavedProgramReopensColouredFromTheRecentFiles()
+    Public Sub NewProgramSavedUnderANameReopensColouredFromTheRecentFiles()
         Dim f As MT.frmVELLENOTerminal = MainWindow()
-        Dim ed As MT.userctlEditor = Editor("VM = 2000", "MA 100 'move")
+        Editor()
+        Answering("OK", Sub() MouseUpOn(f.mnuNew), fill:=Sub(d) CType(d, MT.frmNewDocument).ckbNewTab.Checked = True)
+        Dim w As MT.frmEdit = MT.NE(MT.iDoc_Ct)
+        Assert.Equal(3, f.MdiChildren.Length)
+        Dim ed As MT.userctlEditor = MT.CTLe(MT.iActiveDoc)
+        MT.MakeLoad_Cmd("VM = 2000", "", True, False)
+        MT.MakeLoad_Cmd("MA 100 'move", "", True, False)
         Dim strFile As String = Path.Combine(Path.GetTempPath(), "prog_" & Guid.NewGuid.ToString("N") & ".ixt")
         Answering("Save", Sub() MouseUpOn(f.mnuSaveAs), strFile)
         Assert.Equal({"VM = 2000", "MA 100 'move"}, File.ReadAllLines(strFile))
@@ -92,7 +100,32 @@ Public Class EditorTests
             .Select(17, 5)
             Assert.Equal(ed.DOCView.CmtFGnd, .SelectionColor)
         End With
+        w.Close()
+        Assert.True(WaitFor(Function() f.MdiChildren.Length = 2))
         File.Delete(strFile)
+    End Sub
+
+    ' Editor settings: a new font for this kind of program shows in the editor and comes back from
+    ' the saved preferences.
+    <Fact>
+    Public Sub EditorFontIsShownAndKeptInThePreferences()
+        Dim ed As MT.userctlEditor = Editor("VM = 2000")
+        Dim strFont As String = FontFamily.GenericMonospace.Name
+        Answering("OK", AddressOf ed.settings.PerformClick, fill:=Sub(d)
+                                                                       Dim es As MT.frmEditSettings = d
+                                                                       es.cboFont.Text = strFont
+                                                                       es.nudSize.Value = 14
+                                                                   End Sub)
+        Assert.Equal(14.0F, ed.rtbEditor.Font.Size)
+        Assert.Equal(strFont, ed.rtbEditor.Font.Name)
+        MT.strINI_FileName = Path.Combine(Path.GetTempPath(), "prefs_" & Guid.NewGuid.ToString("N") & ".ltm")
+        MT.WriteSetupInfo()
+        MT.LMDView.Font.Size = 8
+        MT.ReadSetupInfo()
+        ed.SetDeviceSettings(True)
+        Assert.Equal(14.0F, ed.DOCView.Font.Size)
+        Assert.Equal(strFont, ed.DOCView.Font.Font)
+        File.Delete(MT.strINI_FileName)
     End Sub
 
     ' Find and replace: Replace All puts the new word for each one found; a missing word is reported.
