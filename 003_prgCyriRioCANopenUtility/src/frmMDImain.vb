@@ -24,6 +24,11 @@ Public Class frmMDImain
         ChildForm.Show()
     End Sub
 
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+        Form3.Show()
+        Form3.cmdOpen_Click(sender, e)
+    End Sub
+
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         Dim SaveFileDialog As New SaveFileDialog
         Dim FileName As String
@@ -211,6 +216,11 @@ Public Class frmMDImain
             ' Assign Baud rate value from previous form to this one:
             Form1.ListBox1_BaudSelect.SelectedIndex = iBaud_Idx_gbl
         End If
+    End Sub
+
+    ''' <summary>Form15 is a child of this window and tests the node whose id the advanced screen holds.</summary>
+    Private Sub AutoSyncToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoSyncToolStripMenuItem.Click
+        Form15.Show()
     End Sub
 
     Private Sub HelpToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripButton.Click
