@@ -128,6 +128,23 @@ Public Class EditorTests
         File.Delete(MT.strINI_FileName)
     End Sub
 
+    ' T18: the error list opens on the active window's device with the codes of its *_ECs.txt; the
+    ' tool bar button closes it again.
+    <Fact>
+    Public Sub ErrorListShowsTheCodesOfTheDevice()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Editor()
+        f.mnuErrList.PerformClick()
+        Dim el As MT.frmErrorLists = MT.My.MyProject.Forms.frmErrorLists
+        Assert.True(WaitFor(Function() el.Visible))
+        Assert.Equal("LMDxM", el.cboDevice.Text)
+        Dim strCodes = File.ReadAllLines(Path.Combine(AppContext.BaseDirectory, "LMDFLT_ECs.txt")).Select(Function(l) l.Split(","c)(1) & " " & l.Split(","c)(0) & " " & l.Split(","c)(2))
+        Assert.Equal(strCodes, el.lvErrors.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & " " & i.SubItems(1).Text & " " & i.SubItems(2).Text))
+        f.tsbtnErrorList.PerformClick()
+        Assert.True(el.IsDisposed)
+        Assert.False(f.mnuErrList.Checked)
+    End Sub
+
     ' Find and replace: Replace All puts the new word for each one found; a missing word is reported.
     <Fact>
     Public Sub ReplaceAllReplacesEachWordAndAMissingOneIsReported()
