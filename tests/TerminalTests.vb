@@ -159,15 +159,19 @@ Public Class TerminalTests
     <Fact>
     Public Sub FunctionKeySetInItsDialogSendsItsTextAndIsSaved()
         Dim t As MT.userctlTerminal = ConnectedTerminal()
+        MT.ANSI_Win(1).FuncGrp = 1        ' group 1, as at a start (other tests read other settings files)
         Dim answer As New Timer With {.Interval = 200}
+        Dim seen As Boolean = False
         AddHandler answer.Tick, Sub()
                                     Dim d As MT.frmFuncKeys = MT.My.MyProject.Forms.frmFuncKeys
-                                    If d.Visible Then
+                                    ' Its Load shows it before it ends: answer at the tick after.
+                                    If seen Then
                                         answer.Stop()
                                         d.txtF0Caption.Text = "Print X"
                                         d.txtF0Contents.Text = "PR X^M"
                                         d.btnDone.PerformClick()
                                     End If
+                                    seen = d.Visible
                                 End Sub
         answer.Start()
         Raise(t.tsbF1, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
