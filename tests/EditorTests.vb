@@ -31,6 +31,120 @@ Public Class EditorTests
         Return ed
     End Function
 
+    ' A menu item's MouseUp, which is where the program handles most of its menus.
+    Private Shared Sub MouseUpOn(item As ToolStripItem)
+        GetType(ToolStripItem).GetMethod("OnMouseUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(item, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Runs a job while a timer answers its modal dialogs: it types the file name where one is
+    ''' asked and clicks the named button; the captions answered are returned.
+    ''' </summary>
+    Private Shared Function Answering(button As String, job As Action, Optional fileName As String = Nothing, Optional fill As Action(Of Form) = Nothing) As List(Of String)
+        Dim answered As New List(Of String)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If Not f.Visible OrElse Not f.Modal Then Continue For
+                                   Dim all As New List(Of Control)
+                                   Dim walk As Action(Of Control) = Sub(c)
+                                                                         all.Add(c)
+                                                                         For Each k As Control In c.Controls : walk(k) : Next
+                                                                     End Sub
+                                   walk(f)
+                                   If fill IsNot Nothing Then fill(f)
+                                   If fileName IsNot Nothing Then
+                                       For Each c In all.OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle <> ComboBoxStyle.DropDownList).Take(1) : c.Text = fileName : Next
+                                   End If
+                                   Dim b = all.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = button)
+                                   answered.Add(f.Text & If(b Is Nothing, " (unanswered)", ""))
+                                   If b Is Nothing Then b = all.OfType(Of Button)().LastOrDefault()
+                                   If b IsNot Nothing Then f.BeginInvoke(New Action(AddressOf b.PerformClick))
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            job()
+        Finally
+            t.Stop()
+        End Try
+        Return answered
+    End Function
+
+    ' A new program in a new window, saved under a name, opened again from the recent files: the same
+    ' lines, in the colours of their words.
+    <Fact>
+    Public Sub NewProgramSavedUnderANameReopensColouredFromTheRecentFiles()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Editor()
+        Answering("OK", Sub() MouseUpOn(f.mnuNew), fill:=Sub(d) CType(d, MT.frmNewDocument).ckbNewTab.Checked = True)
+        Dim w As MT.frmEdit = MT.NE(MT.iDoc_Ct)
+        Assert.Equal(3, f.MdiChildren.Length)
+        Dim ed As MT.userctlEditor = MT.CTLe(MT.iActiveDoc)
+        MT.MakeLoad_Cmd("VM = 2000", "", True, False)
+        MT.MakeLoad_Cmd("MA 100 'move", "", True, False)
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "prog_" & Guid.NewGuid.ToString("N") & ".ixt")
+        Answering("Save", Sub() MouseUpOn(f.mnuSaveAs), strFile)
+        Assert.Equal({"VM = 2000", "MA 100 'move"}, File.ReadAllLines(strFile))
+        ed.rtbEditor.Text = "" : ed.rtbEditor.Modified = False
+        ' A click on an item of the File menu, as the menu reports it (PerformClick raises the item's Click only).
+        Dim itm As ToolStripItem = f.mnuFile.DropDownItems.OfType(Of ToolStripMenuItem).Last(Function(i) i.Text = strFile)
+        GetType(ToolStripDropDownItem).GetMethod("OnDropDownItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.mnuFile, {New ToolStripItemClickedEventArgs(itm)})
+        Assert.Equal({"VM = 2000", "MA 100 'move", ""}, ed.rtbEditor.Lines)
+        With ed.rtbEditor
+            .Select(0, 2)
+            Assert.Equal(ed.DOCView.KWdFGnd, .SelectionColor)
+            .Select(5, 4)
+            Assert.Equal(ed.DOCView.NumFGnd, .SelectionColor)
+            .Select(17, 5)
+            Assert.Equal(ed.DOCView.CmtFGnd, .SelectionColor)
+        End With
+        w.Close()
+        Assert.True(WaitFor(Function() f.MdiChildren.Length = 2))
+        File.Delete(strFile)
+    End Sub
+
+    ' Editor settings: a new font for this kind of program shows in the editor and comes back from
+    ' the saved preferences.
+    <Fact>
+    Public Sub EditorFontIsShownAndKeptInThePreferences()
+        Dim ed As MT.userctlEditor = Editor("VM = 2000")
+        Dim strFont As String = FontFamily.GenericMonospace.Name
+        Answering("OK", AddressOf ed.settings.PerformClick, fill:=Sub(d)
+                                                                       Dim es As MT.frmEditSettings = d
+                                                                       es.cboFont.Text = strFont
+                                                                       es.nudSize.Value = 14
+                                                                   End Sub)
+        Assert.Equal(14.0F, ed.rtbEditor.Font.Size)
+        Assert.Equal(strFont, ed.rtbEditor.Font.Name)
+        MT.strINI_FileName = Path.Combine(Path.GetTempPath(), "prefs_" & Guid.NewGuid.ToString("N") & ".ltm")
+        MT.WriteSetupInfo()
+        MT.LMDView.Font.Size = 8
+        MT.ReadSetupInfo()
+        ed.SetDeviceSettings(True)
+        Assert.Equal(14.0F, ed.DOCView.Font.Size)
+        Assert.Equal(strFont, ed.DOCView.Font.Font)
+        File.Delete(MT.strINI_FileName)
+    End Sub
+
+    ' T18: the error list opens on the active window's device with the codes of its *_ECs.txt; the
+    ' tool bar button closes it again.
+    <Fact>
+    Public Sub ErrorListShowsTheCodesOfTheDevice()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Editor()
+        f.mnuErrList.PerformClick()
+        Dim el As MT.frmErrorLists = MT.My.MyProject.Forms.frmErrorLists
+        Assert.True(WaitFor(Function() el.Visible))
+        Assert.Equal("LMDxM", el.cboDevice.Text)
+        Dim strCodes = File.ReadAllLines(Path.Combine(AppContext.BaseDirectory, "LMDFLT_ECs.txt")).Select(Function(l) l.Split(","c)(1) & " " & l.Split(","c)(0) & " " & l.Split(","c)(2))
+        Assert.Equal(strCodes, el.lvErrors.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & " " & i.SubItems(1).Text & " " & i.SubItems(2).Text))
+        f.tsbtnErrorList.PerformClick()
+        Assert.True(el.IsDisposed)
+        Assert.False(f.mnuErrList.Checked)
+    End Sub
+
     ' Find and replace: Replace All puts the new word for each one found; a missing word is reported.
     <Fact>
     Public Sub ReplaceAllReplacesEachWordAndAMissingOneIsReported()
