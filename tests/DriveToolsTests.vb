@@ -149,6 +149,43 @@ Public Class DriveToolsTests
         End Try
     End Sub
 
+    ' An S3 record: count, address, data and the checksum that completes them.
+    Private Shared Function S3(addr As UInteger, data As Byte()) As String
+        Dim b As New List(Of Byte) From {CByte(data.Length + 5)}
+        b.AddRange(BitConverter.GetBytes(addr).Reverse())
+        b.AddRange(data)
+        Return "S3" & String.Concat(b.Select(Function(x) x.ToString("X2"))) & (Not b.Sum(Function(x) CInt(x)) And 255).ToString("X2")
+    End Function
+
+    ' T13: a firmware file made here (drive type LMDxM, version 5.012) goes through the caution
+    ' and the upgrade dialog into the drive's boot loader, and the drive reports that version after.
+    <Fact>
+    Public Sub FirmwareUpgradeLoadsTheFileAndTheDriveReportsItsVersion()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim t As MT.userctlTerminal = Terminal()
+        MT.strUpgd_File = Path.Combine(Path.GetTempPath(), "LMDxM_5012.SEM")
+        File.WriteAllLines(MT.strUpgd_File, {"S00600004844521B", S3(&HFFFF7FB8UI, Text.Encoding.ASCII.GetBytes("LMDxM").Concat(New Byte(10) {}).ToArray()),
+                                             S3(&HFFFF7FC0UI, {5, 0, 12, 0}), S3(&H10000UI, Enumerable.Range(0, 16).Select(Function(i) CByte(i)).ToArray()), "S70500000000FA"})
+        Dim r As DialogResult
+        Answering("Update", Sub() r = MT.My.MyProject.Forms.frmUnlock.ShowDialog(f))
+        Assert.Equal(DialogResult.OK, r)
+        Dim u As MT.frmUpgrade = MT.My.MyProject.Forms.frmUpgrade
+        u.Show()
+        Assert.Equal("5.012", u.txtNewVer.Text)
+        Assert.Equal("1.000", u.txtCurVer.Text)
+        Answering("OK", AddressOf u.btnUpgrade.PerformClick)
+        Assert.Equal("Upgrade", u.btnUpgrade.Text)
+        u.btnUpgrade.PerformClick()
+        Assert.Equal("Done", u.btnUpgrade.Text)
+        u.btnUpgrade.PerformClick()
+        Assert.True(u.IsDisposed)
+        t.iInputMode = 6
+        t.strReMap_Response = ""
+        t.Send_To_Comm("pr vr" & vbCr, True)
+        t.iInputMode = 1
+        Assert.Contains("LMDxM 5.012", t.strReMap_Response)
+    End Sub
+
     ' T17: the RAM viewer shows the last read bytes by address, two to a column in reversed order
     ' here, and offers its print items while it is open.
     <Fact>

@@ -51,6 +51,8 @@ Public Class frmUpgrade
         Timer3.Stop()
         tsslRx.Text = ""
         tsslTx.Text = ""
+        ' Mono's modal loop outlives a form disposed in it; a result ends it as closing would.
+        If Modal Then DialogResult = System.Windows.Forms.DialogResult.Cancel
 
     End Sub
 
@@ -536,6 +538,8 @@ Public Class frmUpgrade
         Send_To_Comm(strdata)
         Do While DateAndTime.Timer < sTimer_Start
             Application.DoEvents()
+            ' Mono never raises DataReceived: the waiting bytes are read here as it would.
+            If spUpgrade.IsOpen AndAlso spUpgrade.BytesToRead > 0 Then spUpgrade_DataReceived(spUpgrade, Nothing)
             ' No match is tried until iLen characters have arrived. The default 4 is the length of
             ' AckXonCrLf.
             If strComm.Length >= iLen Then
