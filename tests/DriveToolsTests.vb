@@ -53,7 +53,10 @@ Public Class DriveToolsTests
         Return f
     End Function
 
-    ''' <summary>Runs a job while a timer closes its modal dialogs with the named button; returns their captions.</summary>
+    ''' <summary>
+    ''' Runs a job while a timer closes its modal dialogs with the named button; returns their
+    ''' captions, or the message of a message box.
+    ''' </summary>
     Private Shared Function Answering(button As String, job As Action) As List(Of String)
         Dim seen As New List(Of String)
         Dim t As New Timer With {.Interval = 300}
@@ -68,7 +71,7 @@ Public Class DriveToolsTests
                                    walk(f)
                                    Dim b = all.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = button)
                                    If b Is Nothing Then b = all.OfType(Of Button)().LastOrDefault()
-                                   seen.Add(f.Text)
+                                   seen.Add(If(TypeOf f Is MT.frmMDMsgBox, CType(f, MT.frmMDMsgBox).lblMessage.Text, f.Text))
                                    If b IsNot Nothing Then f.BeginInvoke(New Action(AddressOf b.PerformClick))
                                Next
                            End Sub
@@ -207,6 +210,36 @@ Public Class DriveToolsTests
             MT.strRAM_View_Response = Nothing : MT.iRV_ColBytes = 0 : MT.iRV_Endian = 0
         End Try
         Assert.False(f.mnuPrintRamViewer.Available)
+    End Sub
+
+    ' T19: the remap runs on the drive (FT=16) and puts back the settings it changed; the
+    ' shaft-flat dialog turns the motor by its step both ways and sets that position as zero.
+    <Fact>
+    Public Sub RemapAndShaftFlatDriveTheMotor()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim t As MT.userctlTerminal = Terminal()
+        t.Send_To_Comm("ms=128" & vbCr, True)
+        Dim r As MT.frmReMapDrive = MT.My.MyProject.Forms.frmReMapDrive
+        r.Show()
+        Dim seen = Answering("OK", AddressOf r.btnRemap.PerformClick)
+        r.Dispose()
+        Assert.Equal({"MOTION WILL NOW OCCUR!" & vbCrLf & "One rev. CW and one rev CCW.", "Successfully remapped!"}, seen)
+        Dim s As MT.frmSetShaftFlat = MT.My.MyProject.Forms.frmSetShaftFlat
+        s.Show()
+        s.nudStep.Value = 250
+        s.btnCW.PerformClick()
+        s.btnCW.PerformClick()
+        s.btnCCW.PerformClick()
+        Assert.Equal("Position: 250", s.lblPos.Text)
+        s.btnSet.PerformClick()
+        s.Dispose()
+        t.iInputMode = 6
+        t.strReMap_Response = ""
+        t.Send_To_Comm("pr ms" & vbCr, True)
+        t.Send_To_Comm("pr p" & vbCr, True)
+        t.iInputMode = 1
+        Assert.Contains("pr ms" & vbCrLf & "128" & vbCrLf, t.strReMap_Response)
+        Assert.Contains("pr p" & vbCrLf & "0" & vbCrLf, t.strReMap_Response)
     End Sub
 
     ' T20: a Utilities item starts its program. The test host runs from a shadow copy, where the

@@ -83,7 +83,7 @@ Module Controller
     ''' <summary>The reply to one command line, ending in CR LF; empty for a stored value.</summary>
     Function Answer(cmd As String) As String
         If cmd = "" Then Return ""
-        If Not Drive Then FactoryCommand(cmd)
+        If Not Drive AndAlso FactoryCommand(cmd) Then Return ""
         If cmd.Equals("UG 2956102", StringComparison.OrdinalIgnoreCase) Then Upgrading = True : Return ""
         If Drive Then
             Select Case cmd.ToUpperInvariant()

@@ -1,8 +1,9 @@
-' The controller stand-in's factory side, for part 004's drive tools (a part of Controller.vb): the
-' values a drive holds from the factory (options R1, part and serial number PN and SN, firmware
-' version VR, motor PWM values PW, error ER), the encoder remap (FT=16 leaves its phase counts in
-' R1), and the boot loader's own commands in the upgrade mode of Upgrade.vb. There Ctrl-C answers $,
-' and each line is echoed with its CR before the answer, ACK XON CR LF:
+' The controller stand-in's factory side, for part 004's drive tools (a part of Controller.vb):
+' the values a drive holds from the factory (options R1, part and serial number PN and SN, its
+' motion settings, firmware version VR, motor PWM values PW, error ER), the encoder remap (FT=16
+' leaves its phase counts in R1), relative moves (MR n) and save (S), and the boot loader's own
+' commands in the upgrade mode of Upgrade.vb. There Ctrl-C answers $, and each line is echoed with
+' its CR before the answer, ACK XON CR LF:
 '   :VELLENOInc         opens the boot loader
 '   ::c  ::v  ::s       then the boot version (hex text), the firmware version (binary, low byte
 '                       first) or the serial number
@@ -19,7 +20,8 @@ Partial Module Controller
     Dim FwMajor As Integer = 1, FwMinor As Integer = 0
 
     Sub Factory()
-        For Each kv As String In {"R1=5, 12, 0, 31, 7, 0, 2", "PN=LMDCM57", "SN=123456", "PW=58, 20, 33, 34", "ER=0"}
+        For Each kv As String In {"R1=5, 12, 0, 31, 7, 0, 2", "PN=LMDCM57", "SN=123456", "PW=58, 20, 33, 34", "ER=0", "P=0", "MS=256", "EE=0",
+                                  "DE=1", "AS=0", "RC=25", "A=1000000", "D=1000000", "VI=1000", "VM=768000"}
             Values(kv.Substring(0, kv.IndexOf("="c))) = kv.Substring(kv.IndexOf("="c) + 1)
         Next
         Version()
@@ -29,10 +31,19 @@ Partial Module Controller
         Values("VR") = FwType & " " & FwMajor & "." & FwMinor.ToString("000") & ", 6.000"
     End Sub
 
-    ''' <summary>The remap (FT=16) measures the encoder's phases and leaves their counts in R1.</summary>
-    Sub FactoryCommand(cmd As String)
+    ''' <summary>
+    ''' The remap (FT=16) measures the encoder's phases and leaves their counts in R1; MR n moves
+    ''' the position P by n and S saves (True: nothing more to answer).
+    ''' </summary>
+    Function FactoryCommand(cmd As String) As Boolean
         If cmd.Replace(" ", "").Equals("FT=16", StringComparison.OrdinalIgnoreCase) Then Values("R1") = "P: 13 M: 14 A: 0"
-    End Sub
+        If cmd.Equals("S", StringComparison.OrdinalIgnoreCase) Then Return True
+        If Not cmd.StartsWith("MR ", StringComparison.OrdinalIgnoreCase) Then Return False
+        Dim p As String = Nothing
+        Values.TryGetValue("P", p)
+        Values("P") = CStr(CLng(Val(p)) + CLng(Val(cmd.Substring(3))))
+        Return True
+    End Function
 
     ''' <summary>Ctrl-C drops the line typed so far; the boot loader answers it with $.</summary>
     Sub CtrlC(line As StringBuilder, outp As Stream)
