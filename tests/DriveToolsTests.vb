@@ -160,6 +160,34 @@ Public Class DriveToolsTests
         Return "S3" & String.Concat(b.Select(Function(x) x.ToString("X2"))) & (Not b.Sum(Function(x) CInt(x)) And 255).ToString("X2")
     End Function
 
+    ' T12: the motor PWM window reads the drive's PW values on its own serial port, a period
+    ' changed and Set is what the drive then holds, and File > Save writes the values shown.
+    <Fact>
+    Public Sub PwmSettingsWrittenAreReadBack()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim t As MT.userctlTerminal = Terminal()
+        MT.ANSI_Win(1).Device = MT.e_DevType.PWM_SPEED_SM6620
+        MT.strSettingsFile = Path.Combine(Path.GetTempPath(), "pwm_" & Guid.NewGuid.ToString("N") & ".pwm")
+        Try
+            f.mnuMotorPWMSettings.PerformClick()
+            Dim p As MT.frmPWM_Settings = MT.My.MyProject.Forms.frmPWM_Settings
+            Assert.Equal("58", p.txtMSK.Text)
+            Assert.Equal(20D, p.nudPER.Value)
+            p.nudPER.Value = 30
+            p.btnOK.PerformClick()
+            Assert.Equal(30D, p.nudPER.Value)
+            Assert.Equal("Pw = 58, 30, 33, 34", p.tsslMessages.Text)
+            p.SaveToolStripMenuItem.PerformClick()
+            Assert.Equal("58, 30, 33, 34", File.ReadAllText(MT.strSettingsFile).Trim())
+            p.ExitToolStripMenuItem.PerformClick()
+            Assert.True(p.IsDisposed)
+            Assert.True(MT.ANSI_Win(1).Connected)
+        Finally
+            MT.ANSI_Win(1).Device = MT.ControllerTypes.LMDxM
+            File.Delete(MT.strSettingsFile)
+        End Try
+    End Sub
+
     ' T13: a firmware file made here (drive type LMDxM, version 5.012) goes through the caution
     ' and the upgrade dialog into the drive's boot loader, and the drive reports that version after.
     <Fact>

@@ -634,6 +634,8 @@ Public Class frmPWM_Settings
             Timer3.Enabled = True
             While Not bDelayDone
                 Application.DoEvents()
+                ' Mono never raises DataReceived: the waiting bytes are read here as it would.
+                If spPWMSettings.IsOpen AndAlso spPWMSettings.BytesToRead > 0 Then spPWMSettings_DataReceived(spPWMSettings, Nothing)
             End While
         End If
     End Sub
@@ -850,4 +852,30 @@ Public Class frmPWM_Settings
         Get_Disp_PWM_Settings("", True)
     End Sub
 
+    ' File menu: a settings file (strSettingsFile) holds one line, the PW values "mask, period,
+    ' sfreq, ctl" as the module reports them. Open shows them against the module's values, as a
+    ' motor preset does (bold where they differ; Set sends them).
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+        Using dlg As New OpenFileDialog With {.Filter = "PWM Settings (*.pwm)|*.pwm|All Files (*.*)|*.*", .FileName = strSettingsFile}
+            If dlg.ShowDialog(Me) = DialogResult.OK Then
+                strSettingsFile = dlg.FileName
+                tsslMessages.Text = ""
+                Get_Disp_PWM_Settings(IO.File.ReadAllLines(strSettingsFile)(0).Trim, True)
+            End If
+        End Using
+    End Sub
+
+    Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click, SaveAsToolStripMenuItem.Click
+        If sender Is SaveAsToolStripMenuItem OrElse String.IsNullOrEmpty(strSettingsFile) Then
+            Using dlg As New SaveFileDialog With {.Filter = "PWM Settings (*.pwm)|*.pwm|All Files (*.*)|*.*", .FileName = strSettingsFile}
+                If dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+                strSettingsFile = dlg.FileName
+            End Using
+        End If
+        IO.File.WriteAllText(strSettingsFile, Val(txtMSK.Text) & ", " & nudPER.Value & ", " & Val(txtSFRQ.Text) & ", " & Val(txtCTL.Text) & vbCrLf)
+    End Sub
+
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+        btnCancel.PerformClick()
+    End Sub
 End Class
