@@ -9,9 +9,15 @@ Public Class ControllerOnCom17
     Implements IDisposable
     ''' <summary>socat joining the controller stand-in to a pty linked as Com17, once a test needs it.</summary>
     Public Socat As Process
+    ''' <summary>The first terminal's port, device and the active terminal before the tests.</summary>
+    Public Port, Device, ActiveCom As Integer
     Public Sub Dispose() Implements IDisposable.Dispose
         If Socat Is Nothing Then Exit Sub
         MT.NT(1).CTLt.Connect_Comm(False)
+        MT.ANSI_Win(1).Port = Port
+        MT.NT(1).CTLt.vellenoComm.CommPort = Port
+        MT.ANSI_Win(1).Device = Device
+        MT.iActiveCom = ActiveCom
         Socat.Kill()
     End Sub
 End Class
@@ -28,7 +34,10 @@ Public Class DriveToolsTests
     ' Com17 in the working folder, as SerComm opens "Com" & CommPort.
     Private Function Terminal() As MT.userctlTerminal
         MainWindow()
-        If StandIn.Socat Is Nothing Then StandIn.Socat = StartSerial(Path.Combine(Environment.CurrentDirectory, "Com17"), ControllerExe)
+        If StandIn.Socat Is Nothing Then
+            StandIn.Port = MT.ANSI_Win(1).Port : StandIn.Device = MT.ANSI_Win(1).Device : StandIn.ActiveCom = MT.iActiveCom
+            StandIn.Socat = StartSerial(Path.Combine(Environment.CurrentDirectory, "Com17"), ControllerExe)
+        End If
         MT.iActiveCom = 1
         If Not MT.ANSI_Win(1).Connected OrElse MT.ANSI_Win(1).Port <> 17 Then
             MT.NT(1).CTLt.Connect_Comm(False)
@@ -166,6 +175,7 @@ Public Class DriveToolsTests
     Public Sub PwmSettingsWrittenAreReadBack()
         Dim f As MT.frmVELLENOTerminal = MainWindow()
         Dim t As MT.userctlTerminal = Terminal()
+        Dim iDevice As Integer = MT.ANSI_Win(1).Device
         MT.ANSI_Win(1).Device = MT.e_DevType.PWM_SPEED_SM6620
         MT.strSettingsFile = Path.Combine(Path.GetTempPath(), "pwm_" & Guid.NewGuid.ToString("N") & ".pwm")
         Try
@@ -183,7 +193,7 @@ Public Class DriveToolsTests
             Assert.True(p.IsDisposed)
             Assert.True(MT.ANSI_Win(1).Connected)
         Finally
-            MT.ANSI_Win(1).Device = MT.ControllerTypes.LMDxM
+            MT.ANSI_Win(1).Device = iDevice
             File.Delete(MT.strSettingsFile)
         End Try
     End Sub
