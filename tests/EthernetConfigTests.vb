@@ -188,4 +188,44 @@ Public Class EthernetConfigTests
         Main.cmdIPaddyread.PerformClick()
         Assert.True(WaitFor(Function() Not Main.txtPNIOdn.Visible))
     End Sub
+
+    ''' <summary>Clicks a MODBUS-tab button and waits for the reply of that function code.</summary>
+    Private Sub ModbusClick(b As Button, fc As String)
+        Main.txtRcvFnc.Text = ""
+        b.PerformClick()
+        Assert.True(WaitFor(Function() Main.txtRcvFnc.Text = fc), b.Name & ": " & Main.txtRcvFnc.Text)
+    End Sub
+
+    ' E14: an FC16 write of two registers is read back by FC3; FC5 sets a coil that FC1 reads;
+    ' FC2 goes with the I/O transaction id; device identification shows the unit's objects.
+    <Fact>
+    Public Sub ModbusRegistersCoilsAndDeviceIdentification()
+        Connect("502", modEthernet.TABMODBUS_IDX)
+        Main.tabMDbus.SelectedTab = Main.tabMotion
+        Main.txtACCL.Text = "100000"
+        ModbusClick(Main.cmdWriteA, "0x10")
+        Main.txtACCL.Text = ""
+        ModbusClick(Main.cmdReadA, "0x3")
+        Assert.Equal("100000", Main.txtACCL.Text)
+        Main.txtMotTransID.Text = "x"
+        Main.txtIOTransID.Text = "9"
+        Main.tabMDbus.SelectedTab = Main.tabIO
+        Main.radOut3.Checked = True
+        Main.radCact.Checked = True
+        ModbusClick(Main.cmdWriteCoil, "0x5")
+        ModbusClick(Main.cmdDiscInputs, "0x2")
+        Assert.StartsWith("TransID:0x09;", Main.txtRcvData.Text)
+        Assert.Equal("0 dec.", Main.txtIN.Text)
+        ' The coil read-back controls are hidden in the designer: FC1 from the Manual tab.
+        Main.tabMain.SelectedIndex = modEthernet.TABMANUAL_IDX
+        SetBoxes({Main.txtMBAP0, Main.txtMBAP1, Main.txtMBAP2, Main.txtMBAP3, Main.txtPDU_00, Main.txtPDU_01, Main.txtPDU_02, Main.txtPDU_03, Main.txtPDU_04}, "1 0 6 1 1 0 0 0 4")
+        ModbusClick(Main.cmdSend1, "0x1")
+        Assert.EndsWith("Data(01):0x1; Data(02):0x4", Main.txtRcvData.Text)
+        Main.tabMain.SelectedIndex = modEthernet.TABMODBUS_IDX
+        Main.tabMDbus.SelectedTab = Main.tabDVID
+        Main.cmdFC_2B.PerformClick()
+        Assert.Equal("Stand-in vendor", Main.lblOds_00.Text)
+        Assert.Equal("Ethernet unit stand-in", Main.lblOds_04.Text)
+        Assert.Equal("SN0421100", Main.lblOds_05.Text)
+    End Sub
 End Class

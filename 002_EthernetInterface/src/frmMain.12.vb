@@ -363,7 +363,7 @@ Partial Public Class frmMain
 
         Try
             If IsNumeric(txtIOTransID.Text) Then 'Moved from highlight. Per arduino
-                IOtransID = txtMotTransID.Text 'Arduino highlights fields
+                IOtransID = txtIOTransID.Text 'Arduino highlights fields
             End If
             ' strCaller takes the last two characters of the sender's Tag and is set before the
             ' send is triggered.
@@ -399,7 +399,7 @@ Partial Public Class frmMain
 
         Try
             If IsNumeric(txtIOTransID.Text) Then 'Moved from highlight. Per arduino
-                IOtransID = txtMotTransID.Text 'Arduino highlights fields
+                IOtransID = txtIOTransID.Text 'Arduino highlights fields
             End If
             strCaller = Strings.Right(sender.tag, 2)
 
@@ -443,7 +443,7 @@ Partial Public Class frmMain
 
 
             If IsNumeric(txtIOTransID.Text) Then 'Moved from highlight. Per arduino
-                IOtransID = txtMotTransID.Text 'Arduino highlights fields
+                IOtransID = txtIOTransID.Text 'Arduino highlights fields
             End If
             strCaller = Strings.Right(sender.tag, 2)
 

@@ -173,10 +173,12 @@ Module EthernetUnit
                     pdu.AddRange(Slice(p, 8, 4))
                 Case &H2B
                     If p(8) <> &HE Then Return Fault(p, fc, 1)
-                    Dim objects() As String = {"Stand-in vendor", "EthernetUnit", Version}
+                    ' Basic objects 0-2 (code 1), regular 3-6 (code 2), or the one asked for (code 4).
+                    Dim objects() As String = {"Stand-in vendor", "EthernetUnit", Version, "http://127.0.0.1/", "Ethernet unit stand-in", Serial, Version}
                     Dim code As Byte = p(9), first As Integer = p(10)
-                    If first > 2 Then Return Fault(p, fc, 2)
-                    Dim last As Integer = If(code = 4, first, 2)
+                    If first > 6 Then Return Fault(p, fc, 2)
+                    If code = 2 Then first = Math.Max(first, 3)
+                    Dim last As Integer = If(code = 4, first, If(code = 2, 6, 2))
                     pdu.AddRange({CByte(&HE), code, CByte(1), CByte(0), CByte(0), CByte(last - first + 1)})
                     For id As Integer = first To last
                         pdu.Add(CByte(id)) : pdu.Add(CByte(objects(id).Length)) : pdu.AddRange(Ascii.GetBytes(objects(id)))
