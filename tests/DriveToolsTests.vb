@@ -61,6 +61,51 @@ Public Class DriveToolsTests
         Return ids
     End Function
 
+    ' T10: the analyzer computes the move for the values typed and charts velocity against
+    ' position: the slew runs at VM and the profile ends at the distance.
+    <Fact>
+    Public Sub MotionAnalyzerChartsTheProfileForTheTypedValues()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        f.mnuMotionAnalyzer.PerformClick()
+        Dim ma As MT.frmMotionAnalyzer = MT.My.MyProject.Forms.frmMotionAnalyzer
+        Try
+            ma.mnuVelVsPos.PerformClick()
+            ma.nudDist_Pos.Value = 100000
+            ma.nudVM.Value = 50000
+            ma.btnCalculate.PerformClick()
+            Dim pts = ma.chrtMotion.Series.SelectMany(Function(s) s.Points).ToList()
+            Assert.True(pts.Count > 100)
+            Assert.InRange(pts.Max(Function(p) p.YValues(0)), 49900.0, 50100.0)
+            Assert.InRange(pts.Max(Function(p) p.XValue), 99000.0, 100000.0)
+            Assert.Equal("100000", ma.txtDistTotal.Text)
+        Finally
+            f.mnuMotionAnalyzer.PerformClick()
+        End Try
+    End Sub
+
+    ' T17: the RAM viewer shows the last read bytes by address, two to a column in reversed order
+    ' here, and offers its print items while it is open.
+    <Fact>
+    Public Sub RamViewerShowsTheBytesByAddressWhileItsPrintItemsAreOffered()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        MT.strRAM_View_Response = "ABCD" : MT.iRV_ColBytes = 1 : MT.iRV_Endian = 1
+        f.mnuRamViewer.PerformClick()
+        Try
+            Dim g As DataGridView = MT.My.MyProject.Forms.frmRamViewer.dgRamViewer
+            Assert.Equal(8, g.ColumnCount)
+            Assert.Equal(16, g.RowCount)
+            Assert.Equal("00F0", g.Rows(15).HeaderCell.Value)
+            Assert.Equal("0E", g.Columns(7).HeaderText)
+            Assert.Equal("4241", g.Item(0, 0).Value)
+            Assert.Equal("4443", g.Item(1, 0).Value)
+            Assert.True(f.mnuPrintRamViewer.Available And f.mnuPrintRamVwrPreview.Available)
+        Finally
+            f.mnuRamViewer.PerformClick()
+            MT.strRAM_View_Response = Nothing : MT.iRV_ColBytes = 0 : MT.iRV_Endian = 0
+        End Try
+        Assert.False(f.mnuPrintRamViewer.Available)
+    End Sub
+
     ' T20: a Utilities item starts its program. The test host runs from a shadow copy, where the
     ' start finds no builds of the other parts, so the item is pointed at 005's build as the start
     ' does from 004's own folder.

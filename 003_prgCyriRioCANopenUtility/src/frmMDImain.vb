@@ -24,6 +24,11 @@ Public Class frmMDImain
         ChildForm.Show()
     End Sub
 
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
+        Form3.Show()
+        Form3.cmdOpen_Click(sender, e)
+    End Sub
+
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         Dim SaveFileDialog As New SaveFileDialog
         Dim FileName As String
@@ -134,12 +139,20 @@ Public Class frmMDImain
         ' Tag holds the document link set in the designer, and Process.Start opens it with the
         ' system's default handler. A missing Tag makes ToString throw.
         Dim ProcessInfo As New System.Diagnostics.ProcessStartInfo(IndexToolStripMenuItem.Tag.ToString)
-        System.Diagnostics.Process.Start(ProcessInfo)
+        Try
+            System.Diagnostics.Process.Start(ProcessInfo)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
     End Sub
 
     Private Sub SearchToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SearchToolStripMenuItem.Click
         Dim ProcessInfo As New System.Diagnostics.ProcessStartInfo(SearchToolStripMenuItem.Tag.ToString)
-        System.Diagnostics.Process.Start(ProcessInfo)
+        Try
+            System.Diagnostics.Process.Start(ProcessInfo)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
     End Sub
 
     Private Sub OptionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionsToolStripMenuItem.Click
@@ -203,6 +216,11 @@ Public Class frmMDImain
             ' Assign Baud rate value from previous form to this one:
             Form1.ListBox1_BaudSelect.SelectedIndex = iBaud_Idx_gbl
         End If
+    End Sub
+
+    ''' <summary>Form15 is a child of this window and tests the node whose id the advanced screen holds.</summary>
+    Private Sub AutoSyncToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoSyncToolStripMenuItem.Click
+        Form15.Show()
     End Sub
 
     Private Sub HelpToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripButton.Click

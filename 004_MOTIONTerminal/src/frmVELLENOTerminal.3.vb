@@ -13,10 +13,6 @@ Partial Public Class frmVELLENOTerminal
         FillWindowList()
     End Sub
 
-    Private Sub frmSEMTerminal_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
-        Me.Dispose()
-    End Sub
-
 
     Private Sub frmSEMTerminal_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
@@ -261,6 +257,8 @@ Partial Public Class frmVELLENOTerminal
     End Sub
 
     Private Sub ReturnFocusToActiveWindow()
+        ' Mono leaves the owner disabled when a modal dialog disposes itself, as these do.
+        Enabled = True
         If ActiveWindow.Type = 1 Then
             ReturnFocusToEditor()
         Else

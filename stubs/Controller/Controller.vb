@@ -1,7 +1,7 @@
 ' Stand-in for a motion controller on a serial line: run behind socat as a serial port, it reads
 ' the bytes sent on its standard input and answers on its standard output. Each character is
 ' echoed as it comes; a carriage return ends a command line:
-'   NAME=value or NAME = value   stores the value
+'   NAME=value or NAME = value   stores the value (VA NAME = value declares it first)
 '   PR NAME                      answers the stored value, or ? for a name it does not know
 '   anything else                answers ?
 ' Each answer is CR LF, the reply, CR LF and the prompt >.
@@ -12,7 +12,7 @@
 ' and is taken only when it starts with the name DN or *; with CK=1 or 2 (checksum mode) each
 ' line carries a checksum byte before its end, summed over the whole line with the name, the drive
 ' sends ACK (6) after the echo, or NAK (21) for a wrong checksum, and a checksum byte after each
-' reply.
+' reply. UG 2956102 enters the upgrade mode of Upgrade.vb.
 Imports System.IO
 Imports System.Text
 
@@ -42,6 +42,7 @@ Module Controller
 
     ''' <summary>What the line's end brings: the answer in the drive's party and checksum modes.</summary>
     Function Reply(cmd As String) As String
+        If Upgrading Then Return UpgradeReply(cmd)
         If Not Drive Then Return vbCrLf & Answer(cmd.Trim()) & ">"
         Dim named As String = cmd
         If Mode("PY") = 1 Then
@@ -79,6 +80,7 @@ Module Controller
     ''' <summary>The reply to one command line, ending in CR LF; empty for a stored value.</summary>
     Function Answer(cmd As String) As String
         If cmd = "" Then Return ""
+        If cmd.Equals("UG 2956102", StringComparison.OrdinalIgnoreCase) Then Upgrading = True : Return ""
         If Drive Then
             Select Case cmd.ToUpperInvariant()
                 Case "FD", "FD 1" : Reset() : Return ""
@@ -90,6 +92,8 @@ Module Controller
                 cmd = cmd.Replace("R1", "R1." & Values("FT"))
             End If
         End If
+        ' VA NAME = value declares a user variable NAME and sets it.
+        If cmd.StartsWith("VA ", StringComparison.OrdinalIgnoreCase) Then cmd = cmd.Substring(3)
         Dim eq As Integer = cmd.IndexOf("="c)
         If eq > 0 Then
             Values(cmd.Substring(0, eq).Trim()) = If(Drive, cmd.Substring(eq + 1).Trim().Trim(""""c), cmd.Substring(eq + 1).Trim())

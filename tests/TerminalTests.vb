@@ -1,0 +1,188 @@
+Imports System.IO
+Imports System.Reflection
+Imports MT = MOTION_Terminal
+
+''' <summary>
+''' The controller stand-in behind a pty linked as Com9 in the folder the program works in (its
+''' own, once the main window has loaded).
+''' </summary>
+Public Class ControllerOnCom9
+    Implements IDisposable
+    Public ReadOnly Socat As Process
+    Public Sub New()
+        TerminalTests.MainWindow()
+        Socat = StartSerial(Path.Combine(Environment.CurrentDirectory, "Com9"), ControllerExe)
+    End Sub
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Socat.Kill()
+    End Sub
+End Class
+
+''' <summary>004 MOTIONTerminal: the close and restart (T1, T14) and the terminal window (T2-T6).</summary>
+Public Class TerminalTests
+    Implements IClassFixture(Of ControllerOnCom9)
+
+    Public Sub New(standIn As ControllerOnCom9)
+    End Sub
+
+    ' The main window as the program starts it (its default instance).
+    Friend Shared Function MainWindow() As MT.frmVELLENOTerminal
+        Dim f As MT.frmVELLENOTerminal = MT.My.MyProject.Forms.frmVELLENOTerminal
+        If Not f.Visible Then
+            MT.strApp_Dir = AppContext.BaseDirectory.TrimEnd("/"c)
+            MT.bSCurves = True
+            MT.bSet_EditorSettings(1)
+            f.Show()
+        End If
+        WaitFor(Function() f.MdiChildren.Length >= 2, 20)
+        Return f
+    End Function
+
+    ' Answers every message box the program shows while the job runs with its default button,
+    ' and returns their texts.
+    Private Shared Function Boxes(job As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each b As MT.frmMDMsgBox In Application.OpenForms.OfType(Of MT.frmMDMsgBox).Where(Function(x) x.Visible).ToList()
+                                   seen.Add(b.lblMessage.Text)
+                                   CType(b.AcceptButton, Button).PerformClick()
+                               Next
+                           End Sub
+        t.Start()
+        job()
+        t.Stop()
+        t.Dispose()
+        Return seen
+    End Function
+
+    ' The open windows' names, without the function key group a terminal's title shows later.
+    Private Shared Function Titles(f As Form) As String()
+        Return f.MdiChildren.Select(Function(w) Split(w.Text, " ::")(0)).OrderBy(Function(s) s).ToArray()
+    End Function
+
+    ' T1/T14: the main window closed the normal way saves its open windows, and the next start
+    ' brings the same windows back without an error box.
+    <Fact>
+    Public Sub ClosedProgramComesBackWithItsWindows()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim before As String() = Titles(f)
+        MT.GetCommandLineSettings()      ' the start's settings file, which other tests move
+        Dim shown As List(Of String) = Boxes(Sub()
+                                                 f.Close()
+                                                 WaitFor(Function() f.IsDisposed)
+                                                 MT.bDisposing = False      ' a new start begins with it lowered
+                                                 f = MainWindow()
+                                             End Sub)
+        Assert.Empty(shown)
+        Assert.Equal(before, Titles(f))
+    End Sub
+
+    ' A protected event raiser of a control or item (OnDoubleClick, OnKeyPress, ...).
+    Private Shared Sub Raise(target As Object, name As String, e As EventArgs)
+        target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+        Application.DoEvents()
+    End Sub
+
+    ' Answers the terminal settings dialog that open() shows: change() sets its controls, then Set.
+    Private Shared Sub Settings(change As Action(Of MT.frmCommSettings), open As Action)
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim d As MT.frmCommSettings = MT.My.MyProject.Forms.frmCommSettings
+                                    If d.Visible Then
+                                        answer.Stop()
+                                        change(d)
+                                        d.btnOK.PerformClick()
+                                    End If
+                                End Sub
+        answer.Start()
+        open()
+        answer.Dispose()
+    End Sub
+
+    ' The first terminal window, its port opened on Com9 through the settings dialog (T2).
+    Private Shared Function ConnectedTerminal() As MT.userctlTerminal
+        MainWindow()
+        Dim t As MT.userctlTerminal = MT.NT(1).CTLt
+        If MT.ANSI_Win(1).Connected Then Return t
+        Settings(Sub(d) d.cboPort.SelectedItem = "COM9", Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty))
+        Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+        Return t
+    End Function
+
+    ' Typed keys as the terminal box gets them: Enter as a key down, the rest as characters.
+    Private Shared Sub Type(t As MT.userctlTerminal, text As String)
+        For Each c As Char In text
+            If c = vbCr Then
+                Raise(t.vellenoComm.rtfTerm, "OnKeyDown", New KeyEventArgs(Keys.Return))
+            Else
+                Raise(t.vellenoComm.rtfTerm, "OnKeyPress", New KeyPressEventArgs(c))
+            End If
+        Next
+    End Sub
+
+    Private Shared Function Shown(t As MT.userctlTerminal) As String
+        Return t.vellenoComm.rtfTerm.Text.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf)
+    End Function
+
+    ' T2/T3: the settings dialog lists the stand-in's port, the terminal opens it, typed commands
+    ' go out and the controller's replies are shown.
+    <Fact>
+    Public Sub TerminalOpensThePortChosenInItsSettingsAndShowsTheReplies()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Assert.Equal(9, MT.ANSI_Win(1).Port)
+        Assert.Equal("Port Open", t.tsslPortConnect.Text)
+        Assert.True(MainWindow().Enabled)          ' the dialog closed, not left the program disabled
+        Type(t, "X=7" & vbCr & "PR X" & vbCr)
+        Assert.True(WaitFor(Function() Shown(t).Contains("PR X" & vbLf & "7" & vbLf)), Shown(t))
+    End Sub
+
+    ' T3: the display options set in Edit > Preferences > Terminal Settings apply to the replies:
+    ' control characters shown as hex.
+    <Fact>
+    Public Sub RepliesShowTheDisplayOptionsSetInThePreferences()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim menu As Action = Sub() Raise(f.tsmTerminal, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Settings(Sub(d) d.ckbCtlCharsDecode.Checked = True, menu)
+        Try
+            Type(t, "X=7" & vbCr & "PR X" & vbCr)
+            Assert.True(WaitFor(Function() Shown(t).Contains("PR X<0D><0A>7<0D><0A>>")), Shown(t))
+        Finally
+            Settings(Sub(d) d.ckbCtlCharsDecode.Checked = False, menu)
+        End Try
+        Assert.True(MT.ANSI_Win(1).Connected)
+    End Sub
+
+    ' T5: F1 set in its dialog (right click) to PR X^M sends PR X and CR when pressed, and the
+    ' preferences keep it.
+    <Fact>
+    Public Sub FunctionKeySetInItsDialogSendsItsTextAndIsSaved()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim d As MT.frmFuncKeys = MT.My.MyProject.Forms.frmFuncKeys
+                                    If d.Visible Then
+                                        answer.Stop()
+                                        d.txtF0Caption.Text = "Print X"
+                                        d.txtF0Contents.Text = "PR X^M"
+                                        d.btnDone.PerformClick()
+                                    End If
+                                End Sub
+        answer.Start()
+        Raise(t.tsbF1, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+        answer.Dispose()
+        Assert.Equal("Print X", t.tsbF1.Text)
+        Assert.True(MainWindow().Enabled)
+        Type(t, "X=8" & vbCr)
+        Raise(t.tsbF1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.True(WaitFor(Function() Shown(t).Contains("PR X" & vbLf & "8" & vbLf)), Shown(t))
+
+        MT.strINI_FileName = Path.Combine(Path.GetTempPath(), "fkeys_" & Guid.NewGuid.ToString("N") & ".ltm")
+        MT.WriteSetupInfo()
+        MT.ANSI_Win(1).FuncKey(0).Data = ""
+        MT.ReadSetupInfo()
+        Assert.Equal("PR X^M", MT.ANSI_Win(1).FuncKey(0).Data)
+        File.Delete(MT.strINI_FileName)
+    End Sub
+End Class
