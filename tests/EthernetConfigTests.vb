@@ -52,15 +52,22 @@ Public Class EthernetConfigTests
         Return String.Join(" ", boxes.Select(Function(b) b.Text))
     End Function
 
-    ''' <summary>Runs a job while a timer clicks the first button of each modal box it opens; returns the boxes' captions.</summary>
-    Private Function Answering(job As Action) As List(Of String)
+    ''' <summary>Runs a job while a timer clicks the named button (else the first) of each modal box it opens; returns the boxes' captions.</summary>
+    Private Function Answering(job As Action, Optional button As String = "") As List(Of String)
         Dim captions As New List(Of String)
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                    If f Is Main OrElse Not f.Visible OrElse Not f.Modal Then Continue For
-                                   Dim b As Button = f.Controls.OfType(Of Button).FirstOrDefault()
-                                   captions.Add(f.Text)
+                                   Dim all As New List(Of Button)
+                                   Dim walk As Action(Of Control) = Sub(c)
+                                                                         If TypeOf c Is Button Then all.Add(c)
+                                                                         For Each k As Control In c.Controls : walk(k) : Next
+                                                                     End Sub
+                                   walk(f)
+                                   Dim b As Button = If(all.FirstOrDefault(Function(x) x.Text.Replace("&", "") = button), all.FirstOrDefault())
+                                   Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                   captions.Add(f.Text & If(text Is Nothing, "", ": " & CStr(text.GetValue(f))))
                                    If b IsNot Nothing Then f.BeginInvoke(New Action(AddressOf b.PerformClick))
                                Next
                            End Sub
@@ -165,7 +172,7 @@ Public Class EthernetConfigTests
         Main.cmdIPaddyread.PerformClick()
         Assert.True(WaitFor(Function() Main.fraApp.Enabled))
         Main.cboApp.SelectedIndex = 2
-        Assert.Contains("Fieldbus application change", Answering(AddressOf Main.cmdSetApp.PerformClick))
+        Assert.Contains("Fieldbus application change: Reset or cycle power on drive to activate application change.", Answering(AddressOf Main.cmdSetApp.PerformClick))
         Main.cmdIPaddyread.PerformClick()
         Assert.True(WaitFor(Function() Main.txtPNIOdn.Visible And Main.fraIPaddy.ForeColor = Color.Black))
         Main.txtPNIOdn.Text = ""
@@ -227,5 +234,138 @@ Public Class EthernetConfigTests
         Assert.Equal("Stand-in vendor", Main.lblOds_00.Text)
         Assert.Equal("Ethernet unit stand-in", Main.lblOds_04.Text)
         Assert.Equal("SN0421100", Main.lblOds_05.Text)
+    End Sub
+
+    ' E10: an assembly object set is read back; so are the I/O test flags, the TCP timeout and
+    ' the toggle-bits mode.
+    <Fact>
+    Public Sub EipAssemblyIoTestTimeoutAndToggleAreReadBack()
+        Connect("503", modEthernet.TABEIP_IDX)
+        Main.cmdGetAsyObj.PerformClick()
+        Assert.True(WaitFor(Function() Main.cmdSetAsyObj.Enabled))
+        Main.cboAOins112_0.SelectedIndex = Main.cboAOins112_0.FindStringExact("TS")
+        Main.cmdSetAsyObj.PerformClick()
+        Assert.True(WaitFor(Function() Main.fraAssyObj.Text.EndsWith("OK")), Main.fraAssyObj.Text)
+        Main.cboAOins112_0.SelectedIndex = 0
+        Main.cmdGetAsyObj.PerformClick()
+        Assert.True(WaitFor(Function() Main.cboAOins112_0.Text = "TS"), Main.cboAOins112_0.Text)
+        Main.cboIOtest.SelectedIndex = 1
+        Main.cboNoImpWR.SelectedIndex = 1
+        Main.cmdSetIOtest.PerformClick()
+        Assert.True(WaitFor(Function() Main.fraIOtest.ForeColor = Color.Black))
+        Main.cboTCP_TMO.SelectedIndex = 30
+        Main.cmdTCP_TMO_set.PerformClick()
+        Assert.True(WaitFor(Function() Main.fraTCP_INAC_TMO.ForeColor = Color.Black))
+        Main.cboIOtest.SelectedIndex = 0 : Main.cboNoImpWR.SelectedIndex = 0 : Main.cboTCP_TMO.SelectedIndex = 0
+        Main.cmdTCP_TMO_get.PerformClick()
+        Assert.True(WaitFor(Function() Main.fraTCP_INAC_TMO.ForeColor = Color.Black))
+        Assert.Equal(30, Main.cboTCP_TMO.SelectedIndex)
+        Assert.Equal(1, Main.cboIOtest.SelectedIndex)
+        Assert.Equal(1, Main.cboNoImpWR.SelectedIndex)
+        For Each mode As Integer In {1, 0}
+            Main.cboEIP_tggl.SelectedIndex = mode
+            Main.cmdEIPtgglSET.PerformClick()
+            Main.cboEIP_tggl.SelectedIndex = 1 - mode
+            Main.cmdEIPtgglGET.PerformClick()
+            Assert.True(WaitFor(Function() Main.cboEIP_tggl.SelectedIndex = mode And Main.fraEIPtggl.ForeColor = Color.Black))
+        Next
+    End Sub
+
+    ' E11: File > Save EIP User Defined Data Types writes the two L5X files with the parameters
+    ' the assembly holds, in the folder the dialogs open in.
+    <Fact>
+    Public Sub SavesTheUdtFilesWithTheAssemblyRead()
+        Connect("503", modEthernet.TABEIP_IDX)
+        Main.cmdGetAsyObj.PerformClick()
+        Assert.True(WaitFor(Function() Main.cmdSetAsyObj.Enabled))
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "i12-l5x-" & Process.GetCurrentProcess().Id)
+        IO.Directory.CreateDirectory(folder)
+        Dim here As String = CurDir()
+        ChDir(folder)
+        Try
+            Answering(AddressOf Main.SaveUsrDataTypMenuItem.PerformClick, "Save")
+        Finally
+            ChDir(here)
+        End Try
+        Dim o2t As String = IO.File.ReadAllText(IO.Path.Combine(folder, "CyriRio_Outputs_O2T.L5X"))
+        Assert.Contains("<Member Name=""" & Main.cboAOins112_0.Text.Trim() & """", o2t)
+        Assert.Contains("<Member Name=""" & Main.cboAOins100_5.Text.Trim() & """", IO.File.ReadAllText(IO.Path.Combine(folder, "CyriRio_Inputs_T2O.L5X")))
+        IO.Directory.Delete(folder, True)
+    End Sub
+
+    ' E12: a PROFINET I/O map set (a code chosen from the register's mnemonic list) is read back;
+    ' so are the connection test and the reduced slot size; the address offset moves the tooltips.
+    <Fact>
+    Public Sub ProfinetMapTestAndSlotSizeAreReadBack()
+        Connect("503", modEthernet.TABPNIO_IDX)
+        Main.cmdPNIOget.PerformClick()
+        Assert.True(WaitFor(Function() Main.lblO1.Text <> "" And Main.fraPNIOdata.ForeColor = Color.Black))
+        Main.cboPNoutReg.SelectedIndex = 1
+        Main.cboPNmnem.SelectedIndex = Main.cboPNmnem.FindStringExact("VI")
+        Main.cmdAddMnem.PerformClick()
+        Assert.Equal("VI", Main.lblO1.Text)
+        Main.cmdPNIOset.PerformClick()
+        Assert.True(WaitFor(Function() Main.fraPNIOdata.Text.EndsWith("ok")), Main.fraPNIOdata.Text)
+        Main.cmdPNIOdef.PerformClick()
+        Assert.Equal(" A", Main.lblO1.Text)
+        Main.cmdPNIOget.PerformClick()
+        Assert.True(WaitFor(Function() Main.lblO1.Text = "VI"), Main.lblO1.Text)
+        Main.cboPNIOtest.SelectedIndex = 1
+        Main.cmdSetPNIOtest.PerformClick()
+        Assert.True(WaitFor(Function() Main.fraPNIOtest.ForeColor = Color.Black))
+        Main.cboPNIOtest.SelectedIndex = 0
+        Main.cmdGetPNIOtest.PerformClick()
+        Assert.True(WaitFor(Function() Main.cboPNIOtest.SelectedIndex = 1))
+        Main.Profinet32bitIOCustomCheckToolStripMenuItem.PerformClick()
+        Main.cboRISS.SelectedIndex = 1
+        Main.cmdRISSset.PerformClick()
+        Assert.True(WaitFor(Function() Not Main.lblO12.Enabled))
+        Main.cboRISS.SelectedIndex = 0
+        Main.cmdRISSset.PerformClick()
+        Assert.True(WaitFor(Function() Main.lblO12.Enabled))
+        Main.txtPNaddyOffset.Text = "100"
+        Dim tips = CType(GetType(frmMain).GetField("ToolTip1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Main), ToolTip)
+        Assert.Equal("QD104", tips.GetToolTip(Main.lblO2))
+    End Sub
+
+    ' E15: an input and an output set are read back by Get; a function another input already has
+    ' is refused with the unit's error 6 and its description.
+    <Fact>
+    Public Sub HardwareIoSettingsAreReadBackAndATakenFunctionIsRefused()
+        Connect("503", modEthernet.TABHARDW_IDX)
+        Dim boxes As New List(Of String)
+        For Each setting As Integer() In {New Integer() {0, 1, 1, -1}, New Integer() {-1, 1, 2, 0}, New Integer() {1, 1, 0, -1}}
+            If setting(3) < 0 Then
+                Main.cboHWinpNo.SelectedIndex = setting(0) : Main.cboHWinpFunc.SelectedIndex = setting(1) : Main.cboInpActv.SelectedIndex = setting(2)
+            Else
+                Main.cboHWoutpNo.SelectedIndex = setting(1) : Main.cboHWoutFunc.SelectedIndex = setting(2) : Main.cboHWoutActv.SelectedIndex = setting(3)
+            End If
+            Main.rtxtStat.Text = ""
+            boxes.AddRange(Answering(Sub()
+                                         If setting(3) < 0 Then Main.cmdHWinpSet.PerformClick() Else Main.cmdHWoutSet.PerformClick()
+                                         WaitFor(Function() Main.rtxtStat.Text.StartsWith("Er:"))
+                                     End Sub))
+        Next
+        Assert.Equal({"I/O set: Success", "I/O set: Success", "I/O set error: I/O Error6" & vbCrLf & vbCrLf & "Error description: An IO already set to this 'Type'"}, boxes)
+        Main.cmdHWget.PerformClick()
+        Assert.True(WaitFor(Function() Main.rtxtStat.Text.Contains("IS = 4")), Main.rtxtStat.Text)
+        Assert.Contains("OS = 2,18,0" & vbLf, Main.rtxtStat.Text)
+        Assert.Contains("IS = 1,1,1" & vbLf & "IS = 2,0,0" & vbLf, Main.rtxtStat.Text)
+    End Sub
+
+    ' E16: with the drive answering only (EM=2), the remap reads the drive's settings, turns the
+    ' encoder fault tolerance off, finds the encoder counts in PR R1, reports success and writes
+    ' the settings it read back (EE).
+    <Fact>
+    Public Sub EncoderRemapReportsTheResultOfTheDrivesAnswers()
+        Connect("503", modEthernet.TABSEM_IDX)
+        TypeLine("EM=2")
+        TypeLine("EE=4")
+        Dim boxes As List(Of String) = Answering(AddressOf Main.mnuLMDremap.PerformClick, "OK")
+        Assert.Equal("Encoder Remap Utility: Successfully remapped!", boxes.Last())
+        Main.cmdClearText.PerformClick()
+        TypeLine("PR EE")
+        Assert.True(WaitFor(Function() Main.rtxtComWin.Text = "4" & vbLf), Main.rtxtComWin.Text)
+        TypeLine("EM=0")
     End Sub
 End Class

@@ -124,6 +124,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub Profinet32bitIOCustomCheckToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Profinet32bitIOCustomCheckToolStripMenuItem.Click
+        fraRISSslot.Visible = Not fraRISSslot.Visible
 
     End Sub
 

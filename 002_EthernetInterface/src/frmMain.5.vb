@@ -122,7 +122,8 @@ Partial Public Class frmMain
             ElseIf tabMain.SelectedIndex = 6 Then
                 ' blnHWerChk picks between parsing a read reply and parsing a write reply.
                 If blnHWerChk = False Then
-                    rtxtStat.Text = rtxtStat.Text & Parse_hw_get(ucTmpBytes, iRvcLen)
+                    ' A carriage return ends the line, as Windows' rich text box shows it.
+                    rtxtStat.Text = rtxtStat.Text & Replace(Parse_hw_get(ucTmpBytes, iRvcLen), vbCr, vbLf)
                 End If
                 If blnHWerChk = True Then
                     Parse_hw_set(ucTmpBytes, iRvcLen)

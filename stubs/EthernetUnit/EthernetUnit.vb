@@ -6,8 +6,14 @@
 '            MAC address, IP address / mask / gateway / alternate port, application, PROFINET
 '            name, TFTP server IP and upgrade file name, each read or written (password 6102).
 '            Any other packet is MCode text for the controller behind the unit: the
-'            controller stand-in (stubs/Controller, linked in) echoes it and answers each line.
+'            controller stand-in (stubs/Controller, linked in) echoes it and answers each line
+'            (EM other than 0: answers only); it starts as an encoder drive. The unit answers
+'            its I/O setup lines itself: IS=/OS=n,function,active with Er:n, PR OS,IS, S.
 '            The MD-CC700 gateway's baud: "}02:nn" sets it (00 reads), 84 ':' "INI" syncs it.
+'            EtherNet/IP: assembly objects (83 ':' '\' reads, the 94-byte 131 ':' frame writes),
+'            I/O test flags (134), TCP timeout (135 with one byte), toggle bits (90 ':' "TGL").
+'            PROFINET: I/O map (131 ';' 'G' reads, the 146-byte 131 ';' frame writes), reduced
+'            slot size (89 ':' "RIS"), each kept as written.
 '   UDP 503  discovery: "SEMUSA6102" (also sent to the loopback broadcast address) is answered
 '            with 06 ':' "<ip>:<serial>".
 ' On 503 each TCP read is taken as one packet; on 502 the MBAP length cuts the frames.
@@ -38,11 +44,34 @@ Module EthernetUnit
     ReadOnly Coils(65535) As Boolean
     ReadOnly Inputs(65535) As Boolean
     ReadOnly Line As New StringBuilder
+    ReadOnly InputSetup() As String = {"", "0,0", "0,0", "0,0", "0,0"}
+    ReadOnly OutputSetup() As String = {"", "16,0", "16,0", "16,0"}
+    Dim Toggle As Byte = 0
+    Dim Riss As Byte = 0
+    ' The EtherNet/IP assembly (a two-character code every 4 bytes from byte 3) and the PROFINET
+    ' I/O map (input registers 39-72 from byte 2, then outputs 1-38, two bytes each), as last written.
+    Dim Assembly() As Byte = CodeFrame(131, 58, 94, "EF MV IN - - AF C1 LG _A _D MA MR OT HC O2 - SL VI VM TD EE", 3, 4)
+    Dim PnMap() As Byte = CodeFrame(131, 59, 146, "_A _D TS VI VM C1 C2 LL _V PC MS _P AO AF ER RD AS HC IN RC TQ OF TE DE EE TD MV MP VC ST LR IT MU SN _A _D TS VI VM C1 C2 HT MA MR SL _P MT MS ER AO AS HC OT RC TQ HM HI DE EE TD - CF - - - OS MU - - - - IS", 2, 2)
+
+    ''' <summary>A frame of the given size holding the codes ('_' for a space, '-' none) from byte first on, one every step bytes.</summary>
+    Function CodeFrame(b0 As Byte, b1 As Byte, size As Integer, codes As String, first As Integer, stepBy As Integer) As Byte()
+        Dim frame(size - 1) As Byte
+        frame(0) = b0 : frame(1) = b1
+        Dim list() As String = codes.Split(" "c)
+        For k As Integer = 0 To list.Length - 1
+            If list(k) <> "-" Then Ascii.GetBytes(list(k).Replace("_", " ")).CopyTo(frame, first + k * stepBy)
+        Next
+        Return frame
+    End Function
     Dim GatewayBaud As String = "96"
 
     Sub Main(args As String())
         Dim addr As IPAddress = IPAddress.Parse(If(args.Length > 0, args(0), "127.0.0.1"))
         Ip = addr.GetAddressBytes()
+        ' The controller behind the unit: an encoder drive with the settings the remap utility reads.
+        For Each setting As String In {"PN=LMDCE421", "AS=0", "RC=25", "DE=1", "A=1000000", "D=1000000", "VI=1000", "VM=768000", "MS=256", "EE=0", "R1=P: 13 M: 14 A: 0"}
+            Controller.Answer(setting)
+        Next
         Listen(addr, 502, AddressOf Modbus)
         Listen(addr, 503, AddressOf Command)
         Dim udp As New UdpClient(New IPEndPoint(addr, 503))
@@ -220,6 +249,11 @@ Module EthernetUnit
             Return Bytes("}02:", GatewayBaud, 13)
         End If
         If p(0) = 132 AndAlso text.Substring(1) = ":INI" Then Return Bytes(132, "OK", GatewayBaud)
+        If p(0) = 131 AndAlso p.Length > 2 AndAlso p(1) = 59 Then
+            If p.Length = 3 Then Return PnMap
+            PnMap = p
+            Return Bytes(131, "ok")
+        End If
         If p.Length < 2 OrElse p(1) <> &H3A Then Return Terminal(p)
         Select Case p(0)
             Case &H40 ' MAC address: 40 ':' FF x5 ':' FF x6 reads; 40 ':' unlock(5) ':' m5..m0 writes
@@ -252,10 +286,26 @@ Module EthernetUnit
                 If Not Unlocked(p) Then Return Bytes("!ER", 0, 1)
                 AppBits = p(7)
                 Return Bytes("!OK")
-            Case 135 ' PROFINET device name
+            Case 135 ' PROFINET device name, or with one byte the TCP inactivity timeout
                 If Not Unlocked(p) Then Return Bytes("!ER", 0, 1)
+                If p.Length = 8 Then TcpTimeout = p(7) : Return Bytes("!Ok")
                 PnName = Ascii.GetString(p, 7, p.Length - 7).TrimEnd(ChrW(0))
                 Return Bytes("!OK")
+            Case 134 ' I/O test and no-implicit-write flags
+                If Not Unlocked(p) Then Return Bytes("!ER", 0, 1)
+                IoFlags = p(7)
+                Return Bytes("!OK")
+            Case &H83 ' EtherNet/IP assembly objects
+                If p.Length = 3 Then Return Assembly
+                If p.Length <> 94 Then Return Bytes(131, "ER", 0, 1)
+                Assembly = p
+                Return Bytes(131, "OK")
+            Case &H90 ' toggle bits: "TGLr" reads, "TGL" and 0 or 1 writes
+                If p.Length > 5 AndAlso p(5) <> AscW("r"c) Then Toggle = p(5)
+                Return Bytes(144, "TGLr", Toggle)
+            Case &H89 ' reduced I/O slot size: "RISr" reads, "RIS" and 0 or 1 writes
+                If p.Length > 5 AndAlso p(5) <> AscW("r"c) Then Riss = p(5)
+                Return Bytes(137, "RISr", Riss)
             Case &H7D ' TFTP server IP
                 If IsRead(p, 4) Then Return Bytes(&H7D, TftpIp)
                 If Not Unlocked(p) Then Return Bytes("`ER", 0, 1)
@@ -270,18 +320,63 @@ Module EthernetUnit
         Return p
     End Function
 
-    ''' <summary>MCode text: the controller echoes each character and answers at each carriage return.</summary>
+    ''' <summary>
+    ''' MCode text: the controller echoes each character and answers each line at its carriage
+    ''' return, then prompts; with EM set to other than 0 only the answers come back. ESC drops
+    ''' the line. The unit answers its own I/O setup lines (IoSetup).
+    ''' </summary>
     Function Terminal(p As Byte()) As Byte()
         Dim out As New StringBuilder
+        Dim quiet As Boolean = Val(Controller.Answer("PR EM")) <> 0
         For Each b As Byte In p
             If b = 13 Then
-                out.Append(Controller.Reply(Line.ToString()))
+                Dim cmd As String = Line.ToString().Trim()
+                Dim answer As String = IoSetup(cmd)
+                If answer Is Nothing Then answer = Controller.Answer(cmd)
+                out.Append(If(quiet, answer, vbCrLf & answer & ">"))
+                Line.Clear()
+                quiet = Val(Controller.Answer("PR EM")) <> 0
+            ElseIf b = 27 Then
                 Line.Clear()
             ElseIf b <> 10 And b <> 0 Then
                 Line.Append(ChrW(b))
-                out.Append(ChrW(b))
+                If Not quiet Then out.Append(ChrW(b))
             End If
         Next
         Return Ascii.GetBytes(out.ToString())
+    End Function
+
+    ''' <summary>
+    ''' The unit's I/O setup: IS=n,function,active (inputs 1-4, functions 0-12) and
+    ''' OS=n,function,active (outputs 1-3, functions 16-29) answer Er:0, or Er:10 for another
+    ''' number, Er:8 for another function, Er:6 for a function another point has; PR OS,IS lists
+    ''' them; S saves. Nothing for other lines.
+    ''' </summary>
+    Function IoSetup(cmd As String) As String
+        Dim up As String = cmd.ToUpperInvariant().Replace(" ", "")
+        If up = "PROS,IS" Then
+            Dim list As New StringBuilder
+            For n As Integer = 1 To 3
+                list.Append("OS = " & n & "," & OutputSetup(n) & vbCrLf)
+            Next
+            For n As Integer = 1 To 4
+                list.Append("IS = " & n & "," & InputSetup(n) & vbCrLf)
+            Next
+            Return list.ToString()
+        End If
+        If up = "S" Then Return ""
+        If Not (up.StartsWith("IS=") Or up.StartsWith("OS=")) Then Return Nothing
+        Dim isInput As Boolean = up.StartsWith("IS=")
+        Dim setup() As String = If(isInput, InputSetup, OutputSetup)
+        Dim f() As String = up.Substring(3).Split(","c)
+        Dim no, fx, act As Integer
+        If f.Length <> 3 OrElse Not Integer.TryParse(f(0), no) OrElse no < 1 OrElse no >= setup.Length Then Return "Er:10" & vbCrLf
+        If Not Integer.TryParse(f(1), fx) OrElse Not Integer.TryParse(f(2), act) OrElse act < 0 OrElse act > 1 Then Return "Er:8" & vbCrLf
+        If (isInput And (fx < 0 Or fx > 12)) Or (Not isInput And (fx < 16 Or fx > 29)) Then Return "Er:8" & vbCrLf
+        For k As Integer = 1 To setup.Length - 1
+            If k <> no And fx <> 0 And fx <> 16 And setup(k).StartsWith(fx & ",") Then Return "Er:6" & vbCrLf
+        Next
+        setup(no) = fx & "," & act
+        Return "Er:0" & vbCrLf
     End Function
 End Module
