@@ -7,7 +7,7 @@
 '            name, TFTP server IP and upgrade file name, each read or written (password 6102).
 '            Any other packet is MCode text for the controller behind the unit: the
 '            controller stand-in (stubs/Controller, linked in) echoes it and answers each line
-'            (EM other than 0: answers only); it starts as an encoder drive. The unit answers
+'            (EM other than 0: answers only), from a drive's factory values. The unit answers
 '            its I/O setup lines itself: IS=/OS=n,function,active with Er:n, PR OS,IS, S.
 '            The MD-CC700 gateway's baud: "}02:nn" sets it (00 reads), 84 ':' "INI" syncs it.
 '            EtherNet/IP: assembly objects (83 ':' '\' reads, the 94-byte 131 ':' frame writes),
@@ -68,10 +68,7 @@ Module EthernetUnit
     Sub Main(args As String())
         Dim addr As IPAddress = IPAddress.Parse(If(args.Length > 0, args(0), "127.0.0.1"))
         Ip = addr.GetAddressBytes()
-        ' The controller behind the unit: an encoder drive with the settings the remap utility reads.
-        For Each setting As String In {"PN=LMDCE421", "AS=0", "RC=25", "DE=1", "A=1000000", "D=1000000", "VI=1000", "VM=768000", "MS=256", "EE=0", "R1=P: 13 M: 14 A: 0"}
-            Controller.Answer(setting)
-        Next
+        Controller.Factory() ' the controller behind the unit holds a drive's factory values
         Listen(addr, 502, AddressOf Modbus)
         Listen(addr, 503, AddressOf Command)
         Dim udp As New UdpClient(New IPEndPoint(addr, 503))
