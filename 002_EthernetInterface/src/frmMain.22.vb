@@ -100,15 +100,15 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Sets an input (IS=) or output (OS=): number, function code (the number before the colon of
-    ''' the list entry, Parse_cbo_Idx) and active level; the reply's Er:n is read by Parse_hw_set.
+    ''' Sets an input (IS=) or output (OS=): number, function and active level (each the number
+    ''' before the colon of the entry, Parse_cbo_Idx); the reply's Er:n is read by Parse_hw_set.
     ''' </summary>
     Private Sub cmdHWinpSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHWinpSet.Click, cmdHWoutSet.Click
         Dim strCmd As String
         If sender Is cmdHWinpSet Then
-            strCmd = "IS=" & cboHWinpNo.Text & "," & Parse_cbo_Idx(cboHWinpFunc.Text) & "," & cboInpActv.SelectedIndex
+            strCmd = "IS=" & cboHWinpNo.Text & "," & Parse_cbo_Idx(cboHWinpFunc.Text) & "," & Parse_cbo_Idx(cboInpActv.Text)
         Else
-            strCmd = "OS=" & cboHWoutpNo.Text & "," & Parse_cbo_Idx(cboHWoutFunc.Text) & "," & cboHWoutActv.SelectedIndex
+            strCmd = "OS=" & cboHWoutpNo.Text & "," & Parse_cbo_Idx(cboHWoutFunc.Text) & "," & Parse_cbo_Idx(cboHWoutActv.Text)
         End If
         blnHWerChk = True
         SendHWline(strCmd)
