@@ -32,6 +32,10 @@ Partial Public Class frmMain
         For i As Integer = 39 To 72
             cboPNoutReg2.Items.Add("Register " & i.ToString)
         Next
+        ' Mono's editable lists drop SelectedIndex once an entry is picked; these are read by index.
+        For Each cbo As ComboBox In New ComboBox() {cboApp, cboPNoutReg, cboPNoutReg2, cboNICs}
+            cbo.DropDownStyle = ComboBoxStyle.DropDownList
+        Next
         cboHWinpFunc.Items.AddRange(strHWinpFxn)
         cboHWoutFunc.Items.AddRange(strHWoutFxn)
         SetAssyObjCombos()
