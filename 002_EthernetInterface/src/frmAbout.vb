@@ -52,20 +52,29 @@ Public Class frmAbout
 
     Private Sub llblURL_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblURL.LinkClicked
         Dim sData As New ProcessStartInfo(e.Link.LinkData.ToString())
-        Process.Start(sData)
+        OpenLink(sData)
 
     End Sub
 
     Private Sub llblEmail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblEmail.LinkClicked
         ' The address is taken from the label's visible text at the clicked link's range, not from
         ' LinkData. Changing the label text changes the mail target.
-        System.Diagnostics.Process.Start("mailto:" + llblEmail.Text.Substring(e.Link.Start, e.Link.Length))
+        OpenLink(New ProcessStartInfo("mailto:" + llblEmail.Text.Substring(e.Link.Start, e.Link.Length)))
 
     End Sub
 
     Private Sub llblSupEmail_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llblSupEmail.LinkClicked
-        System.Diagnostics.Process.Start("mailto:" + llblSupEmail.Text.Substring(e.Link.Start, e.Link.Length))
+        OpenLink(New ProcessStartInfo("mailto:" + llblSupEmail.Text.Substring(e.Link.Start, e.Link.Length)))
 
+    End Sub
+
+    ''' <summary>Hands a link to the system's browser or mail program; where there is none it reports as System Info does.</summary>
+    Private Sub OpenLink(ByVal sData As ProcessStartInfo)
+        Try
+            Process.Start(sData)
+        Catch
+            MsgBox("No program to open '" & sData.FileName & "' found on this operating system.", MsgBoxStyle.Critical, "Link Open Error")
+        End Try
     End Sub
 
 End Class

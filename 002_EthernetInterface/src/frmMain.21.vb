@@ -61,6 +61,7 @@ Partial Public Class frmMain
                 If Not blnUp Then Return 0
             End If
             lngTxPktCnt = lngTxPktCnt + 1
+            frmTraffic.lblTxCnt.Text = lngTxPktCnt.ToString
             Return data.Length
         Catch ex As Exception
             Return 0

@@ -2,10 +2,11 @@
 ' one address (default 127.0.0.1, first argument) and holds its settings in memory:
 '   TCP 502  Modbus/TCP server: holding registers (FC3, FC6, FC16), coils (FC1, FC5), discrete
 '            inputs (FC2), device identification (FC 0x2B/0x0E); other codes get exception 1.
-'   TCP 503  the unit's byte commands: version (@VER), stack error and SPI state (SKE, SPIr),
+'   TCP 503  the unit's byte commands: version (@VER), stack error and SPI mode (SKE, SPIr, SPI0/1),
 '            MAC address, IP address / mask / gateway / alternate port, application, PROFINET
 '            name, TFTP server IP and upgrade file name, each read or written (password 6102).
 '            Any other packet is echoed, as the unit's MCode port does.
+'            Firmware upgrade: see Upgrade.vb.
 '   UDP 503  discovery: "SEMUSA6102" (also sent to the loopback broadcast address) is answered
 '            with 06 ':' "<ip>:<serial>".
 ' On 503 each TCP read is taken as one packet; on 502 the MBAP length cuts the frames.
@@ -32,6 +33,7 @@ Module EthernetUnit
     Dim PnName As String = ""
     Dim TftpIp() As Byte = {0, 0, 0, 0}
     Dim FileName As String = ""
+    Dim SpiMode As String = "1" ' "1" EIP_PNIO hybrid mode, "0" legacy mode
     ReadOnly Registers(65535) As UShort
     ReadOnly Coils(65535) As Boolean
     ReadOnly Inputs(65535) As Boolean
@@ -207,8 +209,11 @@ Module EthernetUnit
         Dim text As String = Ascii.GetString(p)
         If text = "@VER" Then Return Bytes("@VER", Version.PadRight(7).Substring(0, 7), "c", Serial, 13)
         If p(0) = &H88 AndAlso text.Substring(1) = ":SKE" Then Return Bytes(136, "SKE", 0)
-        If p(0) = &H88 AndAlso text.Substring(1) = ":SPIr" Then Return Bytes(136, "SPIr", "1")
-        If p(0) = &H88 AndAlso text.Substring(1) = ":RST" Then Return Nothing
+        If p(0) = &H88 AndAlso text.Substring(1) = ":SPIr" Then Return Bytes(136, "SPIr", SpiMode)
+        If p(0) = &H88 AndAlso (text.Substring(1) = ":SPI0" Or text.Substring(1) = ":SPI1") Then SpiMode = text.Substring(5) : Return Bytes(136, "SPIr", SpiMode)
+        If p(0) = &H88 AndAlso text.Substring(1) = ":RST" Then Reset() : Return Nothing
+        Dim upgrade As Byte() = UpgradeCommand(p) ' Upgrade.vb
+        If upgrade IsNot Nothing Then Return upgrade
         If p.Length < 2 OrElse p(1) <> &H3A Then Return p
         Select Case p(0)
             Case &H40 ' MAC address: 40 ':' FF x5 ':' FF x6 reads; 40 ':' unlock(5) ':' m5..m0 writes

@@ -1,0 +1,227 @@
+Imports System.IO
+Imports Ethernet_Interface
+
+''' <summary>002's menus and tool windows (E17-E23) through frmMain's default instance, against the Ethernet unit stand-in.</summary>
+Public Class EthernetToolsTests
+    Implements IClassFixture(Of EthernetUnitOnLoopback), IDisposable
+
+    Private ReadOnly Main As frmMain = Ethernet_Interface.My.MyProject.Forms.frmMain
+    ''' <summary>The captions of the dialogs that Answering closed.</summary>
+    Private ReadOnly Dialogs As New List(Of String)
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "EthernetTools" & Process.GetCurrentProcess().Id)
+
+    Public Sub New(unit As EthernetUnitOnLoopback)
+        Directory.CreateDirectory(Folder)
+        Main.Show()
+        Application.DoEvents()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ethernet_Interface.My.MyProject.Forms.frmTFTP.Close() ' its server's receive thread ends with it
+        Main.Close()
+        Directory.Delete(Folder, True)
+    End Sub
+
+    ''' <summary>
+    ''' Runs a job while a timer answers its modal dialogs: it types the text where one is asked
+    ''' (text in a file name box, typed in an input box) and clicks the first of the named buttons
+    ''' it finds.
+    ''' </summary>
+    Private Sub Answering(buttons As String(), job As Action, Optional text As String = Nothing, Optional typed As String = Nothing)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f Is Main OrElse Not f.Visible OrElse Not f.Modal Then Continue For
+                                   Dim all As New List(Of Control)
+                                   Dim walk As Action(Of Control) = Sub(c)
+                                                                         all.Add(c)
+                                                                         For Each k As Control In c.Controls : walk(k) : Next
+                                                                     End Sub
+                                   walk(f)
+                                   Dim box = all.OfType(Of ComboBox)().FirstOrDefault(Function(x) x.DropDownStyle <> ComboBoxStyle.DropDownList)
+                                   If box IsNot Nothing And text IsNot Nothing Then box.Text = text
+                                   Dim line = all.OfType(Of TextBox)().FirstOrDefault()
+                                   If box Is Nothing And line IsNot Nothing And typed IsNot Nothing Then line.Text = typed
+                                   Dim b = buttons.Select(Function(n) all.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = n)).FirstOrDefault(Function(x) x IsNot Nothing)
+                                   Dialogs.Add(f.Text & If(b Is Nothing, " (unanswered)", ""))
+                                   If b Is Nothing Then b = all.OfType(Of Button)().LastOrDefault()
+                                   If b IsNot Nothing Then f.BeginInvoke(New Action(AddressOf b.PerformClick)) ' so the tick ends and answers a dialog this click opens
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            job()
+        Finally
+            t.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>Connects to port 503 from the Config tab, where connecting lands.</summary>
+    Private Sub Connect()
+        Main.txtPortNo.Text = "503"
+        Main.tabMain.SelectedIndex = modEthernet.TABCFG_IDX
+        Main.cboIPAddy.Text = "127.0.0.1"
+        Main.cmdConnect.PerformClick()
+        Assert.Equal("Disconnect", Main.cmdConnect.Text)
+        Assert.True(WaitFor(Function() Main.txtAppVer.Text <> ""))
+    End Sub
+
+    ''' <summary>Disconnects and waits for the closed socket's report (it clears btnRstDrive).</summary>
+    Private Sub Disconnect()
+        Main.cmdConnect.PerformClick()
+        Main.btnRstDrive.Enabled = True
+        Assert.True(WaitFor(Function() Not Main.btnRstDrive.Enabled, 15)) ' behind any echoes still being shown
+    End Sub
+
+    ''' <summary>The id of a running process whose command line names the file, or 0.</summary>
+    Private Function Running(exe As String) As Integer
+        For Each d As String In Directory.GetDirectories("/proc")
+            Try
+                If File.ReadAllText(Path.Combine(d, "cmdline")).Contains(exe) Then Return CInt(Path.GetFileName(d))
+            Catch
+            End Try
+        Next
+        Return 0
+    End Function
+
+    ' E21: the user settings saved and opened give back the addresses, port, broadcast and font unit.
+    <Fact>
+    Public Sub SavedSettingsOpenToTheSameFormState()
+        Dim file As String = Path.Combine(Folder, "unit.ini")
+        Main.cboIPAddy.Items.Clear()
+        Main.cboIPAddy.Items.Add("127.0.0.1")
+        Main.cboIPAddy.Text = "127.0.0.1"
+        Main.txtPortNo.Text = "502"
+        If Not Main.mnuEnableBroadcast.Checked Then Main.mnuEnableBroadcast.PerformClick()
+        Main.mnuFontUPixel.PerformClick()
+        Assert.Equal(GraphicsUnit.Pixel, Main.txtPortNo.Font.Unit)
+        Answering({"Save", "OK"}, AddressOf Main.mnuSettingsSave.PerformClick, file) ' OK creates the file
+        Assert.Contains("Port=502", IO.File.ReadAllText(file))
+
+        Main.cboIPAddy.Items.Clear()
+        Main.cboIPAddy.Text = ""
+        Main.txtPortNo.Text = "503"
+        Main.mnuEnableBroadcast.PerformClick()
+        Main.mnuFont_UPoint.PerformClick()
+        Assert.Equal(GraphicsUnit.Point, Main.txtPortNo.Font.Unit)
+        Answering({"Open"}, AddressOf Main.mnuSettingsOpen.PerformClick, file)
+        Assert.Equal({"127.0.0.1"}, Main.cboIPAddy.Items.Cast(Of String))
+        Assert.Equal("127.0.0.1", Main.cboIPAddy.Text)
+        Assert.Equal("502", Main.txtPortNo.Text)
+        Assert.True(Main.mnuEnableBroadcast.Checked And Main.cmdUDP_Brdcst.Enabled)
+        Assert.True(Main.mnuFontUPixel.Checked And Not Main.mnuFont_UPoint.Checked)
+        Assert.Equal(GraphicsUnit.Pixel, Main.txtPortNo.Font.Unit)
+        Assert.DoesNotContain(Dialogs, Function(d) d.EndsWith("(unanswered)"))
+    End Sub
+
+    ' E21: the legacy-mode menu sets the unit's EIP_PNIO mode; the unit's reply checks it.
+    <Fact>
+    Public Sub LegacyModeMenuSetsTheUnitsMode()
+        Connect()
+        Assert.True(WaitFor(Function() Main.mnuEIPPNIOLegacyMode.Available))
+        Dim blnWas As Boolean = Main.mnuEIPPNIOLegacyMode.Checked
+        Main.mnuEIPPNIOLegacyMode.PerformClick()
+        Assert.True(WaitFor(Function() Main.mnuEIPPNIOLegacyMode.Checked <> blnWas))
+        Main.mnuEIPPNIOLegacyMode.PerformClick()
+        Assert.True(WaitFor(Function() Main.mnuEIPPNIOLegacyMode.Checked = blnWas))
+        Disconnect()
+    End Sub
+
+    ' E19: packet watch counts what a connect sends and receives and dumps the received packets.
+    <Fact>
+    Public Sub PacketWatchCountsAndDumpsAConnect()
+        Main.PacketWatchToolStripMenuItem.PerformClick()
+        Dim frmTraffic As frmTraffic = Ethernet_Interface.My.MyProject.Forms.frmTraffic
+        Assert.True(frmTraffic.Visible)
+        Dim lngRx As Long = CLng(frmTraffic.lblRxCnt.Text), lngTx As Long = CLng(frmTraffic.lblTxCnt.Text)
+        Main.txtAppVer.Text = ""
+        Connect()
+        Assert.True(CLng(frmTraffic.lblRxCnt.Text) > lngRx)
+        Assert.True(CLng(frmTraffic.lblTxCnt.Text) > lngTx)
+        Assert.Contains(")- 40:56:45:52:", frmTraffic.txtRx.Text) ' the @VER reply
+        Disconnect()
+        frmTraffic.Close()
+    End Sub
+
+    ' E22: File > Download user pgm. (factory item) sends the chosen program to the unit's MCode port.
+    <Fact>
+    Public Sub DownloadsAUserProgram()
+        Dim file As String = Path.Combine(Folder, "move.mxt")
+        IO.File.WriteAllLines(file, {"PG 100", "MOVR 2000", "E", "PG"})
+        Connect()
+        Main.tabMain.SelectedIndex = modEthernet.TABSEM_IDX
+        Main.rtxtComWin.Text = ""
+        Main.DownloadUserPgmToolStripMenuItem.Visible = True ' as -f shows it
+        Answering({"Open"}, AddressOf Main.DownloadUserPgmToolStripMenuItem.PerformClick, file)
+        Assert.True(WaitFor(Function() Main.rtxtComWin.Text.Contains("MOVR 2000")), Main.rtxtComWin.Text)
+        Assert.Equal({"Select Application to Download"}, Dialogs)
+        Disconnect()
+    End Sub
+
+    ' E23: each Utilities item starts the program built beside this one; Help > About shows.
+    <Fact>
+    Public Sub UtilitiesStartTheOtherProgramsAndAboutShows()
+        For Each item In {Tuple.Create(Main.mnuCANopenInterfaceMenuItem, "003_prgCyriRioCANopenUtility"),
+                          Tuple.Create(Main.mnuMotionControlInterfaceMenuItem, "004_MOTIONTerminal"),
+                          Tuple.Create(Main.mnuPulseAndDirectionInterfaceMenuItem, "005_prjPulseDirection")}
+            Dim strDir As String = Path.Combine(Top(), item.Item2)
+            Assert.True(item.Item1.Enabled, item.Item2)
+            item.Item1.PerformClick()
+            Assert.True(WaitFor(Function() Running(strDir) <> 0), item.Item2)
+            Process.GetProcessById(Running(strDir)).Kill()
+        Next
+        Answering({"Close"}, AddressOf Main.AboutToolStripMenuItem.PerformClick)
+        Assert.Equal({"About Ethernet Interface"}, Dialogs)
+    End Sub
+    ''' <summary>An S-record line of the type from its address and data hex, with count and checksum.</summary>
+    Private Function SRecord(type As String, hex As String) As String
+        Dim sum As Integer = hex.Length \ 2 + 1
+        For i As Integer = 0 To hex.Length - 2 Step 2
+            sum += Convert.ToByte(hex.Substring(i, 2), 16)
+        Next
+        Return "S" & type & (hex.Length \ 2 + 1).ToString("X2") & hex & (Not sum And 255).ToString("X2")
+    End Function
+
+    ''' <summary>A firmware file for the unit's hardware (S0 header as the program checks it) whose image holds the version.</summary>
+    Private Function Firmware(name As String, version As String) As String
+        Dim file As String = Path.Combine(Folder, name)
+        Dim data As String = String.Concat(Text.Encoding.ASCII.GetBytes("@VER" & version & " image").Select(Function(b) b.ToString("X2")))
+        IO.File.WriteAllText(file, SRecord("0", "0000" & "4B36342E73726563") & vbCrLf & SRecord("1", "1000" & data) & vbCrLf & SRecord("9", "0000") & vbCrLf)
+        Return file
+    End Function
+
+    ' E17/E18: an upgrade file goes into the unit over the connection (K64 version), then, from
+    ' the version that image holds, through the TFTP server the unit reads it from after a reset.
+    <Fact>
+    Public Sub UpgradesInBandThenByTftp()
+        Connect()
+        Assert.True(WaitFor(Function() Main.txtAppVer.Text = "2.4.0.4"))
+        Answering({"OK", "Open"}, AddressOf Main.mnuUpgrade.PerformClick, Firmware("fw.srec", "1.5.0.0"), "3653900")
+        Dim frmTFTP As frmTFTP = Ethernet_Interface.My.MyProject.Forms.frmTFTP
+        Assert.StartsWith("Transfer complete.", frmTFTP.txtMessage.Text)
+        Assert.Equal("Connect", Main.cmdConnect.Text)
+        frmTFTP.Close()
+
+        Main.txtAppVer.Text = ""
+        Connect()
+        Assert.True(WaitFor(Function() Main.txtAppVer.Text = "1.5.0.0"))
+        Main.txtTFaddy3.Text = "192" : Main.txtTFaddy2.Text = "168" : Main.txtTFaddy1.Text = "33" : Main.txtTFaddy0.Text = "10"
+        Main.cmdTFaddywrite.PerformClick()
+        Main.txtTfFileName.Text = "unit.elf.S19"
+        Main.cmdTfFileNMwrite.PerformClick()
+        Assert.True(WaitFor(Function() Main.fraTftpdFile.Text.EndsWith("~OK")))
+        Dim file As String = Firmware("unit.elf.S19", "2.4.0.4")
+        Dialogs.Clear()
+        Answering({"Yes", "OK", "Open"}, AddressOf Main.mnuUpgrade.PerformClick, file, "2956102")
+        frmTFTP = Ethernet_Interface.My.MyProject.Forms.frmTFTP
+        Assert.True(WaitFor(Function() frmTFTP.txtMessage.Text.StartsWith("Transfer complete"), 10), frmTFTP.txtMessage.Text)
+        Assert.Equal(100, frmTFTP.sspbFlood.Value)
+        Assert.Equal({"IP Mismatch!", "Verify correct file name", "CAUTION: Entering upgrade mode is not reversible!", "Firmware file", "Open", "Reset Drive"}, Dialogs)
+        frmTFTP.Close()
+
+        Main.txtAppVer.Text = ""
+        Connect()
+        Assert.True(WaitFor(Function() Main.txtAppVer.Text = "2.4.0.4"))
+        Disconnect()
+    End Sub
+End Class
