@@ -1,131 +1,124 @@
-Imports System.IO
-
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
+    Private Sub cmdClearText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClearText.Click
+        rtxtComWin.Text = ""
+    End Sub
+
+    ''' <summary>The TCP inactivity timeout comes with the network configuration (bytes 24-25).</summary>
+    Private Sub cmdTCP_TMO_get_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTCP_TMO_get.Click
+        fraTCP_INAC_TMO.ForeColor = Color.Blue
+        Call cmdIPaddyread_Click(sender, e)
+    End Sub
+
     ''' <summary>
-    ''' Factory items (-f on the command line) and the Utilities menu. The other programs of this
-    ''' repository lie at top\part\src\bin\Debug\net48, top being a folder above this
-    ''' program's; a menu item is enabled where its program is found.
+    ''' The frame is 8 bytes: 135 (the byte that marks the timeout in the configuration reply),
+    ''' 58, the four characters of "6102", 58, then the timeout in seconds.
     ''' </summary>
-    Private Sub frmMain_LoadUtilities(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        blnFACTORY = My.Application.CommandLineArgs.Contains("-f")
-        DownloadUserPgmToolStripMenuItem.Visible = blnFACTORY
-        UpgradeMCodeFirmwareToolStripMenuItem.Visible = blnFACTORY
-
-        FindUtility("005_prjPulseDirection", "Pulse Direction Interface.exe", procLMDxP, mnuPulseAndDirectionInterfaceMenuItem)
-        FindUtility("004_MOTIONTerminal", "MOTIONTerminal.exe", procLMDxM, mnuMotionControlInterfaceMenuItem)
-        FindUtility("003_prgCyriRioCANopenUtility", "prgCyriRioCANopenUtility.exe", procLMDxA, mnuCANopenInterfaceMenuItem)
-    End Sub
-
-    Private Sub FindUtility(ByVal strPart As String, ByVal strExe As String, ByVal proc As ProcessStartInfo, ByVal mnu As ToolStripMenuItem)
-        Dim strPath As String = Path.Combine(strPart, "src", "bin", "Debug", "net48", strExe)
-        strWrprInstallDir = AppDomain.CurrentDomain.BaseDirectory
-        Do Until strWrprInstallDir Is Nothing OrElse File.Exists(Path.Combine(strWrprInstallDir, strPath))
-            strWrprInstallDir = Path.GetDirectoryName(strWrprInstallDir)
-        Loop
-        If strWrprInstallDir IsNot Nothing Then
-            strPath = Path.Combine(strWrprInstallDir, strPath)
-            proc.FileName = strPath
-            proc.WorkingDirectory = Path.GetDirectoryName(strPath)
-            mnu.Enabled = True
-        End If
-    End Sub
-
-    Private Sub StartUtility(ByVal proc As ProcessStartInfo)
+    Private Sub cmdTCP_TMO_set_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTCP_TMO_set.Click
+        Dim strPASSWORD As String = "6102"
+        Dim buf(7) As Byte
         Try
-            Process.Start(proc)
+            fraTCP_INAC_TMO.ForeColor = Color.Blue
+            buf(0) = 135
+            buf(1) = 58
+            buf(2) = CByte(Asc(Mid$(strPASSWORD, 1, 1)))
+            buf(3) = CByte(Asc(Mid$(strPASSWORD, 2, 1)))
+            buf(4) = CByte(Asc(Mid$(strPASSWORD, 3, 1)))
+            buf(5) = CByte(Asc(Mid$(strPASSWORD, 4, 1)))
+            buf(6) = 58
+            buf(7) = cboTCP_TMO.SelectedIndex
+            send_socket(buf, 1, False)
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Critical, "Utilities")
+            fraTCP_INAC_TMO.ForeColor = Color.Red
         End Try
     End Sub
 
-    Private Sub mnuPulseAndDirectionInterfaceMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPulseAndDirectionInterfaceMenuItem.Click
-        StartUtility(procLMDxP)
+    Private Sub cmdGetPNIOtest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGetPNIOtest.Click
+        fraPNIOtest.ForeColor = Color.Blue
+        Call cmdIPaddyread_Click(sender, e)
     End Sub
 
-    Private Sub mnuMotionControlInterfaceMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMotionControlInterfaceMenuItem.Click
-        StartUtility(procLMDxM)
-    End Sub
-
-    Private Sub mnuCANopenInterfaceMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCANopenInterfaceMenuItem.Click
-        StartUtility(procLMDxA)
-    End Sub
-
-    ''' <summary>
-    ''' Saves the user settings of this PC's side (addresses, port, adapter, broadcast, font unit)
-    ''' as Name=Value lines.
-    ''' </summary>
-    Private Sub mnuSettingsSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSettingsSave.Click
-        Dim strIPs As New List(Of String)
+    ''' <summary>As cmdSetIOtest: 134, 58, "6102", 58, then 1 for the connection test on.</summary>
+    Private Sub cmdSetPNIOtest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSetPNIOtest.Click
+        Dim str062IT As String = "6102"
+        Dim IOstat(7) As Byte
         Try
-            sfdSaveFile.Title = "Save user settings"
-            sfdSaveFile.Filter = "User settings(*.ini)|*.ini"
-            sfdSaveFile.InitialDirectory = CurDir()
-            sfdSaveFile.FileName = Path.GetFileName(strSettingsFile)
-            If sfdSaveFile.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
-            strSettingsFile = sfdSaveFile.FileName
-            For Each oIP As Object In cboIPAddy.Items
-                strIPs.Add(oIP.ToString)
-            Next
-            File.WriteAllLines(strSettingsFile, New String() {"IPList=" & Join(strIPs.ToArray, ";"), "IPAddress=" & cboIPAddy.Text, "Port=" & txtPortNo.Text,
-                "NIC=" & cboNICs.Text, "EnableBroadcast=" & mnuEnableBroadcast.Checked.ToString, "Broadcast=" & txtBroadcastAddy.Text,
-                "FontUnit=" & If(mnuFontUPixel.Checked, "Pixel", "Point")})
+            fraPNIOtest.ForeColor = Color.Blue
+            IOstat(0) = 134
+            IOstat(1) = 58
+            IOstat(2) = CByte(Asc(Mid$(str062IT, 1, 1)))
+            IOstat(3) = CByte(Asc(Mid$(str062IT, 2, 1)))
+            IOstat(4) = CByte(Asc(Mid$(str062IT, 3, 1)))
+            IOstat(5) = CByte(Asc(Mid$(str062IT, 4, 1)))
+            IOstat(6) = 58
+            If cboPNIOtest.SelectedIndex = 1 Then IOstat(7) = 1 Else IOstat(7) = 0
+            send_socket(IOstat, 1, False)
+        Catch ex As Exception
+            fraPNIOtest.ForeColor = Color.Red
+        End Try
+    End Sub
+
+    ''' <summary>As the toggle-bit request: 137 (message), 58, "RIS", then "r" to read or 0/1 to set.</summary>
+    Private Sub cmdRISSget_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRISSget.Click, cmdRISSset.Click
+        Dim send_data() As Byte = {137, 58, &H52, &H49, &H53, &H72}
+        Try
+            If sender Is cmdRISSset Then
+                If cboRISS.SelectedIndex = 1 Then send_data(5) = 1 Else send_data(5) = 0
+            End If
+            fraRISSslot.ForeColor = Color.Blue
+            send_socket(send_data, 1, False)
         Catch ex As Exception
             MsgBox(ex.ToString)
         End Try
     End Sub
 
-    Private Sub mnuSettingsOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSettingsOpen.Click
-        Dim ofdSettings As New OpenFileDialog With {.Title = "Open user settings", .Filter = "User settings(*.ini)|*.ini", .InitialDirectory = CurDir()}
-        Dim strVal As String
-        Try
-            If ofdSettings.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
-            strSettingsFile = ofdSettings.FileName
-            For Each strLine As String In File.ReadAllLines(strSettingsFile)
-                strVal = Mid(strLine, InStr(strLine, "=") + 1)
-                Select Case Split(strLine, "=")(0)
-                    Case "IPList"
-                        cboIPAddy.Items.Clear()
-                        If strVal <> "" Then cboIPAddy.Items.AddRange(Split(strVal, ";"))
-                    Case "IPAddress" : cboIPAddy.Text = strVal
-                    Case "Port" : txtPortNo.Text = strVal
-                    Case "NIC"
-                        cboNICs.SelectedIndex = cboNICs.FindStringExact(strVal)
-                        If cboNICs.SelectedIndex >= 0 Then cmdSelectNIC_Click(cmdSelectNIC, e)
-                    Case "EnableBroadcast"
-                        If CBool(strVal) <> mnuEnableBroadcast.Checked Then mnuEnableBroadcast_Click(mnuEnableBroadcast, e)
-                    Case "Broadcast" : txtBroadcastAddy.Text = strVal
-                    Case "FontUnit"
-                        mnuFontUnit_Click(If(strVal = "Pixel", mnuFontUPixel, mnuFont_UPoint), e)
-                End Select
-            Next
-        Catch ex As Exception
-            MsgBox(ex.ToString)
-        End Try
-    End Sub
-
-    ''' <summary>The fonts of all controls take the chosen unit at the same size.</summary>
-    Private Sub mnuFontUnit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFont_UPoint.Click, mnuFontUPixel.Click
-        Dim unit As GraphicsUnit = If(sender Is mnuFontUPixel, GraphicsUnit.Pixel, GraphicsUnit.Point)
-        mnuFont_UPoint.Checked = (unit = GraphicsUnit.Point)
-        mnuFontUPixel.Checked = (unit = GraphicsUnit.Pixel)
-        SetFontUnit(Me, unit)
-    End Sub
-
-    Private Sub SetFontUnit(ByVal ctl As Control, ByVal unit As GraphicsUnit)
-        For Each c As Control In ctl.Controls
-            If c.Font.Unit <> unit Then c.Font = New Font(c.Font.FontFamily, c.Font.Size, c.Font.Style, unit)
-            SetFontUnit(c, unit)
+    ''' <summary>Puts the default code of each register (strIOdataDef) on its label, to be Set; fixed captions stay.</summary>
+    Private Sub cmdPNIOdef_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPNIOdef.Click
+        For Each cCntrl As Control In tabIOouts.Controls.Cast(Of Control).Concat(tabIOins.Controls.Cast(Of Control))
+            If TypeOf cCntrl Is Label AndAlso Microsoft.VisualBasic.Left(cCntrl.Tag, 1) = "l" Then
+                If Len(cCntrl.Text) <= 3 Or cCntrl.Text = "null" Then
+                    cCntrl.Text = strIOdataDef(CInt(Mid(cCntrl.Tag, 2)))
+                    cCntrl.ForeColor = Color.Blue
+                    cmdPNIOset.Enabled = True
+                End If
+            End If
         Next
     End Sub
 
+    Private Sub cmdPNIO_dn_help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPNIO_dn_help.Click
+        MsgBox("The PROFINET IO device name: up to 32 characters, lower-case letters, digits, '-' and '.'." & vbNewLine & _
+               "Write it, then reset or cycle power on the drive.", MsgBoxStyle.Information, "Profinet IO Device Name")
+    End Sub
+
+    ''' <summary>Asks the unit for its I/O setup; the reply's lines go to the status box, up to input 4 (Parse_hw_get).</summary>
+    Private Sub cmdHWget_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHWget.Click
+        rtxtStat.Text = ""
+        blnHWisFound = False
+        blnHWerChk = False
+        SendHWline("PR OS,IS")
+    End Sub
+
     ''' <summary>
-    ''' SPI followed by '0' sets the EIP_PNIO legacy mode, '1' the hybrid mode (SPIr reads it);
-    ''' the unit's SPIr reply sets the check mark.
+    ''' Sets an input (IS=) or output (OS=): number, function and active level (each the number
+    ''' before the colon of the entry, Parse_cbo_Idx); the reply's Er:n is read by Parse_hw_set.
     ''' </summary>
-    Private Sub mnuEIPPNIOLegacyMode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEIPPNIOLegacyMode.Click
-        Dim bufE() As Byte = {&H88, &H3A, &H53, &H50, &H49, If(mnuEIPPNIOLegacyMode.Checked, &H31, &H30)}
-        send_socket(bufE, 1, False)
+    Private Sub cmdHWinpSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHWinpSet.Click, cmdHWoutSet.Click
+        Dim strCmd As String
+        If sender Is cmdHWinpSet Then
+            strCmd = "IS=" & cboHWinpNo.Text & "," & Parse_cbo_Idx(cboHWinpFunc.Text) & "," & Parse_cbo_Idx(cboInpActv.Text)
+        Else
+            strCmd = "OS=" & cboHWoutpNo.Text & "," & Parse_cbo_Idx(cboHWoutFunc.Text) & "," & Parse_cbo_Idx(cboHWoutActv.Text)
+        End If
+        blnHWerChk = True
+        SendHWline(strCmd)
+    End Sub
+
+    Private Sub SendHWline(ByVal strCmd As String)
+        send_socket(System.Text.Encoding.ASCII.GetBytes(strCmd & vbCr), 1, False)
+    End Sub
+
+    Private Sub btnRstDrive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRstDrive.Click
+        ResetFirmware()
     End Sub
 End Class

@@ -334,7 +334,7 @@ Partial Module Module1
 
         Dim MyRxMsg As New TCLightMsg, iter As Object
 
-        Dim Form3Loc As New Form3
+        Dim Form3Loc As Form3 = Form3
 
         Dim retCan As Object, cycleNumBFrms As Object
         Dim RcvTmStamp As Single
@@ -435,7 +435,7 @@ Partial Module Module1
                     cycleNumBFrms = cycleNumBFrms + 1
                     If cycleNumBFrms = 9 Then cycleNumBFrms = 10
                     If cycleNumBFrms >= 15 Then cycleNumBFrms = 1
-                    cycleNumBFrms = 0
+                    If Not Form1.Visible Then cycleNumBFrms = 0 ' the simple screen has only Form00
 
                     If Not Form3Loc.Visible Then
                         Background_Variable_ReadWrite(cycleNumBFrms)

@@ -30,6 +30,7 @@ Public Class frmCyriRioCANopenIntLIGHT
 
     Private Sub frmCyriRioCANopenIntLIGHT_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Call LoadInfoFromIniFile()
+        AddHandler Form1.ListBox1_BaudSelect.SelectedIndexChanged, AddressOf ListBox1_BaudSelect_SelectedIndexChanged
         Try
             lblLabel4.Text = Form1.Label4.Text
             lblLabel2.Text = Form1.Label2.Text
@@ -370,7 +371,7 @@ Public Class frmCyriRioCANopenIntLIGHT
 
     ''' <summary>
     ''' Reads CANupgrader.ini from the user data folder and skips lines until the "[Start]Form3"
-    ''' marker. Keys are parsed until a blank line, but none are applied yet.
+    ''' marker. Keys are parsed until a blank line: Form3's place and file.
     ''' </summary>
     Public Sub LoadInfoFromIniFile()
 
@@ -416,9 +417,12 @@ Public Class frmCyriRioCANopenIntLIGHT
 
             Select Case sKeyWord
                 Case "Left" 'Left side of window
+                    Form3.Left = Val(sRightStr)
                 Case "Top" 'Top side of window
+                    Form3.Top = Val(sRightStr)
                 Case "PgmList" 'List of programs on screen of this form
                 Case "PgmText" 'Content of programs on screen of this form
+                    Form3.txtFile.Text = sRightStr
 
             End Select
         Loop Until sLine = ""  '  'Repeat until the last text line
@@ -496,7 +500,11 @@ err_LoadInfoFromIniFile:
 
     Private Sub EdsFilesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EdsFilesToolStripMenuItem.Click
         Dim sFileLoc As String = "https://vendor.example/downloads/firmware.html"
-        System.Diagnostics.Process.Start(sFileLoc)
+        Try
+            System.Diagnostics.Process.Start(sFileLoc)
+        Catch ex As Exception
+            MsgBox(ex.ToString)
+        End Try
     End Sub
 
     Private Sub TextBox_Set_Pos_Vel_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox_Set_Pos_Vel.KeyPress
@@ -524,9 +532,11 @@ err_LoadInfoFromIniFile:
         Dim LMDxEstring As String
 
         sInstallPath = "C:\Program Files (x86)\Calraro VELLENO\Liberty CyriRio"
-        LMDxPstring = "\LMDxP\Pulse Direction Interface.exe"
-        LMDxMstring = "\LMDxM\Motion Terminal.exe"
-        LMDxEstring = "\LMDxE\Ethernet Interface.exe"
+        ' Here the programs are built beside this one: <top>/<part>/src/bin/Debug/net48, four folders
+        ' above the startup folder's parent.
+        LMDxPstring = "/../../../../005_prjPulseDirection/src/bin/Debug/net48/Pulse Direction Interface.exe"
+        LMDxMstring = "/../../../../004_MOTIONTerminal/src/bin/Debug/net48/MOTIONTerminal.exe"
+        LMDxEstring = "/../../../../002_EthernetInterface/src/bin/Debug/net48/EthernetInterface.exe"
 
         ' The companion tools are looked up in the parent of the startup folder, which replaces
         ' the fixed path above. The current directory is put back afterwards.

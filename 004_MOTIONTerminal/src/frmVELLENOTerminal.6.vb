@@ -247,9 +247,9 @@ Partial Public Class frmVELLENOTerminal
       Dim iTotal As Integer
       Dim iOffset As Integer
       Dim I As Integer
-      ' The File menu holds 13 fixed items at indexes 0 to 12; everything from index 13 on is
-      ' history and is rebuilt on each call.
-      iTotal = 13 'starting at zero
+      ' The File menu holds 15 fixed items at indexes 0 to 14 (Exit last); everything from index
+      ' 15 on is history and is rebuilt on each call.
+      iTotal = 15 'starting at zero
       On Error GoTo FillFileHistoryErr
 
       With mnuFile.DropDownItems
@@ -281,7 +281,7 @@ Partial Public Class frmVELLENOTerminal
                tsmiCurrent.Name = I.ToString
                .Add(tsmiCurrent)
                ' iTotal - 1 is the index of the item just added, so the first entry lands at index
-               ' 13.
+               ' 15.
                .Item(iTotal - 1).Visible = True
                ' Entries whose file no longer exists stay listed but are disabled.
                If System.IO.File.Exists(strFile_History(I)) Then
@@ -418,6 +418,8 @@ FillFileHistoryErr:
       For Each TSMI As ToolStripItem In mnuFile.DropDownItems
          If TSMI.Text = strOldName Then
             TSMI.Text = strNewName
+            ' A recent-file item opens the history entry its Name points at, so that is renamed too.
+            If IsNumeric(TSMI.Name) Then strFile_History(Val(TSMI.Name)) = strNewName
             Exit For
          End If
       Next
@@ -622,6 +624,14 @@ FillFileHistoryErr:
                System.Windows.Forms.Clipboard.SetText(strTerm, TextDataFormat.Text)
             End If
          End With
+      End If
+   End Sub
+
+   ' Delete and Select All are the editor's own menu items of the same names.
+   Private Sub delete_Click(ByVal sender As Object, ByVal e As EventArgs) _
+   Handles delete.Click, selall.Click
+      If ActiveWindow.Type = WinType.Editor Then
+         CTLe(iActiveDoc).mnuEdit_ItemClicked(sender, New ToolStripItemClickedEventArgs(sender))
       End If
    End Sub
 

@@ -1,7 +1,7 @@
 ' Stand-in for a motion controller on a serial line: run behind socat as a serial port, it reads
 ' the bytes sent on its standard input and answers on its standard output. Each character is
 ' echoed as it comes; a carriage return ends a command line:
-'   NAME=value or NAME = value   stores the value
+'   NAME=value or NAME = value   stores the value (VA NAME = value declares it first), a "text" without quotes
 '   PR NAME                      answers the stored value, or ? for a name it does not know
 '   anything else                answers ?
 ' Each answer is CR LF, the reply, CR LF and the prompt >.
@@ -10,8 +10,10 @@
 ' the last FT= mode, S saves (nothing to do), SC 0 and SC 1 (calibration and configuration test)
 ' set the status bits 32 and 64 in ST, and SL n slews. With PY=1 (party mode) a line ends with LF
 ' and is taken only when it starts with the name DN or *; with CK=1 or 2 (checksum mode) each
-' line carries a checksum byte before its end, the drive sends ACK (6) after the echo, or NAK (21)
-' for a wrong checksum, and a checksum byte after each reply.
+' line carries a checksum byte before its end, summed over the whole line with the name, the drive
+' sends ACK (6) after the echo, or NAK (21) for a wrong checksum, and a checksum byte after each
+' reply. UG 2956102 enters the upgrade mode of Upgrade.vb. ControllerFactory.vb holds the factory
+' values of part 004's drive tools and the boot loader's own commands.
 Imports System.IO
 Imports System.Text
 
@@ -22,11 +24,13 @@ Module Controller
     Sub Main(args As String())
         Drive = args.Length > 0 AndAlso args(0) = "drive"
         If Drive Then Reset()
+        If Not Drive Then Factory()
         Dim inp As Stream = Console.OpenStandardInput()
         Dim outp As Stream = Console.OpenStandardOutput()
         Dim line As New StringBuilder
         Dim b As Integer = inp.ReadByte()
         Do While b >= 0
+            If b = 3 AndAlso (Upgrading OrElse Not Drive) Then CtrlC(line, outp) : b = inp.ReadByte() : Continue Do
             If b = 13 OrElse (b = 10 AndAlso Mode("PY") = 1) Then
                 Send(outp, Reply(line.ToString()))
                 line.Clear()
@@ -41,7 +45,9 @@ Module Controller
 
     ''' <summary>What the line's end brings: the answer in the drive's party and checksum modes.</summary>
     Function Reply(cmd As String) As String
+        If Upgrading Then Return If(BootReply(cmd), UpgradeReply(cmd))
         If Not Drive Then Return vbCrLf & Answer(cmd.Trim()) & ">"
+        Dim named As String = cmd
         If Mode("PY") = 1 Then
             Dim dn As String = Values("DN")
             If cmd.StartsWith("*") Then
@@ -54,7 +60,7 @@ Module Controller
         End If
         If Mode("CK") = 0 OrElse cmd = "" Then Return vbCrLf & Answer(cmd.Trim()) & ">"
         Dim body As String = cmd.Substring(0, cmd.Length - 1)
-        If AscW(cmd(cmd.Length - 1)) <> CheckSum(body) Then Return ChrW(21) & vbCrLf & ">"
+        If AscW(cmd(cmd.Length - 1)) <> CheckSum(named.Substring(0, named.Length - 1)) Then Return ChrW(21) & vbCrLf & ">"
         Dim ans As String = Answer(body.Trim())
         If ans.EndsWith(vbCrLf) Then ans = ans.Substring(0, ans.Length - 2) & ChrW(CheckSum(ans.Substring(0, ans.Length - 2))) & vbCrLf
         Return ChrW(6) & vbCrLf & ans & ">"
@@ -77,6 +83,8 @@ Module Controller
     ''' <summary>The reply to one command line, ending in CR LF; empty for a stored value.</summary>
     Function Answer(cmd As String) As String
         If cmd = "" Then Return ""
+        If Not Drive AndAlso FactoryCommand(cmd) Then Return ""
+        If cmd.Equals("UG 2956102", StringComparison.OrdinalIgnoreCase) Then Upgrading = True : Return ""
         If Drive Then
             Select Case cmd.ToUpperInvariant()
                 Case "FD", "FD 1" : Reset() : Return ""
@@ -88,9 +96,11 @@ Module Controller
                 cmd = cmd.Replace("R1", "R1." & Values("FT"))
             End If
         End If
+        ' VA NAME = value declares a user variable NAME and sets it.
+        If cmd.StartsWith("VA ", StringComparison.OrdinalIgnoreCase) Then cmd = cmd.Substring(3)
         Dim eq As Integer = cmd.IndexOf("="c)
         If eq > 0 Then
-            Values(cmd.Substring(0, eq).Trim()) = If(Drive, cmd.Substring(eq + 1).Trim().Trim(""""c), cmd.Substring(eq + 1).Trim())
+            Values(cmd.Substring(0, eq).Trim()) = cmd.Substring(eq + 1).Trim().Trim(""""c)
             Return ""
         End If
         If cmd.StartsWith("PR ", StringComparison.OrdinalIgnoreCase) Then
