@@ -1,6 +1,10 @@
 Public Class frmStackViewer
     Private Sub frmStackViewer_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
-        Me.Dispose()
+        ' (Disposing again here raised Disposed again under Mono, without end.)
+    End Sub
+
+    Private Sub frmStackViewer_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        bStackViewer = False
     End Sub
 
     Private Sub frmStackViewer_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load

@@ -39,12 +39,12 @@ Public Class frmWatchEdit
         StartUpModule.wWatchEdit.Name = txtVar.Text
         StartUpModule.wWatchEdit.EditWin = 1
         DR = System.Windows.Forms.DialogResult.OK
-        Me.Dispose()
+        Me.DialogResult = DR ' ends ShowDialog; disposed inside its modal loop Mono leaves the windows disabled
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         DR = System.Windows.Forms.DialogResult.Cancel
-        Me.Dispose()
+        Me.DialogResult = DR
     End Sub
 
     Private Sub txtVal_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtVal.TextChanged

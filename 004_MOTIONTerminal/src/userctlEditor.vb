@@ -1094,8 +1094,8 @@ Found_It:
             .Add("Select Terminal...")
             For i = 1 To iComm_Ct
                 If NT(i).WindowState = FormWindowState.Normal Then
-                    ReDim Preserve iDebugTerm(i)
-                    iDebugTerm(i) = i
+                    ReDim Preserve iDebugTerm(.Count)
+                    iDebugTerm(.Count) = i
                     .Add(ANSI_Win(i).Window.Name)
                 End If
             Next
@@ -1145,6 +1145,7 @@ Found_It:
             tsbtnStepInto.Enabled = False
             tsbtnStop.Enabled = True
             bPgmRunning = True
+            tmrPgm.Start()
             ' The line to execute is read with its comment stripped.
             strProgramLine = strStrip_Comments(strGetHighlightedline(iPgmCurLine).Trim)    'Strips Rem Statement At End Of Line From strProgramline
         End If
