@@ -709,7 +709,7 @@ FillFileHistoryErr:
       Else
          mnuSimulator.Checked = False
          frmSimulator.bIniting = True
-         frmSimulator.Close() ' a visible MDI child disposed without closing keeps getting Mono's mouse messages
+         frmSimulator.Dispose()
          mnuSimulator.Checked = False
       End If
    End Sub

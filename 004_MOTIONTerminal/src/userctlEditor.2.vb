@@ -113,23 +113,20 @@ Partial Public Class userctlEditor
     End Sub
 
     ''' <summary>
-    ''' Sends one line with a CR through the terminal in its RunPgm input mode, and collects the
-    ''' reply until the prompt '>' or a second has passed. The terminal goes back to its Terminal
-    ''' mode afterwards.
+    ''' Sends one line with a CR through the terminal in the input mode that collects the whole
+    ''' reply (as the upload does), until the prompt '>' or a second has passed. The terminal goes
+    ''' back to its Terminal mode afterwards.
     ''' </summary>
     Friend Function strSend_Line(ByVal T As userctlTerminal, ByVal strLine As String) As String
-        Dim strReply As String = ""
         Dim dtUntil As Date = Now.AddMilliseconds(1000)
-        T.iInputMode = enumAnsiInputModes.RunPgm
-        T.strRunPgm_Response = ""
+        T.iInputMode = enumAnsiInputModes.ReMap
+        T.strReMap_Response = ""
         T.Send_To_Comm(strLine & vbCr, False)
-        Do Until InStr(strReply, ">") > 0 Or Now > dtUntil
+        Do Until InStr(T.strReMap_Response, ">") > 0 Or Now > dtUntil
             T.Delay_MSec(10)
-            strReply &= T.strRunPgm_Response
-            T.strRunPgm_Response = ""
         Loop
         T.iInputMode = enumAnsiInputModes.Terminal
-        Return strReply.Replace(">", "").Trim
+        Return T.strReMap_Response.Replace(">", "").Trim
     End Function
 
     ''' <summary>
