@@ -16,6 +16,7 @@ Public Class SimulatorTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Dim f As MT.frmVELLENOTerminal = TerminalTests.MainWindow()
         If f.mnuSimulator.Checked Then f.mnuSimulator.PerformClick()
+        If MT.bStackViewer Then MT.My.MyProject.Forms.frmStackViewer.Close()
     End Sub
 
     ' The first editor holding the given program lines, the simulator open beside it and the
@@ -138,7 +139,7 @@ Public Class SimulatorTests
     ' the simulator lists the program's labels.
     <Fact>
     Public Sub SubroutineCallAppearsInTheStackViewer()
-        Dim ed As MT.userctlEditor = Debugger(1, "CL SB", "Q5 = 1", "E", "LB SB", "Q5 = 2", "RT")
+        Dim ed As MT.userctlEditor = Debugger(1, "CL QX", "Q5 = 1", "E", "LB QX", "Q5 = 2", "RT")
         Dim sim As MT.frmSimulator = MT.My.MyProject.Forms.frmSimulator
         CaretOn(ed, 5)
         ed.tsbtnBP.PerformClick()
@@ -149,12 +150,11 @@ Public Class SimulatorTests
         Dim lv As ListView = MT.My.MyProject.Forms.frmStackViewer.lvStackViewer
         Assert.Equal(1, lv.Items.Count)
         Assert.Equal("1", lv.Items(0).SubItems(1).Text)
-        Assert.Contains("SB", sim.lvLabels.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        Assert.Contains("QX", sim.lvLabels.Items.Cast(Of ListViewItem).Select(Function(i) i.Text.ToUpper))
         ed.tsbtnStepInto.PerformClick()
         ed.tsbtnStepInto.PerformClick()
         Assert.Equal(2, ed.iPgmCurLine)
         Assert.Equal(0, lv.Items.Count)
-        MT.My.MyProject.Forms.frmStackViewer.Close()
     End Sub
 
     ' Closed by its menu, the simulator takes the editor's debugger toolbar away.
