@@ -2,7 +2,7 @@
 ' one address (default 127.0.0.1, first argument) and holds its settings in memory:
 '   TCP 502  Modbus/TCP server: holding registers (FC3, FC6, FC16), coils (FC1, FC5), discrete
 '            inputs (FC2), device identification (FC 0x2B/0x0E); other codes get exception 1.
-'   TCP 503  the unit's byte commands: version (@VER), stack error and SPI state (SKE, SPIr),
+'   TCP 503  the unit's byte commands: version (@VER), stack error and SPI mode (SKE, SPIr, SPI0/1),
 '            MAC address, IP address / mask / gateway / alternate port, application, PROFINET
 '            name, TFTP server IP and upgrade file name, each read or written (password 6102).
 '            Any other packet is MCode text for the controller behind the unit: the
@@ -14,6 +14,7 @@
 '            I/O test flags (134), TCP timeout (135 with one byte), toggle bits (90 ':' "TGL").
 '            PROFINET: I/O map (131 ';' 'G' reads, the 146-byte 131 ';' frame writes), reduced
 '            slot size (89 ':' "RIS"), each kept as written.
+'            Firmware upgrade: see Upgrade.vb.
 '   UDP 503  discovery: "SEMUSA6102" (also sent to the loopback broadcast address) is answered
 '            with 06 ':' "<ip>:<serial>".
 ' On 503 each TCP read is taken as one packet; on 502 the MBAP length cuts the frames.
@@ -40,6 +41,7 @@ Module EthernetUnit
     Dim PnName As String = ""
     Dim TftpIp() As Byte = {0, 0, 0, 0}
     Dim FileName As String = ""
+    Dim SpiMode As String = "1" ' "1" EIP_PNIO hybrid mode, "0" legacy mode
     ReadOnly Registers(65535) As UShort
     ReadOnly Coils(65535) As Boolean
     ReadOnly Inputs(65535) As Boolean
@@ -239,8 +241,11 @@ Module EthernetUnit
         Dim text As String = Ascii.GetString(p)
         If text = "@VER" Then Return Bytes("@VER", Version.PadRight(7).Substring(0, 7), "c", Serial, 13)
         If p(0) = &H88 AndAlso text.Substring(1) = ":SKE" Then Return Bytes(136, "SKE", 0)
-        If p(0) = &H88 AndAlso text.Substring(1) = ":SPIr" Then Return Bytes(136, "SPIr", "1")
-        If p(0) = &H88 AndAlso text.Substring(1) = ":RST" Then Return Nothing
+        If p(0) = &H88 AndAlso text.Substring(1) = ":SPIr" Then Return Bytes(136, "SPIr", SpiMode)
+        If p(0) = &H88 AndAlso (text.Substring(1) = ":SPI0" Or text.Substring(1) = ":SPI1") Then SpiMode = text.Substring(5) : Return Bytes(136, "SPIr", SpiMode)
+        If p(0) = &H88 AndAlso text.Substring(1) = ":RST" Then Reset() : Return Nothing
+        Dim upgrade As Byte() = UpgradeCommand(p) ' Upgrade.vb
+        If upgrade IsNot Nothing Then Return upgrade
         If text.StartsWith("}02:") AndAlso p.Length >= 6 Then
             If text.Substring(4, 2) <> "00" Then GatewayBaud = text.Substring(4, 2)
             Return Bytes("}02:", GatewayBaud, 13)
