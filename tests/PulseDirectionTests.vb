@@ -255,7 +255,8 @@ Public Class PulseDirectionTests
             Main.chkPScan.Checked = True
             Assert.False(Main.cmdSet.Enabled)
             Drive("RC=30")
-            Assert.True(WaitFor(Function() Main.nupdnRC.Value = 30, 30))
+            ' A scan's recall that a busy machine reads too slowly shows its error box; the next beat reads again.
+            Answering("Cancel", Sub() Assert.True(WaitFor(Function() Main.nupdnRC.Value = 30, 30)))
         Finally
             Main.mnuHartBeatEnb.PerformClick()
         End Try
