@@ -3,6 +3,11 @@ Imports MT = MOTION_Terminal
 
 ''' <summary>004 MOTIONTerminal: program editor (T7), upload/download (T8), error lists (T18).</summary>
 Public Class EditorTests
+    Implements IClassFixture(Of ControllerOnCom9)
+
+    Public Sub New(standIn As ControllerOnCom9)
+    End Sub
+
     ' The main window as the program starts it (its default instance), shown once for all tests.
     Private Shared Function MainWindow() As MT.frmVELLENOTerminal
         Dim f As MT.frmVELLENOTerminal = MT.My.MyProject.Forms.frmVELLENOTerminal
@@ -21,8 +26,9 @@ Public Class EditorTests
     Private Shared Function Editor(ParamArray lines() As String) As MT.userctlEditor
         Dim f As MT.frmVELLENOTerminal = MainWindow()
         Dim w As MT.frmEdit = f.MdiChildren.OfType(Of MT.frmEdit).First()
+        MT.NT(1).CTLt.vellenoComm.rtfTerm.Focus()     ' so the editor's box gets the focus anew
         MT.CTLe(w.iDocCt).rtbEditor.Focus()
-        Assert.True(WaitFor(Function() MT.ActiveWindow.Type = 1 And MT.iActiveDoc = w.iDocCt))
+        Assert.True(WaitFor(Function() MT.ActiveWindow.Type = 1 And MT.iActiveDoc = w.iDocCt), MT.ActiveWindow.Type & " " & MT.ActiveWindow.Name & " " & MT.iActiveDoc & " " & w.iDocCt & " [" & w.Text & "] " & String.Join(",", MT.Windows.Skip(1).Take(MT.WindowCt).Select(Function(x) x.Name & "/" & x.Type)))
         Dim ed As MT.userctlEditor = MT.CTLe(w.iDocCt)
         ed.rtbEditor.Text = ""
         For Each l As String In lines
@@ -143,6 +149,77 @@ Public Class EditorTests
         f.tsbtnErrorList.PerformClick()
         Assert.True(el.IsDisposed)
         Assert.False(f.mnuErrList.Checked)
+    End Sub
+
+    ' A protected event raiser of a control or item (OnDoubleClick, ...).
+    Private Shared Sub Raise(target As Object, name As String, e As EventArgs)
+        target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+        Application.DoEvents()
+    End Sub
+
+    ' The first terminal's port opened afresh on port 9, where the class fixture put the stand-in.
+    Private Shared Function Terminal() As MT.userctlTerminal
+        Dim t As MT.userctlTerminal = MT.NT(1).CTLt
+        MainWindow()
+        t.vellenoComm.rtfTerm.Focus()        ' the terminal is the active window
+        If MT.ANSI_Win(1).Connected Then Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim d As MT.frmCommSettings = MT.My.MyProject.Forms.frmCommSettings
+                                    For Each o As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible And x.Modal And Not TypeOf x Is MT.frmCommSettings).ToList()
+                                        Console.WriteLine("BOX " & String.Join(" ", o.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                        o.Close()
+                                    Next
+                                    If d.Visible Then
+                                        answer.Stop()
+                                        Console.WriteLine("PORTS " & Environment.CurrentDirectory & " " & String.Join(",", d.cboPort.Items.Cast(Of Object)))
+                                        d.cboPort.SelectedItem = "COM9"
+                                        d.btnOK.PerformClick()
+                                    End If
+                                End Sub
+        answer.Start()
+        Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        answer.Dispose()
+        Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+        Assert.True(MT.ANSI_Win(1).Connected, t.tsslPortSettings.Text)
+        Return t
+    End Function
+
+    ' Runs a transfer from the Transfer menu item whose text starts with the given one: its dialog
+    ' gets the data types, then its Upload/Download button.
+    Private Shared Sub Transfer(menu As ToolStripMenuItem, item As String, vars As Boolean, pgms As Boolean)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each o As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible And x.Modal And Not TypeOf x Is MT.frmUpDnLoad).ToList()
+                                   Console.WriteLine("BOX " & o.Text & ": " & String.Join(" ", o.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                   Dim b = o.Controls.OfType(Of Button).FirstOrDefault()
+                                   If b IsNot Nothing Then o.BeginInvoke(New Action(AddressOf b.PerformClick))
+                               Next
+                               Dim d As MT.frmUpDnLoad = Application.OpenForms.OfType(Of MT.frmUpDnLoad).FirstOrDefault(Function(x) x.Visible)
+                               If d Is Nothing OrElse d.btnUpload.Text = "Abort" Then Exit Sub
+                               t.Stop()
+                               d.chkVariables.Checked = vars
+                               d.chkPrograms.Checked = pgms
+                               d.BeginInvoke(New Action(AddressOf d.btnUpload.PerformClick))
+                           End Sub
+        t.Start()
+        menu.DropDownItems.OfType(Of ToolStripMenuItem).First(Function(i) i.Text.StartsWith(item)).PerformClick()
+        t.Dispose()
+    End Sub
+
+    ' T8: a program with its variables downloaded to the controller, then uploaded into a new editor
+    ' window: the controller's variables and the program's lines, between the section markers.
+    <Fact>
+    Public Sub DownloadedProgramUploadsIntoANewEditor()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim t As MT.userctlTerminal = Terminal()
+        Try
+            Editor("'[VARIABLES]", "VM = 2000", "'[PROGRAMS]", "PG 100", "LB AB", "MA 100", "E", "PG", "'[END]")
+            Transfer(f.mnuDownload, "To: ", True, True)
+            Assert.True(False, MT.strFrom & "|" & MT.strTo)
+        Finally
+            Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+        End Try
     End Sub
 
     ' Find and replace: Replace All puts the new word for each one found; a missing word is reported.

@@ -12,7 +12,8 @@
 ' and is taken only when it starts with the name DN or *; with CK=1 or 2 (checksum mode) each
 ' line carries a checksum byte before its end, summed over the whole line with the name, the drive
 ' sends ACK (6) after the echo, or NAK (21) for a wrong checksum, and a checksum byte after each
-' reply. UG 2956102 enters the upgrade mode of Upgrade.vb.
+' reply. UG 2956102 enters the upgrade mode of Upgrade.vb. Otherwise PG, L and PR AL are the
+' program store of Program.vb.
 Imports System.IO
 Imports System.Text
 
@@ -81,6 +82,8 @@ Module Controller
     Function Answer(cmd As String) As String
         If cmd = "" Then Return ""
         If cmd.Equals("UG 2956102", StringComparison.OrdinalIgnoreCase) Then Upgrading = True : Return ""
+        Dim pgm As String = If(Drive, Nothing, ProgramAnswer(cmd))
+        If pgm IsNot Nothing Then Return pgm
         If Drive Then
             Select Case cmd.ToUpperInvariant()
                 Case "FD", "FD 1" : Reset() : Return ""
