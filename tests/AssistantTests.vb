@@ -3,8 +3,22 @@ Imports MT = MOTION_Terminal
 
 ''' <summary>004 MOTIONTerminal: the programming assistant's dialogs (T9).</summary>
 Public Class AssistantTests
+    Implements IDisposable
     ''' <summary>The text of each message box the answerer closed.</summary>
     Private ReadOnly Boxes As New List(Of String)
+
+    ' Each test leaves the program as it found it: empty, unchanged, with no user variables and
+    ' the assistant closed.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        With MT.CTLe(1)
+            .rtbEditor.Clear()
+            .rtbEditor.Modified = False
+            .GlobalUV = Nothing : .iGlobalUV_Ct = 0
+            .LocalUV = Nothing : .iLocalUV_Ct = 0
+        End With
+        Dim f As MT.frmVELLENOTerminal = MT.My.MyProject.Forms.frmVELLENOTerminal
+        If f.mnuAssistant.Checked Then f.mnuAssistant.PerformClick()
+    End Sub
 
     ' The main window as the program starts it, with the assistant open for its first editor.
     Private Shared Function EditorAssistant(Optional device As Integer = 1) As MT.frmVELLENOTerminal
@@ -31,7 +45,7 @@ Public Class AssistantTests
     ''' closed with its first button and its text kept in Boxes.
     ''' </summary>
     Private Sub Answering(Of T As Form)(button As Button, fill As Action(Of T), ParamArray presses() As String)
-        Dim filled As Boolean = False, n As Integer = 0
+        Dim filled As Boolean = False, n As Integer = 0, ticks As Integer = 0
         Dim tm As New Timer With {.Interval = 200}
         AddHandler tm.Tick, Sub()
                                 Dim box = Application.OpenForms.OfType(Of MT.frmMDMsgBox).FirstOrDefault(Function(x) x.Visible)
@@ -41,6 +55,13 @@ Public Class AssistantTests
                                     Return
                                 End If
                                 Dim dlg = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
+                                ticks += 1
+                                If dlg Is Nothing And ticks > 50 Then      ' not the dialog expected: close what is open
+                                    For Each other In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToList()
+                                        Boxes.Add(other.Name & " (unexpected)")
+                                        other.Close()
+                                    Next
+                                End If
                                 If dlg Is Nothing OrElse n >= presses.Length Then Return
                                 If Not filled Then fill(dlg) : filled = True
                                 Dim b As Button = CType(dlg.Controls.Find(presses(n), True)(0), Button)
@@ -123,7 +144,7 @@ Public Class AssistantTests
     ' An input, an output and the analog input configured (on an MDSI drive, which shows all three).
     <Fact>
     Public Sub InputOutputAndAnalogDialogsPutTheirLinesInTheProgram()
-        Dim f As MT.frmVELLENOTerminal = EditorAssistant(MT.DEVICETYPE.DVC_MDSI)
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
         Try
             MT.InitSettings(1)
             Answering(Of MT.frmConfigInput)(f.btnConfigInputs, Sub(d)
