@@ -161,24 +161,20 @@ Public Class EditorTests
     Private Shared Function Terminal() As MT.userctlTerminal
         Dim t As MT.userctlTerminal = MT.NT(1).CTLt
         MainWindow()
-        t.vellenoComm.rtfTerm.Focus()        ' the terminal is the active window
         If MT.ANSI_Win(1).Connected Then Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         Dim answer As New Timer With {.Interval = 200}
         AddHandler answer.Tick, Sub()
                                     Dim d As MT.frmCommSettings = MT.My.MyProject.Forms.frmCommSettings
-                                    For Each o As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible And x.Modal And Not TypeOf x Is MT.frmCommSettings).ToList()
-                                        Console.WriteLine("BOX " & String.Join(" ", o.Controls.Cast(Of Control).Select(Function(c) c.Text)))
-                                        o.Close()
-                                    Next
                                     If d.Visible Then
                                         answer.Stop()
-                                        Console.WriteLine("PORTS " & Environment.CurrentDirectory & " " & String.Join(",", d.cboPort.Items.Cast(Of Object)))
                                         d.cboPort.SelectedItem = "COM9"
                                         d.btnOK.PerformClick()
                                     End If
                                 End Sub
-        answer.Start()
-        Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        If MT.ANSI_Win(1).Port <> 9 Then          ' (its OK stays disabled while nothing changes)
+            answer.Start()
+            Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        End If
         answer.Dispose()
         Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         Assert.True(MT.ANSI_Win(1).Connected, t.tsslPortSettings.Text)
@@ -191,7 +187,6 @@ Public Class EditorTests
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each o As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible And x.Modal And Not TypeOf x Is MT.frmUpDnLoad).ToList()
-                                   Console.WriteLine("BOX " & o.Text & ": " & String.Join(" ", o.Controls.Cast(Of Control).Select(Function(c) c.Text)))
                                    Dim b = o.Controls.OfType(Of Button).FirstOrDefault()
                                    If b IsNot Nothing Then o.BeginInvoke(New Action(AddressOf b.PerformClick))
                                Next
@@ -199,7 +194,7 @@ Public Class EditorTests
                                If d Is Nothing OrElse d.btnUpload.Text = "Abort" Then Exit Sub
                                t.Stop()
                                d.chkVariables.Checked = vars
-                               d.chkPrograms.Checked = pgms
+                               If d.chkPrograms.Checked <> pgms Then Raise(d.chkPrograms, "OnClick", EventArgs.Empty) ' as a click, which the dialog reads
                                d.BeginInvoke(New Action(AddressOf d.btnUpload.PerformClick))
                            End Sub
         t.Start()
@@ -216,8 +211,41 @@ Public Class EditorTests
         Try
             Editor("'[VARIABLES]", "VM = 2000", "'[PROGRAMS]", "PG 100", "LB AB", "MA 100", "E", "PG", "'[END]")
             Transfer(f.mnuDownload, "To: ", True, True)
-            Assert.True(False, MT.strFrom & "|" & MT.strTo)
+            Answering("OK", Sub() MouseUpOn(f.mnuNew), fill:=Sub(d) CType(d, MT.frmNewDocument).ckbNewTab.Checked = True)
+            Dim w As MT.frmEdit = MT.NE(MT.iDoc_Ct)
+            Dim ed As MT.userctlEditor = MT.CTLe(MT.iDoc_Ct)
+            Try
+                Transfer(f.mnuUpload, "From: ", True, True)
+                Dim lines As List(Of String) = ed.rtbEditor.Lines.Select(Function(l) l.Trim()).Where(Function(l) l <> "").ToList()
+                Assert.Equal("'[VARIABLES]", lines(0))
+                Assert.Contains("VM = 2000", lines)
+                Assert.Equal({"'[PROGRAMS]", "PG 100", "LB AB", "MA 100", "E", "PG", "'[END]"}, lines.Skip(lines.IndexOf("'[PROGRAMS]")))
+            Finally
+                ed.rtbEditor.Modified = False
+                w.Close()
+                Assert.True(WaitFor(Function() f.MdiChildren.Length = 2))
+            End Try
         Finally
+            Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+        End Try
+    End Sub
+
+    ' T8: a reply with ? (here to the long commands of a LYNX, which this controller does not know)
+    ' is the controller's error: the upload stops, with nothing read into the editor.
+    <Fact>
+    Public Sub UploadStopsAtAReplyWithAQuestionMark()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim t As MT.userctlTerminal = Terminal()
+        MT.strApp_Dir = AppContext.BaseDirectory.TrimEnd("/"c)
+        MT.bSet_EditorSettings(8)               ' the LYNX words, as the start loads them
+        MT.ANSI_Win(1).Device = 8
+        Try
+            Dim ed As MT.userctlEditor = Editor("VM = 1")
+            Transfer(f.mnuUpload, "From: ", True, True)
+            Assert.Equal({"'[END]", ""}, ed.rtbEditor.Lines)
+        Finally
+            MT.ANSI_Win(1).Device = 1
+            MT.Doc_Win(MT.iActiveDoc).Device = 1
             Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         End Try
     End Sub

@@ -675,7 +675,7 @@ Module StartUpModule
     Friend iStrtAddr As Integer
     Friend iUpDn_Vars As Integer
     Friend bPrograms As Boolean
-    Friend strDN As String
+    Friend strDN As String = ""
     Friend strFrom As String
     Friend strTo As String
     Friend strSrcDestFile As String

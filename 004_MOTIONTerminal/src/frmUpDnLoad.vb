@@ -826,7 +826,7 @@ LoadErr:
             ' fault leaves it open for correction.
             UseWaitCursor = False
             NT(iActvCom).CTLt.iInputMode = 1
-            Me.Dispose()
+            Me.Close() ' the callers dispose it: Mono leaves the main window disabled when a dialog disposes itself in its modal loop
         Else
             Select Case iFlt
                 Case 1 : strF = "Illegal Drive Name"
@@ -960,7 +960,7 @@ DLError:    'Upload Error
         bAbort = True
         bContinue = False
         Application.DoEvents()
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     ''' <summary>

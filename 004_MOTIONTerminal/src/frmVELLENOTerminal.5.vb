@@ -440,6 +440,7 @@ Partial Public Class frmVELLENOTerminal
         ' The transfer reads strFrom, strTo, iActvCom, iActvDoc and bUpLd, so all must be set
         ' before this call.
         frmUpDnLoad.ShowDialog(Me) ' Open the file transfer dialog and transfer file
+        frmUpDnLoad.Dispose()
     End Sub
 
     Private Sub Download(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -487,6 +488,7 @@ Partial Public Class frmVELLENOTerminal
             iActvDoc = iActiveDoc 'the name of the document window
         End If
         frmUpDnLoad.ShowDialog(Me) 'NOW do the transfer
+        frmUpDnLoad.Dispose()
     End Sub
 
 End Class

@@ -233,6 +233,7 @@ Public Class userctlTerminal
 
     Private Sub tsslPortSettings_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsslPortSettings.DoubleClick, tsslDevice.DoubleClick, settings.Click
         iActiveCom = iTComCt
+        ActiveWindow = frmVELLENOTerminal.FindWindow(ANSI_Win(iTComCt).Window.Name) ' Mono may leave another window active
         Get_Set_Terminal_Settings(sender)
     End Sub
     ''' <summary>
