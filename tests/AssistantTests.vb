@@ -1,16 +1,31 @@
 Imports System.Reflection
 Imports MT = MOTION_Terminal
 
+''' <summary>The controller stand-in behind a pty linked as Com15 in the program's working folder.</summary>
+Public Class ControllerOnCom15
+    Implements IDisposable
+    Public ReadOnly Socat As Process
+    Public Sub New()
+        TerminalTests.MainWindow()
+        Socat = StartSerial(IO.Path.Combine(Environment.CurrentDirectory, "Com15"), ControllerExe)
+    End Sub
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Socat.Kill()
+    End Sub
+End Class
+
 ''' <summary>004 MOTIONTerminal: the programming assistant's dialogs (T9).</summary>
 Public Class AssistantTests
-    Implements IDisposable
+    Implements IDisposable, IClassFixture(Of ControllerOnCom15)
     ''' <summary>The text of each message box the answerer closed.</summary>
     Private ReadOnly Boxes As New List(Of String)
+    ''' <summary>The program editor the tests use: the first one open.</summary>
+    Private Shared Doc As Integer = 1
 
-    ' Each test leaves the program as it found it: empty, unchanged, with no user variables and
-    ' the assistant closed.
+    ' Each test leaves the program as it found it: empty, unchanged, with no user variables, the
+    ' assistant closed and the editor active.
     Public Sub Dispose() Implements IDisposable.Dispose
-        With MT.CTLe(1)
+        With MT.CTLe(Doc)
             .rtbEditor.Clear()
             .rtbEditor.Modified = False
             .GlobalUV = Nothing : .iGlobalUV_Ct = 0
@@ -18,6 +33,7 @@ Public Class AssistantTests
         End With
         Dim f As MT.frmVELLENOTerminal = MT.My.MyProject.Forms.frmVELLENOTerminal
         If f.mnuAssistant.Checked Then f.mnuAssistant.PerformClick()
+        MakeActive(MT.NE(Doc), MT.CTLe(Doc).rtbEditor, 1, MT.NT(1).CTLt.vellenoComm.rtfTerm)
     End Sub
 
     ' The main window as the program starts it, with the assistant open for its first editor.
@@ -30,14 +46,25 @@ Public Class AssistantTests
             f.Show()
         End If
         WaitFor(Function() f.MdiChildren.Length >= 2, 20)
-        ' Mono raises no Activated for an MDI child clicked under Xvfb: raise the editor's here.
-        MT.Doc_Win(1).Device = device
-        GetType(Form).GetMethod("OnActivated", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(MT.NE(1), {EventArgs.Empty})
+        Dim w As MT.frmEdit = f.MdiChildren.OfType(Of MT.frmEdit).First()
+        Doc = w.iDocCt
+        MT.Doc_Win(Doc).Device = device
+        MakeActive(w, MT.CTLe(Doc).rtbEditor, 1, MT.NT(1).CTLt.vellenoComm.rtfTerm)
+        Assert.Equal(1, MT.ActiveWindow.Type)
         If f.mnuAssistant.Checked Then f.mnuAssistant.PerformClick()
         f.mnuAssistant.PerformClick()
-        MT.CTLe(1).rtbEditor.Clear()
+        MT.CTLe(Doc).rtbEditor.Clear()
         Return f
     End Function
+
+    ' Makes a window active as a click into it does: the other window's box, then its own, get
+    ' the focus; where Mono raises nothing for that, the window's Activated is raised.
+    Private Shared Sub MakeActive(w As Form, box As Control, type As Integer, other As Control)
+        other.Focus()
+        Application.DoEvents()
+        box.Focus()
+        If Not WaitFor(Function() MT.ActiveWindow.Type = type, 1) Then Raise(w, "OnActivated", EventArgs.Empty)
+    End Sub
 
     ''' <summary>
     ''' Clicks a panel button while a timer answers the dialog it opens: the dialog of type T is
@@ -78,7 +105,7 @@ Public Class AssistantTests
 
     ''' <summary>The program's lines, without the comments MakeLoad_Cmd puts after them.</summary>
     Private Shared Function Lines() As String()
-        Return MT.CTLe(1).rtbEditor.Lines.Select(Function(l) l.Split("'"c)(0).Trim()).Where(Function(l) l <> "").ToArray()
+        Return MT.CTLe(Doc).rtbEditor.Lines.Select(Function(l) l.Split("'"c)(0).Trim()).Where(Function(l) l <> "").ToArray()
     End Function
 
     ' Branch and call: to a label, and on a condition of an input or a variable.
@@ -208,6 +235,55 @@ Public Class AssistantTests
             Assert.Equal({"PR FE"}, Lines())
         Finally
             EditorAssistant()
+        End Try
+    End Sub
+
+    ' A protected event raiser of a control or item (OnDoubleClick, OnActivated, ...).
+    Private Shared Sub Raise(target As Object, name As String, e As EventArgs)
+        target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+        Application.DoEvents()
+    End Sub
+
+    ' With the terminal active and joined to the controller stand-in, the dialogs' commands go to
+    ' the controller: a variable declared and set, the encoder switched off, then both printed.
+    <Fact>
+    Public Sub WithTheTerminalActiveTheCommandsReachTheController()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
+        f.mnuAssistant.PerformClick()
+        Dim t As MT.userctlTerminal = MT.NT(1).CTLt
+        MakeActive(MT.NT(1), t.vellenoComm.rtfTerm, 2, MT.CTLe(Doc).rtbEditor)
+        Assert.Equal(2, MT.ActiveWindow.Type)
+        ' The port is opened anew on this class's stand-in, as its settings dialog chooses it.
+        If MT.ANSI_Win(1).Connected Then Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim d As MT.frmCommSettings = MT.My.MyProject.Forms.frmCommSettings
+                                    If d.Visible Then
+                                        answer.Stop()
+                                        d.cboPort.SelectedItem = "COM15"
+                                        d.btnOK.PerformClick()
+                                    End If
+                                End Sub
+        answer.Start()
+        Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        answer.Dispose()
+        Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+        Try
+            f.mnuAssistant.PerformClick()
+            Assert.True(f.gbVariables.Visible)
+            Answering(Of MT.frmGlobalUserVars)(f.btnUserVariables, Sub(d)
+                                                                       d.txtName.Text = "V7"
+                                                                       d.txtValue.Text = "250"
+                                                                   End Sub, "btnSet")
+            Answering(Of MT.frmEncoder)(f.btnEncoder, Sub(d) d.ckbEncoder.Checked = False, "btnSet")
+            Answering(Of MT.frmPrint)(f.btnVarPrint, Sub(d) d.cboVariable.Text = "V7", "btnSet")
+            Answering(Of MT.frmPrint)(f.btnVarPrint, Sub(d) d.cboVariable.Text = "Ee", "btnSet")
+            Dim shown As Func(Of String) = Function() t.vellenoComm.rtfTerm.Text.Replace(vbCr, "")
+            Assert.True(WaitFor(Function() shown().Contains("Pr EE" & vbLf & "0" & vbLf)), shown())
+            Assert.Contains("Va V7 = 250" & vbLf & ">Ee = 0" & vbLf & ">Pr V7" & vbLf & "250" & vbLf, shown())
+            Assert.Empty(Lines())
+        Finally
+            Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         End Try
     End Sub
 End Class

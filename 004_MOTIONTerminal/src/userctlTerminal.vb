@@ -298,7 +298,9 @@ Public Class userctlTerminal
             Else
                 NT(iTComCt).Text = CommSettings.Name
             End If
-            Windows(ActiveWindow.WinPtr).Name = ANSI_Win(iTComCt).Window.Name
+            ' This terminal's entry, found by its old name: under Mono a double click on its status
+            ' bar does not make it the active window.
+            Windows(frmVELLENOTerminal.FindWindow(strCap).WinPtr).Name = ANSI_Win(iTComCt).Window.Name
             ActiveWindow.Name = ANSI_Win(iTComCt).Window.Name
             ' iApplyTo bits: 4 applies to the group and skips bit 2, 2 applies to this window, and
             ' 1 also updates window 0. A value of 3 updates this window and window 0.
