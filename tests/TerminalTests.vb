@@ -104,9 +104,9 @@ Public Class TerminalTests
     Private Shared Function ConnectedTerminal() As MT.userctlTerminal
         MainWindow()
         Dim t As MT.userctlTerminal = MT.NT(1).CTLt
-        If MT.ANSI_Win(1).Connected Then Return t
+        If MT.ANSI_Win(1).Connected AndAlso MT.ANSI_Win(1).Port = 9 Then Return t
         Settings(Sub(d) d.cboPort.SelectedItem = "COM9", Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty))
-        Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+        If Not MT.ANSI_Win(1).Connected Then Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         Return t
     End Function
 
@@ -237,5 +237,45 @@ Public Class TerminalTests
         Assert.Equal("Capture", t.tsslCapture.Text)
         Assert.Equal("X=3" & vbCrLf & ">PR X" & vbCrLf & "3" & vbCrLf & ">Z=1" & vbCrLf & ">", IO.File.ReadAllText(file))
         IO.File.Delete(file)
+    End Sub
+
+    ' T4: View > Find Comm Settings finds a controller in party and checksum mode (the stand-in on
+    ' Com10, started so) at the first baud it tries, and Accept applies it to the terminal.
+    <Fact>
+    Public Sub FindCommSettingsFindsThePartyAndChecksumModeAndAppliesIt()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim standIn As Process = StartSerial(Path.Combine(Environment.CurrentDirectory, "Com10"), ControllerExe, "drive PY=1 CK=1")
+        Try
+            Settings(Sub(d) d.cboPort.SelectedItem = "COM10", Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty))
+            Dim found As String = ""
+            Dim started As Boolean = False
+            Dim pace As New Timer With {.Interval = 300}
+            AddHandler pace.Tick, Sub()
+                                      Dim d As MT.frmFindCommSetting = MT.My.MyProject.Forms.frmFindCommSetting
+                                      If Not d.Visible Then Return
+                                      If Not started Then
+                                          started = True
+                                          d.BeginInvoke(New Action(AddressOf d.btnFind.PerformClick))
+                                      ElseIf d.btnFind.Text = "Stop" AndAlso d.rtfFindCommSetting.Text.Contains("BAUD RATE = 19200") Then
+                                          d.btnFind.PerformClick()        ' 9600 is done: stop there
+                                      ElseIf d.btnFind.Text = "Find" AndAlso Not d.UseWaitCursor Then ' the search has ended
+                                          pace.Stop()
+                                          found = d.txtBDRT.Text & If(d.chkPY.Checked, " party", "") & If(d.chkChkSumMode.Checked, " checksum", "")
+                                          d.btnAccept.PerformClick()
+                                      End If
+                                  End Sub
+            pace.Start()
+            Dim shown As List(Of String) = Boxes(AddressOf MainWindow().mnuFindComm.PerformClick)
+            Assert.Empty(shown)
+            pace.Dispose()
+            Assert.Equal("9600 party checksum", found)
+            Assert.Equal("9600,N,8,1", MT.ANSI_Win(1).Settings)
+            Assert.True(MT.ANSI_Win(1).Connected)
+            Assert.True(MainWindow().Enabled)
+        Finally
+            MT.ANSI_Win(1).Connected = False
+            ConnectedTerminal()
+            standIn.Kill()
+        End Try
     End Sub
 End Class

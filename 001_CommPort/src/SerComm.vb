@@ -617,7 +617,9 @@ Public Class SerComm
                     t.IsBackground = True
                     t.Start()
                 Else
-                    SerPort.Close()
+                    SyncLock SerPort ' not while the poller asks the port
+                        SerPort.Close()
+                    End SyncLock
                 End If
 
             Catch ex As Exception
@@ -1713,9 +1715,16 @@ WriteDisp_Error:
     ''' </summary>
     Private Sub PollPort()
         Dim e As SerialDataReceivedEventArgs = Activator.CreateInstance(GetType(SerialDataReceivedEventArgs), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, New Object() {SerialData.Chars}, Nothing)
+        Dim opened As IO.Stream
+        Dim waiting As Integer
         Try
-            Do While SerPort.IsOpen
-                If SerPort.BytesToRead > 0 Then SerPort_DataReceived(SerPort, e)
+            opened = SerPort.BaseStream ' this opening's: a reopened port has its own poller
+            Do
+                SyncLock SerPort
+                    If Not SerPort.IsOpen OrElse SerPort.BaseStream IsNot opened Then Exit Do
+                    waiting = SerPort.BytesToRead
+                End SyncLock
+                If waiting > 0 Then SerPort_DataReceived(SerPort, e)
                 Threading.Thread.Sleep(10)
             Loop
         Catch ex As Exception

@@ -35,7 +35,6 @@ Public Class frmFindCommSetting
         End If
         scFindComm.PortOpen = False
         frmVELLENOTerminal.mnuFindComm.Checked = False
-        Me.Dispose()
     End Sub
 
     Private Sub frmFindCommSetting_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -210,7 +209,7 @@ Public Class frmFindCommSetting
             .Connect_Comm(True)
             .DisplayCommSettings()
         End With
-        Dispose()
+        Close() ' the caller disposes it; disposed inside its modal loop Mono leaves the windows disabled
     End Sub
 
     ''' <summary>
@@ -642,7 +641,7 @@ Public Class frmFindCommSetting
     ''' the socket.
     ''' </summary>
     Private Sub btnDone_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDone.Click
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     ''' <summary>

@@ -718,6 +718,7 @@ FillFileHistoryErr:
    Handles mnuFindComm.Click
       mnuFindComm.Checked = True
       frmFindCommSetting.ShowDialog(Me)
+      frmFindCommSetting.Dispose()   ' it closes itself; disposing releases its port
    End Sub
 
    Private Sub mnuErrList_Click(ByVal sender As Object, ByVal e As EventArgs) _

@@ -23,6 +23,7 @@ Module Controller
     Sub Main(args As String())
         Drive = args.Length > 0 AndAlso args(0) = "drive"
         If Drive Then Reset()
+        SetFromArguments(args)
         Dim inp As Stream = Console.OpenStandardInput()
         Dim outp As Stream = Console.OpenStandardOutput()
         Dim line As New StringBuilder
@@ -100,6 +101,7 @@ Module Controller
             Return ""
         End If
         If cmd.StartsWith("PR ", StringComparison.OrdinalIgnoreCase) Then
+            If cmd.Contains(",") Then Return PrintList(cmd.Substring(3)) & vbCrLf
             Dim v As String = Nothing
             If Values.TryGetValue(cmd.Substring(3).Trim(), v) Then Return v & vbCrLf
         End If
