@@ -5,7 +5,41 @@ Imports MT = MOTION_Terminal
 ''' 004 MOTIONTerminal: motion analyzer (T10), drive settings (T11), motor PWM settings (T12),
 ''' firmware upgrade (T13), RAM viewer (T17), remap and shaft flat (T19), Utilities and About (T20).
 ''' </summary>
+Public Class ControllerOnCom17
+    Implements IDisposable
+    ''' <summary>socat joining the controller stand-in to a pty linked as Com17, once a test needs it.</summary>
+    Public Socat As Process
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Socat Is Nothing Then Exit Sub
+        MT.NT(1).CTLt.Connect_Comm(False)
+        Socat.Kill()
+    End Sub
+End Class
+
 Public Class DriveToolsTests
+    Implements IClassFixture(Of ControllerOnCom17)
+    Private ReadOnly StandIn As ControllerOnCom17
+
+    Public Sub New(c As ControllerOnCom17)
+        StandIn = c
+    End Sub
+
+    ' The first terminal window, joined to the controller stand-in: port 17 opens the pty linked as
+    ' Com17 in the working folder, as SerComm opens "Com" & CommPort.
+    Private Function Terminal() As MT.userctlTerminal
+        MainWindow()
+        If StandIn.Socat Is Nothing Then StandIn.Socat = StartSerial(Path.Combine(Environment.CurrentDirectory, "Com17"), ControllerExe)
+        MT.iActiveCom = 1
+        If Not MT.ANSI_Win(1).Connected OrElse MT.ANSI_Win(1).Port <> 17 Then
+            MT.NT(1).CTLt.Connect_Comm(False)
+            MT.ANSI_Win(1).Port = 17
+            MT.NT(1).CTLt.vellenoComm.CommPort = 17
+            MT.NT(1).CTLt.Connect_Comm(True)
+        End If
+        Assert.True(MT.ANSI_Win(1).Connected)
+        Return MT.NT(1).CTLt
+    End Function
+
     ' The main window as the program starts it (its default instance), shown once for all tests.
     Private Shared Function MainWindow() As MT.frmVELLENOTerminal
         Dim f As MT.frmVELLENOTerminal = MT.My.MyProject.Forms.frmVELLENOTerminal
@@ -19,7 +53,10 @@ Public Class DriveToolsTests
         Return f
     End Function
 
-    ''' <summary>Runs a job while a timer closes its modal dialogs with the named button; returns their captions.</summary>
+    ''' <summary>
+    ''' Runs a job while a timer closes its modal dialogs with the named button; returns their
+    ''' captions, or the message of a message box.
+    ''' </summary>
     Private Shared Function Answering(button As String, job As Action) As List(Of String)
         Dim seen As New List(Of String)
         Dim t As New Timer With {.Interval = 300}
@@ -34,7 +71,7 @@ Public Class DriveToolsTests
                                    walk(f)
                                    Dim b = all.OfType(Of Button)().FirstOrDefault(Function(x) x.Text.Replace("&", "") = button)
                                    If b Is Nothing Then b = all.OfType(Of Button)().LastOrDefault()
-                                   seen.Add(f.Text)
+                                   seen.Add(If(TypeOf f Is MT.frmMDMsgBox, CType(f, MT.frmMDMsgBox).lblMessage.Text, f.Text))
                                    If b IsNot Nothing Then f.BeginInvoke(New Action(AddressOf b.PerformClick))
                                Next
                            End Sub
@@ -83,6 +120,75 @@ Public Class DriveToolsTests
         End Try
     End Sub
 
+    ' T11: drive settings read the drive's options, part and serial number, and a part number
+    ' written from its tab is what the drive gives back; the colours dialog recolours the rows.
+    <Fact>
+    Public Sub DriveSettingsReadAndWriteTheDrivesValues()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Terminal()
+        f.mnuDriveSettings.PerformClick()
+        Dim d As MT.frmDriveSettings = MT.My.MyProject.Forms.frmDriveSettings
+        Try
+            d.cboTerminal.SelectedIndex = 0
+            Assert.Equal("005, 012, 000, 031, 007, 000, 002", d.txtOptions.Text)
+            Assert.Equal("LMDCM57", d.txtPN.Text)
+            Assert.Equal("123456", d.txtSN.Text)
+            d.tbcOptions.SelectedIndex = 1
+            d.txtPN.Text = "LMDCM57-X"
+            d.btnSend.PerformClick()
+            f.mnuDriveSettings.PerformClick()
+            f.mnuDriveSettings.PerformClick()
+            d = MT.My.MyProject.Forms.frmDriveSettings
+            d.cboTerminal.SelectedIndex = 0
+            Assert.Equal("LMDCM57-X", d.txtPN.Text)
+            Answering("OK", Sub()
+                                AddHandler MT.My.MyProject.Forms.frmColors.Shown, Sub() MT.My.MyProject.Forms.frmColors.cboBack.SelectedItem = "Gold"
+                                d.tsmnuColors.PerformClick()
+                            End Sub)
+            Assert.True(d.bAccept)
+            Assert.Equal(Color.Gold.ToArgb, d.BColor.ToArgb)
+        Finally
+            f.mnuDriveSettings.PerformClick()
+        End Try
+    End Sub
+
+    ' An S3 record: count, address, data and the checksum that completes them.
+    Private Shared Function S3(addr As UInteger, data As Byte()) As String
+        Dim b As New List(Of Byte) From {CByte(data.Length + 5)}
+        b.AddRange(BitConverter.GetBytes(addr).Reverse())
+        b.AddRange(data)
+        Return "S3" & String.Concat(b.Select(Function(x) x.ToString("X2"))) & (Not b.Sum(Function(x) CInt(x)) And 255).ToString("X2")
+    End Function
+
+    ' T13: a firmware file made here (drive type LMDxM, version 5.012) goes through the caution
+    ' and the upgrade dialog into the drive's boot loader, and the drive reports that version after.
+    <Fact>
+    Public Sub FirmwareUpgradeLoadsTheFileAndTheDriveReportsItsVersion()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim t As MT.userctlTerminal = Terminal()
+        MT.strUpgd_File = Path.Combine(Path.GetTempPath(), "LMDxM_5012.SEM")
+        File.WriteAllLines(MT.strUpgd_File, {"S00600004844521B", S3(&HFFFF7FB8UI, Text.Encoding.ASCII.GetBytes("LMDxM").Concat(New Byte(10) {}).ToArray()),
+                                             S3(&HFFFF7FC0UI, {5, 0, 12, 0}), S3(&H10000UI, Enumerable.Range(0, 16).Select(Function(i) CByte(i)).ToArray()), "S70500000000FA"})
+        Dim r As DialogResult
+        Answering("Update", Sub() r = MT.My.MyProject.Forms.frmUnlock.ShowDialog(f))
+        Assert.Equal(DialogResult.OK, r)
+        Dim u As MT.frmUpgrade = MT.My.MyProject.Forms.frmUpgrade
+        u.Show()
+        Assert.Equal("5.012", u.txtNewVer.Text)
+        Assert.Equal("1.000", u.txtCurVer.Text)
+        Answering("OK", AddressOf u.btnUpgrade.PerformClick)
+        Assert.Equal("Upgrade", u.btnUpgrade.Text)
+        u.btnUpgrade.PerformClick()
+        Assert.Equal("Done", u.btnUpgrade.Text)
+        u.btnUpgrade.PerformClick()
+        Assert.True(u.IsDisposed)
+        t.iInputMode = 6
+        t.strReMap_Response = ""
+        t.Send_To_Comm("pr vr" & vbCr, True)
+        t.iInputMode = 1
+        Assert.Contains("LMDxM 5.012", t.strReMap_Response)
+    End Sub
+
     ' T17: the RAM viewer shows the last read bytes by address, two to a column in reversed order
     ' here, and offers its print items while it is open.
     <Fact>
@@ -104,6 +210,36 @@ Public Class DriveToolsTests
             MT.strRAM_View_Response = Nothing : MT.iRV_ColBytes = 0 : MT.iRV_Endian = 0
         End Try
         Assert.False(f.mnuPrintRamViewer.Available)
+    End Sub
+
+    ' T19: the remap runs on the drive (FT=16) and puts back the settings it changed; the
+    ' shaft-flat dialog turns the motor by its step both ways and sets that position as zero.
+    <Fact>
+    Public Sub RemapAndShaftFlatDriveTheMotor()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim t As MT.userctlTerminal = Terminal()
+        t.Send_To_Comm("ms=128" & vbCr, True)
+        Dim r As MT.frmReMapDrive = MT.My.MyProject.Forms.frmReMapDrive
+        r.Show()
+        Dim seen = Answering("OK", AddressOf r.btnRemap.PerformClick)
+        r.Dispose()
+        Assert.Equal({"MOTION WILL NOW OCCUR!" & vbCrLf & "One rev. CW and one rev CCW.", "Successfully remapped!"}, seen)
+        Dim s As MT.frmSetShaftFlat = MT.My.MyProject.Forms.frmSetShaftFlat
+        s.Show()
+        s.nudStep.Value = 250
+        s.btnCW.PerformClick()
+        s.btnCW.PerformClick()
+        s.btnCCW.PerformClick()
+        Assert.Equal("Position: 250", s.lblPos.Text)
+        s.btnSet.PerformClick()
+        s.Dispose()
+        t.iInputMode = 6
+        t.strReMap_Response = ""
+        t.Send_To_Comm("pr ms" & vbCr, True)
+        t.Send_To_Comm("pr p" & vbCr, True)
+        t.iInputMode = 1
+        Assert.Contains("pr ms" & vbCrLf & "128" & vbCrLf, t.strReMap_Response)
+        Assert.Contains("pr p" & vbCrLf & "0" & vbCrLf, t.strReMap_Response)
     End Sub
 
     ' T20: a Utilities item starts its program. The test host runs from a shadow copy, where the
