@@ -24,11 +24,8 @@ Module Controller
     Sub Main(args As String())
         Drive = args.Length > 0 AndAlso args(0) = "drive"
         If Drive Then Reset()
-<<<<<<< HEAD
-        SetFromArguments(args)
-=======
         If Not Drive Then Factory()
->>>>>>> main
+        SetFromArguments(args)
         Dim inp As Stream = Console.OpenStandardInput()
         Dim outp As Stream = Console.OpenStandardOutput()
         Dim line As New StringBuilder
