@@ -44,6 +44,29 @@ Partial Public Class frmMain
     End Sub
 #End Region
 
+#Region "Encoder remap"
+    ''' <summary>
+    ''' Encoder Remap Utility: the remap shared with 002 (EncoderRemap), over the serial port. After a
+    ''' remap everything is read back, so the screen shows what it left.
+    ''' </summary>
+    Private Sub mnuReMap_Click(sender As Object, e As EventArgs) Handles mnuReMap.Click
+        If Not SerialPort1.IsOpen Then
+            MsgBox("COM Port is closed.", MsgBoxStyle.Critical, "Check COM Port!")
+            Exit Sub
+        End If
+        Me.UseWaitCursor = True
+        If RemapEncoder(AddressOf RemapQuery) Then cmdRecall_Click(0, e)
+        Me.UseWaitCursor = False
+    End Sub
+
+    Private Function RemapQuery(ByVal strCmd As String, ByVal iWait As Integer) As String
+        Garbage = serRead()
+        serWrite(strCmd & Chr(iMsgTerm))
+        msDelay(iWait)
+        Return SendToScript(serRead, strCmd, False, False)
+    End Function
+#End Region
+
 #Region "Firmware upgrade"
     ''' <summary>
     ''' Update Firmware: after the caution box (Dialog1) is answered with its OK button, the chosen
@@ -57,7 +80,8 @@ Partial Public Class frmMain
         If Dialog1.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
         ofdOpenUpgrade.Filter = "Firmware Files(" & strUpgrd_SafeFile & ")|" & strUpgrd_SafeFile
         ofdOpenUpgrade.FileName = ""
-        If strUpgFileDir <> "" Then ofdOpenUpgrade.InitialDirectory = strUpgFileDir
+        ' A folder of its own: Mono's dialog otherwise may open on its virtual Desktop, where Open does nothing.
+        ofdOpenUpgrade.InitialDirectory = If(strUpgFileDir <> "", strUpgFileDir, Application.StartupPath)
         If ofdOpenUpgrade.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
         strUpgd_File = ofdOpenUpgrade.FileName
         strUpgFileDir = IO.Path.GetDirectoryName(strUpgd_File)
