@@ -227,6 +227,23 @@ Public Class DriveToolsTests
         Assert.Contains("LMDxM 5.012", t.strReMap_Response)
     End Sub
 
+    ' T13: a drive left in its upgrade mode answers Ctrl-C with $, which Find Comm Settings
+    ' reports as the upgrade mode (an end record then takes the drive out of it).
+    <Fact>
+    Public Sub FindCommSettingsReportsADriveInUpgradeMode()
+        MainWindow()
+        Terminal().Send_To_Comm("ug 2956102" & vbCr, True)
+        Dim d As MT.frmFindCommSetting = MT.My.MyProject.Forms.frmFindCommSetting
+        d.Show()
+        d.btnFind.PerformClick()
+        Dim bUpgrade As Boolean = d.chkUpgrade.Checked
+        Dim strShown As String = d.rtfFindCommSetting.Text
+        d.btnDone.PerformClick()
+        Terminal().Send_To_Comm("S70500000000FA" & vbCr, True)
+        Assert.True(bUpgrade)
+        Assert.Contains("UPGRADE Mode", strShown)
+    End Sub
+
     ' T17: the RAM viewer shows the last read bytes by address, two to a column in reversed order
     ' here, and offers its print items while it is open.
     <Fact>
