@@ -123,6 +123,7 @@ Public Class AssistantTests
         Answering(Of MT.frmCallSubIf)(f.btnCallIf, Sub(d) d.cboDestinationLbl.Text = "K3", "btnSet")
         Assert.Equal({"BR SB", "BR K1, I2 <> 0", "CL K2", "CL K3, I1 = 1"}, Lines())
         Assert.Empty(Boxes)
+        Assert.True(f.Enabled And MT.NE(Doc).Enabled)      ' the program can be typed in again
     End Sub
 
     ' Trips: on an input and on the capture input, each calling a subroutine label.

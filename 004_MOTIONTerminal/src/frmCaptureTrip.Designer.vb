@@ -122,7 +122,7 @@
         'frmCaptureTrip
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.ClientSize = New System.Drawing.Size(197, 191)
+        Me.ClientSize = New System.Drawing.Size(197, 203)
         Me.ControlBox = False
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.txtLabel)

@@ -165,7 +165,7 @@
         'frmConfigOutput
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.ClientSize = New System.Drawing.Size(197, 239)
+        Me.ClientSize = New System.Drawing.Size(197, 251)
         Me.ControlBox = False
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.txtLabel)

@@ -314,7 +314,7 @@
         'frmGlobalMDIIOSettings
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.ClientSize = New System.Drawing.Size(256, 292)
+        Me.ClientSize = New System.Drawing.Size(256, 304)
         Me.ControlBox = False
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Label2)

@@ -102,7 +102,7 @@
         'frmGlobalUserVars
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.ClientSize = New System.Drawing.Size(197, 143)
+        Me.ClientSize = New System.Drawing.Size(197, 155)
         Me.ControlBox = False
         Me.Controls.Add(Me.Label3)
         Me.Controls.Add(Me.txtName)

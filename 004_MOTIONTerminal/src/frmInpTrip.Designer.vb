@@ -143,7 +143,7 @@
         'frmInpTrip
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.ClientSize = New System.Drawing.Size(197, 191)
+        Me.ClientSize = New System.Drawing.Size(197, 203)
         Me.ControlBox = False
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.txtLabel)

@@ -84,7 +84,7 @@
         'frmMAMPrint
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.ClientSize = New System.Drawing.Size(197, 143)
+        Me.ClientSize = New System.Drawing.Size(197, 155)
         Me.ControlBox = False
         Me.Controls.Add(Me.Label4)
         Me.Controls.Add(Me.cboVariable)

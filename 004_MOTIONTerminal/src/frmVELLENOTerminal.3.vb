@@ -257,8 +257,12 @@ Partial Public Class frmVELLENOTerminal
     End Sub
 
     Private Sub ReturnFocusToActiveWindow()
-        ' Mono leaves the owner disabled when a modal dialog disposes itself, as these do.
+        ' Mono leaves the owner and its windows disabled when a modal dialog disposes itself, as
+        ' these do.
         Enabled = True
+        For Each frm As Form In MdiChildren
+            frm.Enabled = True
+        Next
         If ActiveWindow.Type = 1 Then
             ReturnFocusToEditor()
         Else
