@@ -9,9 +9,15 @@ Public Class ControllerOnCom17
     Implements IDisposable
     ''' <summary>socat joining the controller stand-in to a pty linked as Com17, once a test needs it.</summary>
     Public Socat As Process
+    ''' <summary>The first terminal's port, device and the active terminal before the tests.</summary>
+    Public Port, Device, ActiveCom As Integer
     Public Sub Dispose() Implements IDisposable.Dispose
         If Socat Is Nothing Then Exit Sub
         MT.NT(1).CTLt.Connect_Comm(False)
+        MT.ANSI_Win(1).Port = Port
+        MT.NT(1).CTLt.vellenoComm.CommPort = Port
+        MT.ANSI_Win(1).Device = Device
+        MT.iActiveCom = ActiveCom
         Socat.Kill()
     End Sub
 End Class
@@ -28,7 +34,10 @@ Public Class DriveToolsTests
     ' Com17 in the working folder, as SerComm opens "Com" & CommPort.
     Private Function Terminal() As MT.userctlTerminal
         MainWindow()
-        If StandIn.Socat Is Nothing Then StandIn.Socat = StartSerial(Path.Combine(Environment.CurrentDirectory, "Com17"), ControllerExe)
+        If StandIn.Socat Is Nothing Then
+            StandIn.Port = MT.ANSI_Win(1).Port : StandIn.Device = MT.ANSI_Win(1).Device : StandIn.ActiveCom = MT.iActiveCom
+            StandIn.Socat = StartSerial(Path.Combine(Environment.CurrentDirectory, "Com17"), ControllerExe)
+        End If
         MT.iActiveCom = 1
         If Not MT.ANSI_Win(1).Connected OrElse MT.ANSI_Win(1).Port <> 17 Then
             MT.NT(1).CTLt.Connect_Comm(False)
@@ -160,6 +169,35 @@ Public Class DriveToolsTests
         Return "S3" & String.Concat(b.Select(Function(x) x.ToString("X2"))) & (Not b.Sum(Function(x) CInt(x)) And 255).ToString("X2")
     End Function
 
+    ' T12: the motor PWM window reads the drive's PW values on its own serial port, a period
+    ' changed and Set is what the drive then holds, and File > Save writes the values shown.
+    <Fact>
+    Public Sub PwmSettingsWrittenAreReadBack()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim t As MT.userctlTerminal = Terminal()
+        Dim iDevice As Integer = MT.ANSI_Win(1).Device
+        MT.ANSI_Win(1).Device = MT.e_DevType.PWM_SPEED_SM6620
+        MT.strSettingsFile = Path.Combine(Path.GetTempPath(), "pwm_" & Guid.NewGuid.ToString("N") & ".pwm")
+        Try
+            f.mnuMotorPWMSettings.PerformClick()
+            Dim p As MT.frmPWM_Settings = MT.My.MyProject.Forms.frmPWM_Settings
+            Assert.Equal("58", p.txtMSK.Text)
+            Assert.Equal(20D, p.nudPER.Value)
+            p.nudPER.Value = 30
+            p.btnOK.PerformClick()
+            Assert.Equal(30D, p.nudPER.Value)
+            Assert.Equal("Pw = 58, 30, 33, 34", p.tsslMessages.Text)
+            p.SaveToolStripMenuItem.PerformClick()
+            Assert.Equal("58, 30, 33, 34", File.ReadAllText(MT.strSettingsFile).Trim())
+            p.ExitToolStripMenuItem.PerformClick()
+            Assert.True(p.IsDisposed)
+            Assert.True(MT.ANSI_Win(1).Connected)
+        Finally
+            MT.ANSI_Win(1).Device = iDevice
+            File.Delete(MT.strSettingsFile)
+        End Try
+    End Sub
+
     ' T13: a firmware file made here (drive type LMDxM, version 5.012) goes through the caution
     ' and the upgrade dialog into the drive's boot loader, and the drive reports that version after.
     <Fact>
@@ -187,6 +225,23 @@ Public Class DriveToolsTests
         t.Send_To_Comm("pr vr" & vbCr, True)
         t.iInputMode = 1
         Assert.Contains("LMDxM 5.012", t.strReMap_Response)
+    End Sub
+
+    ' T13: a drive left in its upgrade mode answers Ctrl-C with $, which Find Comm Settings
+    ' reports as the upgrade mode (an end record then takes the drive out of it).
+    <Fact>
+    Public Sub FindCommSettingsReportsADriveInUpgradeMode()
+        MainWindow()
+        Terminal().Send_To_Comm("ug 2956102" & vbCr, True)
+        Dim d As MT.frmFindCommSetting = MT.My.MyProject.Forms.frmFindCommSetting
+        d.Show()
+        d.btnFind.PerformClick()
+        Dim bUpgrade As Boolean = d.chkUpgrade.Checked
+        Dim strShown As String = d.rtfFindCommSetting.Text
+        d.btnDone.PerformClick()
+        Terminal().Send_To_Comm("S70500000000FA" & vbCr, True)
+        Assert.True(bUpgrade)
+        Assert.Contains("UPGRADE Mode", strShown)
     End Sub
 
     ' T17: the RAM viewer shows the last read bytes by address, two to a column in reversed order
