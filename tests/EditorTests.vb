@@ -3,9 +3,15 @@ Imports MT = MOTION_Terminal
 
 ''' <summary>004 MOTIONTerminal: program editor (T7), upload/download (T8), error lists (T18).</summary>
 Public Class EditorTests
-    Implements IClassFixture(Of ControllerOnCom9)
+    Implements IClassFixture(Of ControllerOnCom9), IDisposable
 
     Public Sub New(standIn As ControllerOnCom9)
+    End Sub
+
+    ' Each test leaves the first program unchanged, as the other tests of the window expect it.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        MT.CTLe(1).rtbEditor.Modified = False
+        Application.DoEvents()
     End Sub
 
     ' The main window as the program starts it (its default instance), shown once for all tests.
