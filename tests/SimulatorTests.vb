@@ -17,6 +17,7 @@ Public Class SimulatorTests
         Dim f As MT.frmVELLENOTerminal = TerminalTests.MainWindow()
         If f.mnuSimulator.Checked Then f.mnuSimulator.PerformClick()
         If MT.bStackViewer Then MT.My.MyProject.Forms.frmStackViewer.Close()
+        MT.Doc_Win(MT.iSimActDoc).WatchCt = 0      ' the watches are kept in the preferences
     End Sub
 
     ' The first editor holding the given program lines, the simulator open beside it and the
@@ -31,6 +32,7 @@ Public Class SimulatorTests
             t.Connect_Comm(True)
         End If
         Dim w As MT.frmEdit = f.MdiChildren.OfType(Of MT.frmEdit).First()
+        w.Activate()
         MT.CTLe(w.iDocCt).rtbEditor.Focus()
         Assert.True(WaitFor(Function() MT.ActiveWindow.Type = 1 And MT.iActiveDoc = w.iDocCt))
         Dim ed As MT.userctlEditor = MT.CTLe(w.iDocCt)

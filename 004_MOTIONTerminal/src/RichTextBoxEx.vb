@@ -46,9 +46,28 @@ Public Class RichTextBoxEx
             Return MyBase.SelectionBackColor
         End Get
         Set(ByVal value As Color)
-            If SelectionLength = 0 Then clrNextBack = value Else MyBase.SelectionBackColor = value
+            If SelectionLength = 0 Then clrNextBack = value Else MyBase.SelectionBackColor = value : PaintBackColor(value)
         End Set
     End Property
+
+    ' Mono's RichTextBox only keeps SelectionBackColor; its text document paints a background
+    ' given as its SelectionColor gives the text colour (FormatText, positions counted from 1).
+    Private Sub PaintBackColor(ByVal value As Color)
+        Const flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
+        Dim fDoc As Reflection.FieldInfo = GetType(TextBoxBase).GetField("document", flags)
+        If fDoc Is Nothing Then Exit Sub
+        Dim doc As Object = fDoc.GetValue(Me)
+        Dim ss As Object = doc.GetType().GetField("selection_start", flags).GetValue(doc)
+        Dim se As Object = doc.GetType().GetField("selection_end", flags).GetValue(doc)
+        Dim fLine As Reflection.FieldInfo = ss.GetType().GetField("line", flags)
+        Dim fPos As Reflection.FieldInfo = ss.GetType().GetField("pos", flags)
+        Dim mFormat As Reflection.MethodInfo = doc.GetType().GetMethods(flags).First(Function(m) m.Name = "FormatText" AndAlso m.GetParameters().Length = 8)
+        Dim iStart As Integer = SelectionStart, iLength As Integer = SelectionLength
+        mFormat.Invoke(doc, New Object() {fLine.GetValue(ss), fPos.GetValue(ss) + 1, fLine.GetValue(se), fPos.GetValue(se) + 1, Nothing, Color.Empty, value,
+                                          [Enum].ToObject(mFormat.GetParameters()(7).ParameterType, 2)})
+        Me.Select(iStart, iLength)
+        Invalidate()
+    End Sub
 
     Public Overrides Property SelectedText As String
         Get

@@ -298,7 +298,7 @@ Public Class userctlTerminal
             Else
                 NT(iTComCt).Text = CommSettings.Name
             End If
-            Windows(ActiveWindow.WinPtr).Name = ANSI_Win(iTComCt).Window.Name
+            Windows(frmVELLENOTerminal.FindWindow(strCap).WinPtr).Name = ANSI_Win(iTComCt).Window.Name ' this terminal's entry: Mono does not make a clicked window the active one
             ActiveWindow.Name = ANSI_Win(iTComCt).Window.Name
             ' iApplyTo bits: 4 applies to the group and skips bit 2, 2 applies to this window, and
             ' 1 also updates window 0. A value of 3 updates this window and window 0.
