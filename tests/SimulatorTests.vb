@@ -59,15 +59,18 @@ Public Class SimulatorTests
     End Sub
 
     ' Run sends the program line by line to the debug terminal; the controller's replies show
-    ' in the simulator's result window, and the run stops after the last line.
+    ' in the simulator's result window, a refused line goes to the error log, and the run stops
+    ' after the last line.
     <Fact>
     Public Sub RunSendsEachLineToTheDebugTerminal()
-        Dim ed As MT.userctlEditor = Debugger(1, "VA Q1 = 5", "Q1 = 12", "PR Q1")
+        Dim ed As MT.userctlEditor = Debugger(1, "VA Q1 = 5", "Q1 = 12", "PR Q1", "ZQ 5")
         ed.tsbtnRun.PerformClick()
         Assert.True(WaitFor(Function() ed.bPgmStopped, 10), Result())
         Assert.Contains("3: PR Q1 12", Result())
         Assert.Contains("1: VA Q1 = 5", Result())
         Assert.Equal(0, ed.iHighlightedLine)
+        ed.tsbtnErrorLog.PerformClick()             ' the line the controller refused, in the log
+        Assert.Contains(" line 4: ZQ 5 -> ", Result())
     End Sub
 
     ' With no terminal chosen the run only moves the highlight down the lines and sends nothing.
