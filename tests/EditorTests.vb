@@ -163,9 +163,12 @@ Public Class EditorTests
         Application.DoEvents()
     End Sub
 
+    Private Shared iPortBefore As Integer
+
     ' The first terminal's port opened afresh on port 9, where the class fixture put the stand-in.
     Private Shared Function Terminal() As MT.userctlTerminal
         Dim t As MT.userctlTerminal = MT.NT(1).CTLt
+        iPortBefore = MT.ANSI_Win(1).Port
         MainWindow()
         If MT.ANSI_Win(1).Connected Then Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         Dim answer As New Timer With {.Interval = 200}
@@ -233,6 +236,7 @@ Public Class EditorTests
             End Try
         Finally
             Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+            MT.ANSI_Win(1).Port = iPortBefore   ' closed and on its port again, as the other tests find it
         End Try
     End Sub
 
@@ -253,6 +257,7 @@ Public Class EditorTests
             MT.ANSI_Win(1).Device = 1
             MT.Doc_Win(MT.iActiveDoc).Device = 1
             Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+            MT.ANSI_Win(1).Port = iPortBefore   ' closed and on its port again, as the other tests find it
         End Try
     End Sub
 
