@@ -142,8 +142,8 @@ Partial Public Class frmVELLENOTerminal
 
 
             ' The companion utilities are looked for in the other parts' build folders, under the
-            ' checkout's top folder. The working directory is set back to strApp_Dir afterwards. A menu item
-            ' stays as the designer set it when its executable is absent.
+            ' checkout's top folder. The working directory is set back to strApp_Dir afterwards. A
+            ' menu item stays as the designer set it when its executable is absent.
             Directory.SetCurrentDirectory(strApp_Dir)
             Directory.SetCurrentDirectory("../../../../..")
 
