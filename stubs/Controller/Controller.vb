@@ -13,7 +13,8 @@
 ' line carries a checksum byte before its end, summed over the whole line with the name, the drive
 ' sends ACK (6) after the echo, or NAK (21) for a wrong checksum, and a checksum byte after each
 ' reply. UG 2956102 enters the upgrade mode of Upgrade.vb. ControllerFactory.vb holds the factory
-' values of part 004's drive tools and the boot loader's own commands.
+' values of part 004's drive tools and the boot loader's own commands. Otherwise PG, L and PR AL
+' are the program store of Program.vb.
 Imports System.IO
 Imports System.Text
 
@@ -25,6 +26,7 @@ Module Controller
         Drive = args.Length > 0 AndAlso args(0) = "drive"
         If Drive Then Reset()
         If Not Drive Then Factory()
+        SetFromArguments(args)
         Dim inp As Stream = Console.OpenStandardInput()
         Dim outp As Stream = Console.OpenStandardOutput()
         Dim line As New StringBuilder
@@ -83,6 +85,8 @@ Module Controller
     ''' <summary>The reply to one command line, ending in CR LF; empty for a stored value.</summary>
     Function Answer(cmd As String) As String
         If cmd = "" Then Return ""
+        Dim pgm As String = If(Drive, Nothing, ProgramAnswer(cmd))
+        If pgm IsNot Nothing Then Return pgm
         If Not Drive AndAlso FactoryCommand(cmd) Then Return ""
         If cmd.Equals("UG 2956102", StringComparison.OrdinalIgnoreCase) Then Upgrading = True : Return ""
         If Drive Then
@@ -107,6 +111,7 @@ Module Controller
             Return ""
         End If
         If cmd.StartsWith("PR ", StringComparison.OrdinalIgnoreCase) Then
+            If cmd.Contains(",") Then Return PrintList(cmd.Substring(3)) & vbCrLf
             Dim v As String = Nothing
             If Values.TryGetValue(cmd.Substring(3).Trim(), v) Then Return v & vbCrLf
         End If
