@@ -63,6 +63,7 @@ Public Class PulseDirectionToolsTests
         If badLine > 0 Then lines(badLine - 1) = lines(badLine - 1).Substring(0, lines(badLine - 1).Length - 2) & "00"
         Dim file As String = Path.Combine(Path.GetTempPath(), "i11-" & version & ".LMD")
         IO.File.WriteAllLines(file, lines)
+        strUpgFileDir = Path.GetDirectoryName(file) ' the dialog opens in the file's folder, as a user's does after one upgrade
         Return file
     End Function
 
