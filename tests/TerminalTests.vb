@@ -278,4 +278,35 @@ Public Class TerminalTests
             standIn.Kill()
         End Try
     End Sub
+
+    ' T2 over Ethernet: in the terminal settings TCP searches the adapter 127.0.0.1 (UDP query to
+    ' the broadcast address setting), lists the Ethernet unit stand-in, and the terminal connects to
+    ' it on 503, where the controller behind it answers.
+    <Fact>
+    Public Sub TerminalConnectsOverEthernetToTheUnitItsSearchFinds()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim settingsOpen As Action = Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        Dim listed As New List(Of String)
+        Using unit As New EthernetUnitOnLoopback()
+            Try
+                Settings(Sub(d)
+                             d.ckbTCP.Checked = True
+                             d.cboNICIPAddress.SelectedItem = d.cboNICIPAddress.Items.Cast(Of Object).First(Function(a) a.ToString = "127.0.0.1")
+                             listed.AddRange(d.cboTCPIPDevices.Items.Cast(Of Object).Select(Function(a) a.ToString))
+                             d.cboTCPIPDevices.Text = "127.0.0.1"
+                         End Sub, settingsOpen)
+                If Not MT.ANSI_Win(1).Connected Then Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+                Assert.Contains("127.0.0.1", listed)
+                Assert.True(MT.ANSI_Win(1).Connected)
+                Assert.Equal("127.0.0.1", t.tsslPortSettings.Text)
+                Type(t, "Y=6" & vbCr & "PR Y" & vbCr)
+                Assert.True(WaitFor(Function() Shown(t).Contains("PR Y" & vbLf & "6" & vbLf)), Shown(t))
+            Finally
+                Settings(Sub(d)
+                             d.ckbTCP.Checked = False
+                             d.cboPort.SelectedItem = "COM9"
+                         End Sub, settingsOpen)
+            End Try
+        End Using
+    End Sub
 End Class

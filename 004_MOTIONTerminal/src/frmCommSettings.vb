@@ -1056,7 +1056,7 @@ Public Class frmCommSettings
 
             .SynchronizingObject = Me
             .Disconnect(False)
-            EndPt = New IPEndPoint(IPAddress.Parse("255.255.255.255"), 503)   'All IP Devices should be listening to port 503
+            EndPt = New IPEndPoint(IPAddress.Parse(My.Settings.BroadcastAddress), 503)   'All IP Devices should be listening to port 503
             .Broadcast(EndPt)
         End With
 

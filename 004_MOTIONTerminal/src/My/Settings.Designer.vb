@@ -42,6 +42,19 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        ''' <summary>Where the terminal settings' device search sends its UDP query: the loopback
+        ''' network's broadcast address here; 255.255.255.255 on a real network.</summary>
+        <Global.System.Configuration.UserScopedSettingAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("127.255.255.255")> _
+        Public Property BroadcastAddress() As String
+            Get
+                Return CType(Me("BroadcastAddress"), String)
+            End Get
+            Set(ByVal value As String)
+                Me("BroadcastAddress") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
