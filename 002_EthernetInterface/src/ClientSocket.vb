@@ -275,6 +275,7 @@ Partial Module modEthernet
                     r_SenderEP = New IPEndPoint(netRemoteIP, 0)
 
                     ThreadReceive = New Threading.Thread(AddressOf Receive_UDP)
+                    ThreadReceive.IsBackground = True ' Mono leaves a receive on a closed socket blocked; the program still ends
                     ThreadReceive.Start()
                 Else
                     ' The swap thread reads udpRX2, not this client.
@@ -478,6 +479,7 @@ GetFrvr:
             ' Starts a new listener after each datagram or non-abort error.
             Try
                 ThreadReceive = New Threading.Thread(AddressOf Receive_UDP)
+                ThreadReceive.IsBackground = True ' Mono leaves a receive on a closed socket blocked; the program still ends
                 ThreadReceive.Start()
 
 

@@ -128,4 +128,8 @@ Partial Public Class frmMain
         Dim bufE() As Byte = {&H88, &H3A, &H53, &H50, &H49, If(mnuEIPPNIOLegacyMode.Checked, &H31, &H30)}
         send_socket(bufE, 1, False)
     End Sub
+    Private Sub frmMain_FormClosedTFTP(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The TFTP server stops with its window.
+        If My.Application.OpenForms.Cast(Of Form).Contains(frmTFTP) Then frmTFTP.Close()
+    End Sub
 End Class
