@@ -142,8 +142,8 @@ Partial Public Class frmVELLENOTerminal
 
 
             ' The companion utilities are looked for in the other parts' build folders, under the
-            ' checkout's top folder. The working directory is set back to strApp_Dir afterwards. A menu item
-            ' stays as the designer set it when its executable is absent.
+            ' checkout's top folder. The working directory is set back to strApp_Dir afterwards. A
+            ' menu item stays as the designer set it when its executable is absent.
             Directory.SetCurrentDirectory(strApp_Dir)
             Directory.SetCurrentDirectory("../../../../..")
 
@@ -257,8 +257,12 @@ Partial Public Class frmVELLENOTerminal
     End Sub
 
     Private Sub ReturnFocusToActiveWindow()
-        ' Mono leaves the owner disabled when a modal dialog disposes itself, as these do.
+        ' Mono leaves the owner and its windows disabled when a modal dialog disposes itself, as
+        ' these do.
         Enabled = True
+        For Each frm As Form In MdiChildren
+            frm.Enabled = True
+        Next
         If ActiveWindow.Type = 1 Then
             ReturnFocusToEditor()
         Else
