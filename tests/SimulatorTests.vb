@@ -17,6 +17,7 @@ Public Class SimulatorTests
         Dim f As MT.frmVELLENOTerminal = TerminalTests.MainWindow()
         If f.mnuSimulator.Checked Then f.mnuSimulator.PerformClick()
         If MT.bStackViewer Then MT.My.MyProject.Forms.frmStackViewer.Close()
+        MT.Doc_Win(MT.iSimActDoc).WatchCt = 0      ' the watches are kept in the preferences
     End Sub
 
     ' The first editor holding the given program lines, the simulator open beside it and the
@@ -31,6 +32,7 @@ Public Class SimulatorTests
             t.Connect_Comm(True)
         End If
         Dim w As MT.frmEdit = f.MdiChildren.OfType(Of MT.frmEdit).First()
+        w.Activate()
         MT.CTLe(w.iDocCt).rtbEditor.Focus()
         Assert.True(WaitFor(Function() MT.ActiveWindow.Type = 1 And MT.iActiveDoc = w.iDocCt))
         Dim ed As MT.userctlEditor = MT.CTLe(w.iDocCt)
@@ -57,15 +59,18 @@ Public Class SimulatorTests
     End Sub
 
     ' Run sends the program line by line to the debug terminal; the controller's replies show
-    ' in the simulator's result window, and the run stops after the last line.
+    ' in the simulator's result window, a refused line goes to the error log, and the run stops
+    ' after the last line.
     <Fact>
     Public Sub RunSendsEachLineToTheDebugTerminal()
-        Dim ed As MT.userctlEditor = Debugger(1, "VA Q1 = 5", "Q1 = 12", "PR Q1")
+        Dim ed As MT.userctlEditor = Debugger(1, "VA Q1 = 5", "Q1 = 12", "PR Q1", "ZQ 5")
         ed.tsbtnRun.PerformClick()
         Assert.True(WaitFor(Function() ed.bPgmStopped, 10), Result())
         Assert.Contains("3: PR Q1 12", Result())
         Assert.Contains("1: VA Q1 = 5", Result())
         Assert.Equal(0, ed.iHighlightedLine)
+        ed.tsbtnErrorLog.PerformClick()             ' the line the controller refused, in the log
+        Assert.Contains(" line 4: ZQ 5 -> ", Result())
     End Sub
 
     ' With no terminal chosen the run only moves the highlight down the lines and sends nothing.

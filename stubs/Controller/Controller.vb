@@ -13,7 +13,8 @@
 ' line carries a checksum byte before its end, summed over the whole line with the name, the drive
 ' sends ACK (6) after the echo, or NAK (21) for a wrong checksum, and a checksum byte after each
 ' reply. UG 2956102 enters the upgrade mode of Upgrade.vb. ControllerFactory.vb holds the factory
-' values of part 004's drive tools and the boot loader's own commands.
+' values of part 004's drive tools and the boot loader's own commands. Otherwise PG, L and PR AL
+' are the program store of Program.vb.
 Imports System.IO
 Imports System.Text
 
@@ -84,6 +85,8 @@ Module Controller
     ''' <summary>The reply to one command line, ending in CR LF; empty for a stored value.</summary>
     Function Answer(cmd As String) As String
         If cmd = "" Then Return ""
+        Dim pgm As String = If(Drive, Nothing, ProgramAnswer(cmd))
+        If pgm IsNot Nothing Then Return pgm
         If Not Drive AndAlso FactoryCommand(cmd) Then Return ""
         If cmd.Equals("UG 2956102", StringComparison.OrdinalIgnoreCase) Then Upgrading = True : Return ""
         If Drive Then
