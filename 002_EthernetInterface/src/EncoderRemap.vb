@@ -1,6 +1,7 @@
 ''' <summary>
-''' The encoder remap utility, one exchange for both programs that offer it: 002's mnuLMDremap over
-''' its TCP link and 005's Encoder Remap Utility over its serial port (this file is linked into 005).
+''' The encoder remap utility, written to serve both programs that offer it, over any link that
+''' answers a query: 005's Encoder Remap Utility calls it over its serial port (this file is linked
+''' into 005); 002's mnuLMDremap_Click (frmMain.17.vb) still runs its own copy over its TCP link.
 ''' It remaps an encoder drive (LMDCxx) to the 4 micro-position space, in the order of 002's
 ''' mnuLMDremap_Click: the start values are read, the remap runs in factory mode 16 for about eight
 ''' seconds, PR R1 tells its result, and the values read are sent back.
