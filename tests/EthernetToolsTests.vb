@@ -127,6 +127,64 @@ Public Class EthernetToolsTests
         Disconnect()
     End Sub
 
+    ''' <summary>Waits for the unit's password request to show the log-in window, then types the password (and its confirmation) and sends.</summary>
+    Private Sub LogIn(password As String, Optional confirm As String = Nothing)
+        Assert.True(WaitFor(Function() Ethernet_Interface.My.MyProject.Forms.frmCrypto.Visible, 10))
+        Dim frmCrypto As frmCrypto = Ethernet_Interface.My.MyProject.Forms.frmCrypto
+        frmCrypto.txtAuthPW.Text = password
+        If confirm Is Nothing Then
+            frmCrypto.cmdSendAES.PerformClick()
+        Else
+            frmCrypto.txtConfPW.Text = confirm
+            frmCrypto.cmdSETpw.PerformClick()
+        End If
+    End Sub
+
+    ''' <summary>Connects again once the closed socket's pending receive has reported.</summary>
+    Private Sub Reconnect()
+        Assert.Equal("Connect", Main.cmdConnect.Text)
+        WaitFor(Function() False, 1)
+        Connect()
+    End Sub
+
+    ' E20: cyber security switched on; out of the box a password is set; a wrong one is refused;
+    ' a factory reset with another serial number is refused, with the unit's it clears the
+    ' password; the password set then logs in and switches the cyber security off.
+    <Fact>
+    Public Sub CyberSecuritySetsLogsInResetsAndDisables()
+        Dim Forms = Ethernet_Interface.My.MyProject.Forms
+        Connect()
+        Assert.True(WaitFor(Function() Main.mnuCryptoDisable.Enabled))
+        Answering({"Yes"}, AddressOf Main.mnuCryptoDisable.PerformClick) ' switched off until now
+        Reconnect()
+        LogIn("gate42", "gate42") ' the unit resets once it holds the password
+        Reconnect()
+        Answering({"OK"}, Sub()
+                             LogIn("gate43")
+                             Assert.True(WaitFor(Function() Dialogs.Count > 1))
+                         End Sub)
+        Assert.Equal(0, g_CryptoAuthIsGood)
+        For Each serial As String In {"S/N:SN0000000", "S/N:SN0421100"}
+            Assert.True(WaitFor(Function() Forms.frmCrypto.Visible, 10))
+            Main.txtSNreq.Text = serial
+            Forms.frmMsg.chkAgree.Checked = True
+            Answering({"Return", "OK"}, AddressOf Forms.frmCrypto.mnuFactoryReset.PerformClick)
+            If serial.EndsWith("0000") Then Reconnect() ' refused; the program disconnects
+        Next
+        Assert.Equal({"Caution", "EthernetInterface", "Message", "EthernetInterface", "Message"}, Dialogs)
+        LogIn("gate44", "gate44") ' the program connected again
+        Reconnect()
+        LogIn("gate44")
+        Assert.True(WaitFor(Function() g_CryptoAuthIsGood = 1))
+        Assert.False(Main.mnuCryptoDisable.Checked)
+
+        Forms.frmMsg.chkAgree.Checked = True
+        Answering({"Return"}, AddressOf Main.mnuCryptoDisable.PerformClick)
+        Reconnect()
+        Assert.False(WaitFor(Function() Forms.frmCrypto.Visible, 2)) ' no longer asked
+        Disconnect()
+    End Sub
+
     ' E19: packet watch counts what a connect sends and receives and dumps the received packets.
     <Fact>
     Public Sub PacketWatchCountsAndDumpsAConnect()

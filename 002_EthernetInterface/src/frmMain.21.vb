@@ -177,18 +177,51 @@ Partial Public Class frmMain
         LoadToolTip(True, False)
     End Sub
 
-    ' The cyber-security messages and the key exchange are finished with the crypto job (E20).
+    ''' <summary>The AES message: 0 logs in, 1 sets the password. It carries the IV and the block frmCrypto left.</summary>
     Public Sub AES_send_msg(ByVal ucMsgType As Byte)
+        send_socket(AES_packet("AES", ucMsgType, AES_block()), 1, False)
     End Sub
 
+    ''' <summary>The factory reset (1), with the unit's serial number as the version reply showed it.</summary>
     Public Sub AES_send_RSTmsg(ByVal ucMsgType As Byte)
+        send_socket(AES_packet("RST", ucMsgType, System.Text.Encoding.ASCII.GetBytes(Mid(txtSNreq.Text, 5))), 1, False)
     End Sub
 
+    ''' <summary>0 disables the cyber security, with the block of the log-in; 1 enables it again.</summary>
     Public Sub AES_send_DISABLEmsg(ByVal ucMsgType As Byte)
+        send_socket(AES_packet("DIS", ucMsgType, AES_block()), 1, False)
     End Sub
 
-    ''' <summary>Returns -1 once the public key went out.</summary>
+    ''' <summary>146 ':', the three-letter tag and the message type, then the data.</summary>
+    Private Function AES_packet(ByVal strTag As String, ByVal ucMsgType As Byte, ByVal ucData() As Byte) As Byte()
+        Dim buf(5 + ucData.Length) As Byte
+        buf(0) = 146
+        buf(1) = &H3A
+        System.Text.Encoding.ASCII.GetBytes(strTag, 0, 3, buf, 2)
+        buf(5) = ucMsgType
+        ucData.CopyTo(buf, 6)
+        Return buf
+    End Function
+
+    ''' <summary>The IV, then the first 128 bytes of the encrypted block (the padding block stays out).</summary>
+    Private Function AES_block() As Byte()
+        Dim ucBlock(AES_BLOCKLEN + AES_DATA_SIZE + 1) As Byte
+        Array.Copy(g_aryGUIaesIV, ucBlock, AES_BLOCKLEN + 1)
+        Array.Copy(g_ucResult, 0, ucBlock, AES_BLOCKLEN + 1, AES_DATA_SIZE + 1)
+        Return ucBlock
+    End Function
+
+    ''' <summary>Sends 145 ':' 'P' 1, base, modulus and the 16 public keys; returns -1 once they went out.</summary>
     Private Function DH_send_pub_key() As Integer
+        Dim buf(21) As Byte
+        buf(0) = 145
+        buf(1) = &H3A
+        buf(2) = &H50
+        buf(3) = 1
+        buf(4) = g_ucPbase
+        buf(5) = g_ucPmodu
+        g_aryGUIpubKy.CopyTo(buf, 6)
+        If send_socket(buf, 1, False) > 0 Then Return -1
         Return 0
     End Function
 End Class

@@ -14,7 +14,7 @@
 '            I/O test flags (134), TCP timeout (135 with one byte), toggle bits (90 ':' "TGL").
 '            PROFINET: I/O map (131 ';' 'G' reads, the 146-byte 131 ';' frame writes), reduced
 '            slot size (89 ':' "RIS"), each kept as written.
-'            Firmware upgrade: see Upgrade.vb.
+'            Firmware upgrade: see Upgrade.vb. Cyber security: see Crypto.vb.
 '   UDP 503  discovery: "SEMUSA6102" (also sent to the loopback broadcast address) is answered
 '            with 06 ':' "<ip>:<serial>".
 ' On 503 each TCP read is taken as one packet; on 502 the MBAP length cuts the frames.
@@ -107,6 +107,7 @@ Module EthernetUnit
     Sub Serve(client As Socket, handler As Func(Of Byte(), Byte()), framed As Boolean)
         Dim buf(1023) As Byte
         Dim pending As New List(Of Byte)
+        If Not framed Then Connection(client) ' Crypto.vb
         Try
             Do
                 Dim n As Integer = client.Receive(buf)
@@ -239,13 +240,15 @@ Module EthernetUnit
     ''' <summary>The unit's byte commands on port 503.</summary>
     Function Command(p As Byte()) As Byte()
         Dim text As String = Ascii.GetString(p)
-        If text = "@VER" Then Return Bytes("@VER", Version.PadRight(7).Substring(0, 7), "c", Serial, 13)
+        If text = "@VER" Then AskPassword() : Return Bytes("@VER", Version.PadRight(7).Substring(0, 7), "c", Serial, 13)
         If p(0) = &H88 AndAlso text.Substring(1) = ":SKE" Then Return Bytes(136, "SKE", 0)
         If p(0) = &H88 AndAlso text.Substring(1) = ":SPIr" Then Return Bytes(136, "SPIr", SpiMode)
         If p(0) = &H88 AndAlso (text.Substring(1) = ":SPI0" Or text.Substring(1) = ":SPI1") Then SpiMode = text.Substring(5) : Return Bytes(136, "SPIr", SpiMode)
         If p(0) = &H88 AndAlso text.Substring(1) = ":RST" Then Reset() : Return Nothing
         Dim upgrade As Byte() = UpgradeCommand(p) ' Upgrade.vb
         If upgrade IsNot Nothing Then Return upgrade
+        Dim crypto As Byte() = CryptoCommand(p) ' Crypto.vb
+        If crypto IsNot Nothing Then Return crypto
         If text.StartsWith("}02:") AndAlso p.Length >= 6 Then
             If text.Substring(4, 2) <> "00" Then GatewayBaud = text.Substring(4, 2)
             Return Bytes("}02:", GatewayBaud, 13)
