@@ -12,10 +12,7 @@ mkdir -p "$APPDATA"
 # Mono's file dialogs fall back on ~/Desktop; where it is missing they show a box that answers nothing.
 mkdir -p "$HOME/Desktop"
 passed=0 failed=0
-# 005's tools class runs before its main class: run after it, the upgrade dialog's file was not
-# taken (seen in every such run, not yet traced); run first, both pass.
-for class in $(grep -ho "^Public Class [A-Za-z0-9_]*Tests\b" tests/*.vb | awk '{print $3}' | sort |
-               awk '$0 == "PulseDirectionTests" {held = $0; next} {print} $0 == "PulseDirectionToolsTests" {print held}'); do
+for class in $(grep -ho "^Public Class [A-Za-z0-9_]*Tests\b" tests/*.vb | awk '{print $3}' | sort); do
     out=$(mktemp)
     rc=0
     timeout -k 20 1500 xvfb-run -a dotnet test tests/Tests.vbproj --no-build --filter "FullyQualifiedName~Tests.$class." --logger "console;verbosity=normal" > "$out" 2>&1 || rc=$?
