@@ -224,4 +224,19 @@ Public Class EthernetToolsTests
         Assert.True(WaitFor(Function() Main.txtAppVer.Text = "2.4.0.4"))
         Disconnect()
     End Sub
+
+    ' E17: Dev testing > Rx Upgrade unlocks the unit and sends the file as S-record blocks; to a
+    ' unit whose version reply marks block firmware (as that image's does), as the file's own bytes.
+    <Fact>
+    Public Sub RxUpgradeSendsRecordsThenRawBlocks()
+        Connect()
+        For Each strVer As String In {"2.5.0.1", "2.4.0.4"}
+            Main.tabMain.SelectedIndex = modEthernet.TABTEST_IDX
+            Answering({"OK", "Open"}, AddressOf Main.cmdRxUpgrade.PerformClick, Firmware("rx.srec", strVer & If(strVer = "2.5.0.1", ChrW(7), "")), "3653900")
+            Main.cmdReadAppVer.PerformClick()
+            Assert.True(WaitFor(Function() Main.txtAppVer.Text = strVer))
+        Next
+        Assert.Equal({"File transfer enable.", "Select Firmware File to Download", "File transfer enable.", "Select Firmware File to Download"}, Dialogs)
+        Disconnect()
+    End Sub
 End Class

@@ -5,6 +5,20 @@ Partial Public Class frmMain
 
 #Region "Upgrade Ethernet Module Firmware"
 
+    'Dev testing: unlock, then download the chosen file over the connection, in raw blocks where the version reply marks block firmware.
+    Private Sub cmdRxUpgrade_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRxUpgrade.Click
+        Dim strReply As String = InputBox("Enter unlock code to enable Ethernet application firmware download to flash. ", "File transfer enable.")
+        If strReply = "" Then Exit Sub
+        ofdOpenUpgrade.InitialDirectory = CurDir()
+        If ofdOpenUpgrade.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+        strDownloadFile = ofdOpenUpgrade.FileName
+        tabMain.SelectedIndex = TABCFG_IDX     'The acknowledgements are read on the 'Config' tab.
+        send_socket(System.Text.Encoding.ASCII.GetBytes("}ug " & strReply), 1, False)
+        msDelay(1)
+        blnUpgACK = False                      'An acknowledgement an earlier download did not wait for must not count.
+        If blnIsBlockENETfirm Then DownloadENETFirmwareBlock() Else DownloadCompENETFirmware()
+    End Sub
+
     'Download FWE file
     Private Function DownloadCompENETFirmware() As Integer
         '****************************************************

@@ -239,7 +239,7 @@ Module EthernetUnit
     ''' <summary>The unit's byte commands on port 503.</summary>
     Function Command(p As Byte()) As Byte()
         Dim text As String = Ascii.GetString(p)
-        If text = "@VER" Then Return Bytes("@VER", Version.PadRight(7).Substring(0, 7), "c", Serial, 13)
+        If text = "@VER" Then Return Bytes("@VER", Version.PadRight(7).Substring(0, 7), "c", Serial, If(BlockFirmware, New Byte() {7}, {}), 13)
         If p(0) = &H88 AndAlso text.Substring(1) = ":SKE" Then Return Bytes(136, "SKE", 0)
         If p(0) = &H88 AndAlso text.Substring(1) = ":SPIr" Then Return Bytes(136, "SPIr", SpiMode)
         If p(0) = &H88 AndAlso (text.Substring(1) = ":SPI0" Or text.Substring(1) = ":SPI1") Then SpiMode = text.Substring(5) : Return Bytes(136, "SPIr", SpiMode)

@@ -4,6 +4,8 @@
 ' K64 ones, or, for the others, a TFTP read of the upgrade file name it holds once it is reset.
 ' Being on this machine it reads from 127.0.0.1, whatever TFTP server address it holds, on port 69.
 ' It keeps the image it received; the image's version is the 7 characters after "@VER" in its data.
+' Byte 7 right after them marks block firmware: the unit then says so in its version reply, and
+' takes its next upgrade as the file's own bytes in B5 'UG' packets of 384 (UpgradeBlock).
 Imports System.Net
 Imports System.Net.Sockets
 
@@ -11,6 +13,7 @@ Partial Module EthernetUnit
     Dim UpgradeUnlocked As Boolean = False
     Dim Received As New List(Of String) ' the hex of each B5 'UG' "DA" packet: address and data
     Public Image As Byte() = {}
+    Dim BlockFirmware As Boolean = False
 
     Function IsK64() As Boolean
         Return Array.IndexOf({"0.2", "2.4", "0.3", "2.5"}, Version.Substring(0, 3)) >= 0
@@ -20,7 +23,7 @@ Partial Module EthernetUnit
     Function UpgradeCommand(p As Byte()) As Byte()
         Dim text As String = Ascii.GetString(p)
         If text.StartsWith("}ug ") And p.Length >= 11 Then
-            UpgradeUnlocked = True
+            UpgradeUnlocked = True : Raw.Clear()
             Dim rest As Byte() = Slice(p, 11, p.Length - 11) ' the first packet may follow in the same read
             If IsK64() Then Return If(rest.Length > 0, Command(rest), {})
             Return Bytes("#OK", 0, "1")
@@ -32,6 +35,7 @@ Partial Module EthernetUnit
             Return Bytes(first, UpgradeCommand(Slice(p, [next], p.Length - [next])))
         End If
         text = text.Substring(3)
+        If BlockFirmware Then Return UpgradeBlock(text)
         If text.StartsWith("S0") Then
             Received.Clear()
         ElseIf text.StartsWith("DA") Then
@@ -66,9 +70,19 @@ Partial Module EthernetUnit
         Dim text As String = Ascii.GetString(Image)
         Dim at As Integer = text.IndexOf("@VER")
         If at >= 0 And at + 11 <= text.Length Then Version = text.Substring(at + 4, 7).Trim()
+        BlockFirmware = at >= 0 And at + 11 < text.Length AndAlso text(at + 11) = ChrW(7)
         UpgradeUnlocked = False
         Console.WriteLine("EthernetUnit upgraded to " & Version & ", " & Image.Length & " bytes")
     End Sub
+
+    Dim Raw As New System.Text.StringBuilder ' the file's bytes of a block download so far
+
+    ''' <summary>A block download's packet: the file's bytes as they are; the one shorter than 384 is the last.</summary>
+    Function UpgradeBlock(text As String) As Byte()
+        Raw.Append(text)
+        If text.Length < 384 Then Flash(SRecordData(Raw.ToString())) : Raw.Clear()
+        Return Bytes(&HB5, "UG", 6)
+    End Function
 
     ''' <summary>The reset of an unlocked unit that is not a K64 one reads its upgrade file by TFTP.</summary>
     Sub Reset()
