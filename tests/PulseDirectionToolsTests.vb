@@ -62,7 +62,7 @@ Public Class PulseDirectionToolsTests
         lines.Add(HexRecord(0, 1, {}))
         If badLine > 0 Then lines(badLine - 1) = lines(badLine - 1).Substring(0, lines(badLine - 1).Length - 2) & "00"
         ' A folder of its own: Mono's dialog fails to draw a second time a folder as full as the shared temp folder.
-        Dim file As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "i11-firmware")).FullName, version & ".LMD")
+        Dim file As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "PulseDirectionFirmware")).FullName, version & ".LMD")
         IO.File.WriteAllLines(file, lines)
         strUpgFileDir = Path.GetDirectoryName(file) ' the dialog opens in the file's folder, as a user's does after one upgrade
         Return file
