@@ -157,7 +157,7 @@ Public Class EthernetToolsTests
         Assert.True(WaitFor(Function() Main.mnuCryptoDisable.Enabled))
         Answering({"Yes"}, AddressOf Main.mnuCryptoDisable.PerformClick) ' switched off until now
         Reconnect()
-        LogIn("gate42", "gate42") ' the unit resets once it holds the password
+        LogIn("gate42", "gate42") ' out of the box; the unit resets once it holds the password
         Reconnect()
         Answering({"OK"}, Sub()
                              LogIn("gate43")
@@ -169,10 +169,11 @@ Public Class EthernetToolsTests
             Main.txtSNreq.Text = serial
             Forms.frmMsg.chkAgree.Checked = True
             Answering({"Return", "OK"}, AddressOf Forms.frmCrypto.mnuFactoryReset.PerformClick)
-            If serial.EndsWith("0000") Then Reconnect() ' refused; the program disconnects
+            WaitFor(Function() False, 1)
+            If Main.cmdConnect.Text = "Connect" Then Connect() ' the program disconnected rather than connected again
         Next
         Assert.Equal({"Caution", "EthernetInterface", "Message", "EthernetInterface", "Message"}, Dialogs)
-        LogIn("gate44", "gate44") ' the program connected again
+        LogIn("gate44", "gate44") ' out of the box again
         Reconnect()
         LogIn("gate44")
         Assert.True(WaitFor(Function() g_CryptoAuthIsGood = 1))
@@ -265,6 +266,7 @@ Public Class EthernetToolsTests
         Assert.True(WaitFor(Function() Main.txtAppVer.Text = "1.5.0.0"))
         Main.txtTFaddy3.Text = "192" : Main.txtTFaddy2.Text = "168" : Main.txtTFaddy1.Text = "33" : Main.txtTFaddy0.Text = "10"
         Main.cmdTFaddywrite.PerformClick()
+        Assert.True(WaitFor(Function() Main.fraTftpd.Text.EndsWith("`OK"))) ' the unit reads one command at a time
         Main.txtTfFileName.Text = "unit.elf.S19"
         Main.cmdTfFileNMwrite.PerformClick()
         Assert.True(WaitFor(Function() Main.fraTftpdFile.Text.EndsWith("~OK")))
@@ -289,8 +291,10 @@ Public Class EthernetToolsTests
     Public Sub RxUpgradeSendsRecordsThenRawBlocks()
         Connect()
         For Each strVer As String In {"2.5.0.1", "2.4.0.4"}
+            WaitFor(Function() False, 0.5) ' the version reply's follow-ups are read on the Config tab
             Main.tabMain.SelectedIndex = modEthernet.TABTEST_IDX
             Answering({"OK", "Open"}, AddressOf Main.cmdRxUpgrade.PerformClick, Firmware("rx.srec", strVer & If(strVer = "2.5.0.1", ChrW(7), "")), "3653900")
+            WaitFor(Function() False, 0.5) ' the last block's acknowledgement, which nothing waits for, comes alone
             Main.cmdReadAppVer.PerformClick()
             Assert.True(WaitFor(Function() Main.txtAppVer.Text = strVer))
         Next
