@@ -14,8 +14,12 @@ mkdir -p "$HOME/Desktop"
 passed=0 failed=0
 for class in $(grep -ho "^Public Class [A-Za-z0-9_]*Tests\b" tests/*.vb | awk '{print $3}' | sort); do
     out=$(mktemp)
-    rc=0
-    timeout -k 20 1500 xvfb-run -a dotnet test tests/Tests.vbproj --no-build --filter "FullyQualifiedName~Tests.$class." --logger "console;verbosity=normal" > "$out" 2>&1 || rc=$?
+    # A virtual display that could not be opened (seen once, right after the previous host's) is tried once more.
+    for try in 1 2; do
+        rc=0
+        timeout -k 20 1500 xvfb-run -a dotnet test tests/Tests.vbproj --no-build --filter "FullyQualifiedName~Tests.$class." --logger "console;verbosity=normal" > "$out" 2>&1 || rc=$?
+        grep -q "Could not open display" "$out" || break
+    done
     cat "$out"
     p=$(grep -c "^\s*Passed Tests\." "$out" || true)
     f=$(grep -c "^\s*Failed Tests\." "$out" || true)
