@@ -240,6 +240,11 @@ Public Class AssistantTests
     End Sub
 
     ' A protected event raiser of a control or item (OnDoubleClick, OnActivated, ...).
+    Private Shared Sub Raise(target As Object, name As String, e As EventArgs)
+        target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+        Application.DoEvents()
+    End Sub
+
     ' With the terminal active and joined to the controller stand-in, the dialogs' commands go to
     ' the controller: a variable declared and set, the encoder switched off, then both printed.
     <Fact>
@@ -251,7 +256,18 @@ Public Class AssistantTests
         Assert.Equal(2, MT.ActiveWindow.Type)
         ' The port is opened anew on this class's stand-in, as its settings dialog chooses it.
         If MT.ANSI_Win(1).Connected Then Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
-        ChooseTerminalPort(t, "COM15")
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim d As MT.frmCommSettings = MT.My.MyProject.Forms.frmCommSettings
+                                    If d.Visible Then
+                                        answer.Stop()
+                                        d.cboPort.SelectedItem = "COM15"
+                                        d.btnOK.PerformClick()
+                                    End If
+                                End Sub
+        answer.Start()
+        Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        answer.Dispose()
         Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         Try
             f.mnuAssistant.PerformClick()
