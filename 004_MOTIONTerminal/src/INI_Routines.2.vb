@@ -80,7 +80,7 @@ Partial Module INI_Routines
             iSEMTerm_Use_FileName = GetIniInt(strSecName, "UseFileName", -1)
             iSEMTerm_Rem_FileHistory = GetIniInt(strSecName, "RemFileHistory", -1)
             iSEMTerm_Max_FileHistory = GetIniInt(strSecName, "MaxFileHistoryCt", 5)
-            iFile_History_Ct = GetIniInt(strSecName, "FileHistoryCt", 0)
+            iFile_History_Ct = 0 ' the history and its count come from the PGM_n sections below
             iRemDirectory = GetIniInt(strSecName, "RememberDir", 0)
             strLastDirectory = GetIniString(strSecName, "LastDir", "")
             iDoc_Ct = GetIniInt(strSecName, "DocCt", 1)

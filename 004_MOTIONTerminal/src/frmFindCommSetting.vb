@@ -744,7 +744,7 @@ Public Class frmFindCommSetting
                     ReDim bytComm(.InBufferCount)
                     bytComm = .Input()
                     strComm = strComm & System.Text.Encoding.GetEncoding(0).GetString(bytComm)
-                    iComm_Ct = strComm.Length
+                    iCommCt = strComm.Length
 
                 Case CommPort.SerComm.CommMSRconst.MSRsent
                 Case CommPort.SerComm.CommMSRconst.MSRtimeout

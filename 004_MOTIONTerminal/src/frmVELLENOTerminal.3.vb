@@ -110,6 +110,7 @@ Partial Public Class frmVELLENOTerminal
                 mnuDriveSettings.Visible = False
             End If
 
+            Directory.SetCurrentDirectory(strApp_Dir)   ' the ports ("Com7") reopened by the settings lie here
             Load_Settings()
 
             ' The last directory is used only when remembering is on and a value was stored.

@@ -80,7 +80,10 @@ Partial Public Class frmVELLENOTerminal
         ' Recent-file entries carry their history index as a numeric Name; other File items are
         ' ignored here.
         If IsNumeric(e.ClickedItem.Name) Then
-            If mnuSimulator.Checked Then
+            If iActiveDoc = 0 Then      ' no editor open: a new window, as File > Open does
+                strNewFileName = strFile_History(Val(e.ClickedItem.Name))
+                Add_New_Document_Window()
+            ElseIf mnuSimulator.Checked Then
                 ' While the simulator runs a program, a new file may not replace it; the running
                 ' state is read from the current document's editor.
                 If CTLe(iActiveDoc).bPgmRunning Then

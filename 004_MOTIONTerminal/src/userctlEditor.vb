@@ -272,7 +272,7 @@ Public Class userctlEditor
         Dim CmdCol As Integer
         Dim strSav As String
         With rtbEditor
-            If Not e.Control Then
+            If Not e.Control And .SelectionLength = 0 Then ' a selection is kept (Mono reports Ctrl+A's A without Ctrl)
                 Select Case e.KeyCode
                     Case Keys.ControlKey
                         e.Handled = True
