@@ -117,6 +117,33 @@ Public Class EditorTests
         File.Delete(strFile)
     End Sub
 
+    ' With no program editor open, a file picked from the recent files opens in a new editor window.
+    <Fact>
+    Public Sub RecentFileOpensInANewEditorWhenNoneIsOpen()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim strFile As String = Path.Combine(Path.GetTempPath(), "prog_" & Guid.NewGuid.ToString("N") & ".ixt")
+        File.WriteAllLines(strFile, {"VM = 2000"})
+        Editor()
+        Answering("Open", Sub() MouseUpOn(f.mnuOpen), strFile)
+        Answering("No", AddressOf MT.NE(1).Close)
+        Assert.True(WaitFor(Function() f.MdiChildren.Length = 1))
+        Dim itm As ToolStripItem = f.mnuFile.DropDownItems.OfType(Of ToolStripMenuItem).Last(Function(i) i.Text = strFile)
+        GetType(ToolStripDropDownItem).GetMethod("OnDropDownItemClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.mnuFile, {New ToolStripItemClickedEventArgs(itm)})
+        Assert.Equal(2, f.MdiChildren.Length)
+        Assert.Equal("VM = 2000", MT.CTLe(1).rtbEditor.Lines(0))
+        File.Delete(strFile)
+    End Sub
+
+    ' Ctrl+A: the selection of the whole program stays when the A's key-up comes without Ctrl (as
+    ' Mono reports a quick Ctrl+A).
+    <Fact>
+    Public Sub CtrlAKeepsTheWholeProgramSelected()
+        Dim ed As MT.userctlEditor = Editor("VM = 2000", "MA 100")
+        ed.rtbEditor.Select(0, ed.rtbEditor.TextLength)     ' all selected, as by Ctrl+A's key-down
+        Raise(ed.rtbEditor, "OnKeyUp", New KeyEventArgs(Keys.A))
+        Assert.Equal(ed.rtbEditor.Text, ed.rtbEditor.SelectedText)
+    End Sub
+
     ' Editor settings: a new font for this kind of program shows in the editor and comes back from
     ' the saved preferences.
     <Fact>

@@ -104,6 +104,18 @@ Public Class MOTIONTerminalTests
         File.Delete(strBase & ".ltm") : File.Delete(MT.strINI_FileName)
     End Sub
 
+    ' Preferences saved after the program editor was closed (DocCt=0, FileHistoryCt=1) come back
+    ' with no recent file, as their programs name none (the File menu would index a missing one).
+    <Fact>
+    Public Sub PreferencesSavedWithoutAnEditorHaveNoRecentFile()
+        MT.strINI_FileName = Path.Combine(Path.GetTempPath(), "prefs_" & Guid.NewGuid.ToString("N") & ".ltm")
+        File.WriteAllLines(MT.strINI_FileName, {"[VELLENO Terminal VERSION]", "Ver=5.0", "[Setup]", "FileHistoryCt=1", "DocCt=0"})
+        MT.strFile_History = Nothing            ' as in a new process
+        MT.ReadSetupInfo()
+        Assert.Equal(0, MT.iFile_History_Ct)
+        File.Delete(MT.strINI_FileName)
+    End Sub
+
     ' A settings file with bad values: text where a number belongs reads as 0, and the reader
     ' clamps scroll rows to 5000 and turns a negative translate flag into 1.
     <Fact>

@@ -61,21 +61,42 @@ Public Class TerminalTests
         Return f.MdiChildren.Select(Function(w) Split(w.Text, " ::")(0)).OrderBy(Function(s) s).ToArray()
     End Function
 
+    ' Closes the main window the normal way (it saves the preferences), runs between, and starts
+    ' it again; returns the texts of the message boxes shown.
+    Private Shared Function Restart(Optional between As Action = Nothing) As List(Of String)
+        Dim f As MT.frmVELLENOTerminal = MT.My.MyProject.Forms.frmVELLENOTerminal
+        MT.GetCommandLineSettings()      ' the start's settings file, which other tests move
+        Return Boxes(Sub()
+                         f.Close()
+                         WaitFor(Function() f.IsDisposed)
+                         If between IsNot Nothing Then between()
+                         MT.bDisposing = False      ' a new start begins with it lowered
+                         MainWindow()
+                     End Sub)
+    End Function
+
     ' T1/T14: the main window closed the normal way saves its open windows, and the next start
     ' brings the same windows back without an error box.
     <Fact>
     Public Sub ClosedProgramComesBackWithItsWindows()
-        Dim f As MT.frmVELLENOTerminal = MainWindow()
-        Dim before As String() = Titles(f)
-        MT.GetCommandLineSettings()      ' the start's settings file, which other tests move
-        Dim shown As List(Of String) = Boxes(Sub()
-                                                 f.Close()
-                                                 WaitFor(Function() f.IsDisposed)
-                                                 MT.bDisposing = False      ' a new start begins with it lowered
-                                                 f = MainWindow()
-                                             End Sub)
-        Assert.Empty(shown)
-        Assert.Equal(before, Titles(f))
+        Dim before As String() = Titles(MainWindow())
+        Assert.Empty(Restart())
+        Assert.Equal(before, Titles(MainWindow()))
+    End Sub
+
+    ' T1/T2: closed with its terminal's port open and started again from another folder (the
+    ' README starts it from the checkout), the program opens the port beside it again.
+    <Fact>
+    Public Sub ClosedWithThePortOpenOpensItAgain()
+        ConnectedTerminal()
+        Dim strStart As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString("N"))).FullName
+        Assert.Empty(Restart(Sub()
+                                 ' The test host's arguments name the settings file in the start folder: it goes along.
+                                 File.Copy(MT.strINI_FileName, Path.Combine(strStart, MT.strINI_FileName.Split("/"c, "\"c).Last()))
+                                 Directory.SetCurrentDirectory(strStart)
+                             End Sub))
+        Assert.True(MT.ANSI_Win(1).Connected)
+        Directory.Delete(strStart, True)
     End Sub
 
     ' A protected event raiser of a control or item (OnDoubleClick, OnKeyPress, ...).
@@ -272,6 +293,7 @@ Public Class TerminalTests
             Assert.Equal("9600,N,8,1", MT.ANSI_Win(1).Settings)
             Assert.True(MT.ANSI_Win(1).Connected)
             Assert.True(MainWindow().Enabled)
+            Assert.Equal(1, MT.iComm_Ct)         ' the terminal count Exit saves, not the bytes read
         Finally
             MT.ANSI_Win(1).Connected = False
             ConnectedTerminal()
