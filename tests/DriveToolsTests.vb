@@ -297,6 +297,19 @@ Public Class DriveToolsTests
         Assert.Contains("pr p" & vbCrLf & "0" & vbCrLf, t.strReMap_Response)
     End Sub
 
+    ' T19: an encoder that shows only some of its four states (the stand-in's ENCODER=9) fails the remap.
+    <Fact>
+    Public Sub RemapReportsAFailingEncoder()
+        Dim t As MT.userctlTerminal = Terminal()
+        t.Send_To_Comm("encoder=9" & vbCr, True)
+        Dim r As MT.frmReMapDrive = MT.My.MyProject.Forms.frmReMapDrive
+        r.Show()
+        Dim seen = Answering("OK", AddressOf r.btnRemap.PerformClick)
+        r.Dispose()
+        t.Send_To_Comm("encoder=15" & vbCr, True)
+        Assert.Equal("Failed to remap!" & vbCrLf & "Consult factory.", seen.Last())
+    End Sub
+
     ' T20: a Utilities item starts its program. The test host runs from a shadow copy, where the
     ' start finds no builds of the other parts, so the item is pointed at 005's build as the start
     ' does from 004's own folder.

@@ -22,6 +22,8 @@ Public Class PulseDirectionTests
     Private ReadOnly Main As frmMain
     ''' <summary>The captions of the dialogs that Answering closed.</summary>
     Friend ReadOnly Dialogs As New List(Of String)
+    ''' <summary>The messages of the message boxes among them.</summary>
+    Friend ReadOnly Texts As New List(Of String)
 
     Public Sub New(drive As DriveOnTtyUSB53)
         Main = drive.Main
@@ -55,6 +57,7 @@ Public Class PulseDirectionTests
                                    End If
                                    Dim b = all.OfType(Of Button)().FirstOrDefault(Function(x) button.Split("|"c).Contains(x.Text.Replace("&", "")))
                                    Dialogs.Add(f.Text & If(b Is Nothing, " (unanswered)", ""))
+                                   Texts.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f)))
                                    If b Is Nothing Then b = all.OfType(Of Button)().LastOrDefault()
                                    If b IsNot Nothing Then f.BeginInvoke(New Action(AddressOf b.PerformClick)) ' so the tick ends and answers a dialog this click opens
                                Next

@@ -17,10 +17,12 @@ Public Class PulseDirectionToolsTests
     ' P3 in party and checksum mode together: the checksum counts the name in front, as the drive does.
     <Fact>
     Public Sub FindsTheDriveInPartyAndChecksumMode()
+        Dim version As String = Main.txtFWVer.Text
         T.Drive("PY=1") : T.Drive("*CK=1")
+        Main.txtFWVer.Text = ""
         T.Press(Main.cmdFindCom)
         Assert.Contains("CK Mode: True" & vbCrLf & "Party Mode: True", Main.txtDefaults.Text)
-        Assert.Equal("1.014", Main.txtFWVer.Text)
+        Assert.Equal(version, Main.txtFWVer.Text)
         T.Drive("CK=0") : blnCKenb = False
         T.Drive("PY=0")
         T.Press(Main.cmdFindCom)
@@ -88,10 +90,11 @@ Public Class PulseDirectionToolsTests
     ' P12: a line that is not a record (its checksum is wrong) is reported, and nothing is sent.
     <Fact>
     Public Sub RejectsABadHexLineBeforeSendingAnything()
+        Dim version As String = Main.txtFWVer.Text
         T.Answering("Update Firmware|Open|OK", AddressOf Main.mnuUpgrade.PerformClick, FirmwareFile("MDM1.030", 2))
         Assert.Equal({"Update Firmware", "Select Firmware File to Download", "Update Firmware"}, T.Dialogs)
-        Assert.Equal("1.014", Main.txtFWVer.Text)
-        Assert.Equal("MDM1.014", T.Drive("PR VR"))
+        Assert.Equal(version, Main.txtFWVer.Text)
+        Assert.Equal("MDM" & version, T.Drive("PR VR"))
     End Sub
 
     ' P13: the remap runs its exchange, sends the start values back, reports success, then reads everything back.
@@ -103,5 +106,15 @@ Public Class PulseDirectionToolsTests
         Assert.Equal("0", T.Drive("PR FT"))
         Assert.Equal("256", T.Drive("PR MS"))
         Assert.Equal(40D, Main.nupdnRC.Value)
+    End Sub
+
+    ' P13: an encoder that shows only some of its four states (the stand-in's ENCODER=9) fails the remap; nothing is read back.
+    <Fact>
+    Public Sub ReportsAFailedRemap()
+        T.Drive("ENCODER=9") : T.Drive("RC=40")
+        T.Answering("OK", AddressOf Main.mnuReMap.PerformClick)
+        T.Drive("ENCODER=15")
+        Assert.Equal("Failed to remap!" & vbNewLine & "Consult factory.", T.Texts.Last())
+        Assert.NotEqual(40D, Main.nupdnRC.Value)
     End Sub
 End Class

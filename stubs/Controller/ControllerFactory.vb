@@ -1,7 +1,7 @@
 ' The controller stand-in's factory side, for part 004's drive tools (a part of Controller.vb):
 ' the values a drive holds from the factory (options R1, part and serial number PN and SN, its
 ' motion settings, firmware version VR, motor PWM values PW, error ER), the encoder remap (FT=16
-' leaves its phase counts in R1), relative moves (MR n) and save (S), and the boot loader's own
+' leaves its phase counts in R1 for FT mode 16), relative moves (MR n) and save (S), and the boot loader's own
 ' commands in the upgrade mode of Upgrade.vb. There Ctrl-C answers $, and each line is echoed with
 ' its CR before the answer, ACK XON CR LF:
 '   :VELLENOInc         opens the boot loader
@@ -32,17 +32,28 @@ Partial Module Controller
     End Sub
 
     ''' <summary>
-    ''' The remap (FT=16) measures the encoder's phases and leaves their counts in R1; MR n moves
+    ''' The remap (FT=16) measures the encoder's phases and leaves their counts in R1.16; MR n moves
     ''' the position P by n and S saves (True: nothing more to answer).
     ''' </summary>
     Function FactoryCommand(cmd As String) As Boolean
-        If cmd.Replace(" ", "").Equals("FT=16", StringComparison.OrdinalIgnoreCase) Then Values("R1") = "P: 13 M: 14 A: 0"
+        If cmd.Replace(" ", "").Equals("FT=16", StringComparison.OrdinalIgnoreCase) Then Values("R1.16") = RemapCounts()
         If cmd.Equals("S", StringComparison.OrdinalIgnoreCase) Then Return True
         If Not cmd.StartsWith("MR ", StringComparison.OrdinalIgnoreCase) Then Return False
         Dim p As String = Nothing
         Values.TryGetValue("P", p)
         Values("P") = CStr(CLng(Val(p)) + CLng(Val(cmd.Substring(3))))
         Return True
+    End Function
+
+    ''' <summary>
+    ''' The remap's result: the motor turns one revolution each way and back to its start (A: 0),
+    ''' and P (plus) and M (minus) are the set of the four encoder states (bits 1, 2, 4, 8) it saw,
+    ''' all four (15) from a sound encoder; the start argument ENCODER=n gives an encoder that shows
+    ''' only the states n (e.g. 9: a stuck phase), which fails the remap.
+    ''' </summary>
+    Function RemapCounts() As String
+        Dim seen As Integer = If(Values.ContainsKey("ENCODER"), CInt(Val(Values("ENCODER"))), 15) And 15
+        Return "P: " & seen & " M: " & seen & " A: 0"
     End Function
 
     ''' <summary>Ctrl-C drops the line typed so far; the boot loader answers it with $.</summary>
