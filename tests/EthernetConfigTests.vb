@@ -368,4 +368,16 @@ Public Class EthernetConfigTests
         Assert.True(WaitFor(Function() Main.rtxtComWin.Text = "4" & vbLf), Main.rtxtComWin.Text)
         TypeLine("EM=0")
     End Sub
+
+    ' E16: an encoder that shows only some of its four states (the controller's ENCODER=9) fails the remap.
+    <Fact>
+    Public Sub EncoderRemapReportsAFailingEncoder()
+        Connect("503", modEthernet.TABSEM_IDX)
+        TypeLine("EM=2")
+        TypeLine("ENCODER=9")
+        Dim boxes As List(Of String) = Answering(AddressOf Main.mnuLMDremap.PerformClick, "OK")
+        TypeLine("ENCODER=15")
+        TypeLine("EM=0")
+        Assert.Equal("Encoder Remap Utility: Failed to remap!" & vbNewLine & "Consult factory.", boxes.Last())
+    End Sub
 End Class
