@@ -241,11 +241,11 @@ Public Class EthernetToolsTests
         Return "S" & type & (hex.Length \ 2 + 1).ToString("X2") & hex & (Not sum And 255).ToString("X2")
     End Function
 
-    ''' <summary>A firmware file for the unit's hardware (S0 header as the program checks it) whose image holds the version.</summary>
+    ''' <summary>A firmware file for the unit's hardware (S0 header as the program checks it) whose image, in three records, holds "@VER" across them.</summary>
     Private Function Firmware(name As String, version As String) As String
         Dim file As String = Path.Combine(Folder, name)
         Dim data As String = String.Concat(Text.Encoding.ASCII.GetBytes("@VER" & version & " image").Select(Function(b) b.ToString("X2")))
-        IO.File.WriteAllText(file, SRecord("0", "0000" & "4B36342E73726563") & vbCrLf & SRecord("1", "1000" & data) & vbCrLf & SRecord("9", "0000") & vbCrLf)
+        IO.File.WriteAllText(file, SRecord("0", "0000" & "4B36342E73726563") & vbCrLf & SRecord("1", "1000" & data.Substring(0, 2)) & vbCrLf & SRecord("1", "1001" & data.Substring(2, 4)) & vbCrLf & SRecord("1", "1003" & data.Substring(6)) & vbCrLf & SRecord("9", "0000") & vbCrLf)
         Return file
     End Function
 

@@ -172,7 +172,7 @@ Partial Public Class frmMain
                         ' Contiguous records are merged into one hex string until adding more
                         ' would pass 384 characters (192 bytes) or an address gap appears.
                         If (Len(l_SendDelay) + (l_ByteCount * 2)) <= l_BufferMax And l_Accumulate = False Then
-                            For i = ((2 * AddrBytes) + 5) To (l_ByteCount * 2) + ((2 * AddrBytes) + 5) Step 2
+                            For i = ((2 * AddrBytes) + 5) To (l_ByteCount * 2) + ((2 * AddrBytes) + 3) Step 2
                                 l_SendDelay = l_SendDelay & Strings.Right("00" & Hex(ConvertASCII2BIN(l_strDataLine, i, 1)), 2)
                             Next
                         Else
