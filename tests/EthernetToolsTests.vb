@@ -301,4 +301,20 @@ Public Class EthernetToolsTests
         Assert.Equal({"File transfer enable.", "Select Firmware File to Download", "File transfer enable.", "Select Firmware File to Download"}, Dialogs)
         Disconnect()
     End Sub
+
+    ' E17: Rx Upgrade with a code the program does not name is refused with the program's
+    ' message, and the unit keeps its version.
+    <Fact>
+    Public Sub RxUpgradeWithAWrongCodeIsRefused()
+        Connect()
+        Dim strVer As String = Main.txtAppVer.Text
+        WaitFor(Function() False, 0.5)
+        Main.tabMain.SelectedIndex = modEthernet.TABTEST_IDX
+        Answering({"OK", "Open"}, AddressOf Main.cmdRxUpgrade.PerformClick, Firmware("rx.srec", "1.6.0.0"), "1234567")
+        Assert.Contains("Verify version/file name", Dialogs) ' the "Incorrect unlock code error!" box
+        Main.txtAppVer.Text = ""
+        Main.cmdReadAppVer.PerformClick()
+        Assert.True(WaitFor(Function() Main.txtAppVer.Text = strVer))
+        Disconnect()
+    End Sub
 End Class

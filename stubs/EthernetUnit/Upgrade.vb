@@ -1,5 +1,6 @@
 ' The Ethernet unit stand-in's firmware upgrade (part of EthernetUnit.vb's module): the unlock
-' ('}ug ' and a 7-digit key), then either the S-records sent over the TCP connection (B5 'UG'
+' ('}ug ' and one of the program's 7-digit keys; another gets the "incorrect unlock code" reply
+' and the packets after it 15), then either the S-records sent over the TCP connection (B5 'UG'
 ' packets, each acknowledged B5 'UG' 06, 15 for a bad checksum) where the version is one of the
 ' K64 ones, or, for the others, a TFTP read of the upgrade file name it holds once it is reset.
 ' Being on this machine it reads from 127.0.0.1, whatever TFTP server address it holds, on port 69.
@@ -14,6 +15,7 @@ Partial Module EthernetUnit
     Dim Received As New List(Of String) ' the hex of each B5 'UG' "DA" packet: address and data
     Public Image As Byte() = {}
     Dim BlockFirmware As Boolean = False
+    ReadOnly UnlockCodes() As String = {"2956102", "3653925", "3653900"} ' the keys the program names (frmMain.14.vb mnuUpgrade)
 
     Function IsK64() As Boolean
         Return Array.IndexOf({"0.2", "2.4", "0.3", "2.5"}, Version.Substring(0, 3)) >= 0
@@ -23,12 +25,14 @@ Partial Module EthernetUnit
     Function UpgradeCommand(p As Byte()) As Byte()
         Dim text As String = Ascii.GetString(p)
         If text.StartsWith("}ug ") And p.Length >= 11 Then
+            If Array.IndexOf(UnlockCodes, text.Substring(4, 7)) < 0 Then Return Bytes("#ER", 0, 96) ' byte 4 = 96: incorrect unlock code
             UpgradeUnlocked = True : Raw.Clear()
             Dim rest As Byte() = Slice(p, 11, p.Length - 11) ' the first packet may follow in the same read
             If IsK64() Then Return If(rest.Length > 0, Command(rest), {})
             Return Bytes("#OK", 0, "1")
         End If
-        If Not (text.StartsWith(ChrW(&HB5) & "UG") And UpgradeUnlocked) Then Return Nothing
+        If Not text.StartsWith(ChrW(&HB5) & "UG") Then Return Nothing
+        If Not UpgradeUnlocked Then Return Bytes(&HB5, "UG", &H15) ' refused while locked
         Dim [next] As Integer = text.IndexOf(ChrW(&HB5) & "UG", 3) ' packets sent without waiting can come in one read
         If [next] > 0 Then
             Dim first As Byte() = UpgradeCommand(Slice(p, 0, [next]))
