@@ -204,7 +204,8 @@ Public Class EthernetConfigTests
     End Sub
 
     ' E14: an FC16 write of two registers is read back by FC3; FC5 sets a coil that FC1 reads;
-    ' FC2 goes with the I/O transaction id; device identification shows the unit's objects.
+    ' FC2 goes with the I/O transaction id and reads the unit's inputs; device identification
+    ' shows the unit's objects.
     <Fact>
     Public Sub ModbusRegistersCoilsAndDeviceIdentification()
         Connect("502", modEthernet.TABMODBUS_IDX)
@@ -222,7 +223,7 @@ Public Class EthernetConfigTests
         ModbusClick(Main.cmdWriteCoil, "0x5")
         ModbusClick(Main.cmdDiscInputs, "0x2")
         Assert.StartsWith("TransID:0x09;", Main.txtRcvData.Text)
-        Assert.Equal("0 dec.", Main.txtIN.Text)
+        Assert.Equal("5 dec.", Main.txtIN.Text) ' the inputs the unit started with
         ' The coil read-back controls are hidden in the designer: FC1 from the Manual tab.
         Main.tabMain.SelectedIndex = modEthernet.TABMANUAL_IDX
         SetBoxes({Main.txtMBAP0, Main.txtMBAP1, Main.txtMBAP2, Main.txtMBAP3, Main.txtPDU_00, Main.txtPDU_01, Main.txtPDU_02, Main.txtPDU_03, Main.txtPDU_04}, "1 0 6 1 1 0 0 0 4")

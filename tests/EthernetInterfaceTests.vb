@@ -1,10 +1,10 @@
 Imports System.Net.Sockets
 Imports Ethernet_Interface
 
-''' <summary>The Ethernet unit stand-in on 127.0.0.1 (502, 503, UDP 503), started once for the class.</summary>
+''' <summary>The Ethernet unit stand-in on 127.0.0.1 (502, 503, UDP 503), with inputs 1 and 3 on, started once for the class.</summary>
 Public Class EthernetUnitOnLoopback
     Implements IDisposable
-    Public ReadOnly Unit As Process = Process.Start(New ProcessStartInfo("mono", IO.Path.Combine(Top(), "stubs/EthernetUnit/bin/Debug/net48/EthernetUnit.exe")) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+    Public ReadOnly Unit As Process = Process.Start(New ProcessStartInfo("mono", IO.Path.Combine(Top(), "stubs/EthernetUnit/bin/Debug/net48/EthernetUnit.exe") & " 127.0.0.1 5") With {.UseShellExecute = False, .RedirectStandardOutput = True})
 
     Public Sub New()
         Unit.StandardOutput.ReadLine() ' it prints once it listens

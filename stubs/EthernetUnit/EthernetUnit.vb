@@ -1,5 +1,6 @@
 ' Stand-in for the Ethernet fieldbus unit that 002_EthernetInterface configures. It listens on
-' one address (default 127.0.0.1, first argument) and holds its settings in memory:
+' one address (default 127.0.0.1, first argument) and holds its settings in memory; its discrete
+' inputs start as the second argument gives them, in hex (bit 0 = input 1; default 0):
 '   TCP 502  Modbus/TCP server: holding registers (FC3, FC6, FC16), coils (FC1, FC5), discrete
 '            inputs (FC2), device identification (FC 0x2B/0x0E); other codes get exception 1.
 '   TCP 503  the unit's byte commands: version (@VER), stack error and SPI mode (SKE, SPIr, SPI0/1),
@@ -70,6 +71,8 @@ Module EthernetUnit
     Sub Main(args As String())
         Dim addr As IPAddress = IPAddress.Parse(If(args.Length > 0, args(0), "127.0.0.1"))
         Ip = addr.GetAddressBytes()
+        Dim bits As Long = CLng("&H" & If(args.Length > 1, args(1), "0"))
+        For i As Integer = 0 To 31 : Inputs(i) = ((bits >> i) And 1) = 1 : Next
         Controller.Factory() ' the controller behind the unit holds a drive's factory values
         Listen(addr, 502, AddressOf Modbus)
         Listen(addr, 503, AddressOf Command)
