@@ -227,6 +227,45 @@ Public Class DriveToolsTests
         Assert.Contains("LMDxM 5.012", t.strReMap_Response)
     End Sub
 
+    ' T13: a record whose checksum is wrong (the version's) is refused by the boot loader: the
+    ' dialog offers Retry, and the drive does not run that version.
+    <Fact>
+    Public Sub FirmwareUpgradeRefusesACorruptRecord()
+        Dim t As MT.userctlTerminal = Terminal()
+        MT.strUpgd_File = Path.Combine(Path.GetTempPath(), "LMDxM_5013.SEM")
+        Dim version As String = S3(&HFFFF7FC0UI, {5, 0, 13, 0})
+        File.WriteAllLines(MT.strUpgd_File, {S3(&HFFFF7FB8UI, Text.Encoding.ASCII.GetBytes("LMDxM").Concat(New Byte(10) {}).ToArray()),
+                                             version.Remove(version.Length - 2) & "00", "S70500000000FA"})
+        Dim u As MT.frmUpgrade = MT.My.MyProject.Forms.frmUpgrade
+        u.Show()
+        Answering("OK", AddressOf u.btnUpgrade.PerformClick)
+        u.btnUpgrade.PerformClick()
+        Assert.Equal("Retry", u.btnUpgrade.Text)
+        u.btnCancel.PerformClick()
+        Terminal().Send_To_Comm("S70500000000FA" & vbCr, True)
+        t.iInputMode = 6
+        t.strReMap_Response = ""
+        t.Send_To_Comm("pr vr" & vbCr, True)
+        t.iInputMode = 1
+        Assert.DoesNotContain("5.013", t.strReMap_Response)
+    End Sub
+
+    ' T13: a file with no records is refused with a box, and the dialog ends as the menu shows it
+    ' (modal, disposed after): the main window goes on.
+    <Fact>
+    Public Sub FirmwareUpgradeRefusesAFileWithoutRecords()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Terminal()
+        MT.strUpgd_File = Path.Combine(Path.GetTempPath(), "LMDxM_none.SEM")
+        File.WriteAllText(MT.strUpgd_File, "no records" & vbCrLf)
+        Dim r As DialogResult
+        Dim seen As List(Of String) = Answering("OK", Sub() r = MT.My.MyProject.Forms.frmUpgrade.ShowDialog(f))
+        MT.My.MyProject.Forms.frmUpgrade.Dispose()
+        Assert.Contains(seen, Function(m) m.StartsWith("No File Found!"))
+        Assert.Equal(DialogResult.Cancel, r)
+        Assert.True(f.Visible And f.Enabled)
+    End Sub
+
     ' T13: a drive left in its upgrade mode answers Ctrl-C with $, which Find Comm Settings
     ' reports as the upgrade mode (an end record then takes the drive out of it).
     <Fact>

@@ -51,11 +51,11 @@ Public Class frmUpgrade
         Timer3.Stop()
         tsslRx.Text = ""
         tsslTx.Text = ""
-        ' Mono's modal loop outlives a form disposed in it; a result ends it as closing would.
-        If Modal Then DialogResult = System.Windows.Forms.DialogResult.Cancel
 
     End Sub
 
+    ' The dialog ends with Close and the caller disposes it: disposed inside its own modal loop (Mono)
+    ' it leaves ShowDialog with an ObjectDisposedException.
     Private Sub frmUpgrade_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim strTxt1 As String = ""
         Dim bError_Found As Boolean = False
@@ -150,7 +150,7 @@ Public Class frmUpgrade
                         MDMsgBox("Upgrade file has been Improperly renamed!" & vbCrLf & _
                             "The name does not match the File's intended Drive Type!" & vbCrLf & _
                             "UPGRADE will be CANCELED!", vbCritical, "UPGRADE Canceled", False, "")
-                        Me.Dispose()
+                        Me.Close()
                     Else
                         '*** Standard Method of checking
                         '*** Is the intended file for the Type of drive selected
@@ -230,7 +230,7 @@ Public Class frmUpgrade
                                     Else
                                         MDMsgBox("Make sure you have correct Comm Port and/or Correct Baudrate" & vbCrLf & vbCrLf _
                                                 & "UPGRADE will be CANCELED!", vbCritical, "No Response", False, "")
-                                        Me.Dispose()
+                                        Me.Close()
                                     End If
                                 End If
                                 ' Input mode goes back to 1 whatever the outcome.
@@ -279,19 +279,19 @@ Public Class frmUpgrade
                         If bError_Found = True Then
                             MDMsgBox("INCORRECT Upgrade file for the Drive!" & vbCrLf & vbCrLf _
                                 & "UPGRADE will be CANCELED!", vbCritical, "UPGRADE Canceled", False, "")
-                            Me.Dispose()
+                            Me.Close()
                         End If
                     End If
                 Else
                     MDMsgBox("Upgrade file has been Improperly renamed!" & vbCrLf & _
                        "The name does not match the File's intended Drive Type!" & vbCrLf & _
                        "UPGRADE will be CANCELED!", vbCritical, "UPGRADE Canceled", False, "")
-                    Me.Dispose()
+                    Me.Close()
                 End If
             Else
                 MDMsgBox("No File Found!" & vbCrLf & vbCrLf _
                          & "UPGRADE will be CANCELED!", vbCritical, "UPGRADE Canceled", False, "")
-                Me.Dispose()
+                Me.Close()
             End If
 
             ShowSettings()
@@ -300,7 +300,7 @@ Public Class frmUpgrade
             ' Any exception in Load ends here with the same message and closes the form.
             MDMsgBox("Some data is missing. Increase the Line Delay time in Comm. Settings." & vbCrLf & vbCrLf _
                      & "UPGRADE will be CANCELED!", MsgBoxStyle.Information, "", False, "")
-            Me.Dispose()
+            Me.Close()
 
         End Try
     End Sub
@@ -657,7 +657,7 @@ Public Class frmUpgrade
         Application.DoEvents()
         Connect_Comm(False)
         Application.DoEvents()
-        Me.Dispose()
+        Me.Close()
 
     End Sub
 
@@ -755,7 +755,7 @@ Public Class frmUpgrade
                 Else
                     MDMsgBox("Incorrect File for the Drive Type", vbCritical, "Upgrade Fault", False, "")
                     NT(iComCt).CTLt.Connect_Comm(True)
-                    Me.Dispose()
+                    Me.Close()
                 End If
             End If
 
@@ -805,7 +805,7 @@ Public Class frmUpgrade
 
             ' Hands the connection back to the terminal before closing.
             NT(iComCt).CTLt.Connect_Comm(True)
-            Me.Dispose()
+            Me.Close()
             Exit Sub
         End If
     End Sub

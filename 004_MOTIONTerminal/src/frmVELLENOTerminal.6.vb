@@ -650,6 +650,7 @@ FillFileHistoryErr:
             iResult = frmUnlock.ShowDialog(Me)
             If iResult = DialogResult.OK Then
                iResult = frmUpgrade.ShowDialog(Me)
+               frmUpgrade.Dispose() ' it closes itself; disposing releases its port
                If iResult = DialogResult.No Then
                   MDMsgBox("Update Firmware Failed." & vbCr & _
                    "Make sure Drive is properly" & vbCr & _
