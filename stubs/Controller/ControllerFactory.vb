@@ -8,7 +8,8 @@
 '   ::c  ::v  ::s       then the boot version (hex text), the firmware version (binary, low byte
 '                       first) or the serial number
 '   ::e  ::E26,33       erase: the records kept so far are dropped
-'   S...                an S-record, kept: an S3 record at FFFF7FB8 holds the drive type (5
+'   S...                an S-record whose count and checksum fit, kept (NAK XON CR LF refuses
+'                       any other): an S3 record at FFFF7FB8 holds the drive type (5
 '                       letters), one at FFFF7FC0 the version (low byte first); S7 ends the mode
 '                       and the drive runs the new firmware (PR VR)
 Imports System.IO
@@ -62,6 +63,13 @@ Partial Module Controller
             Case "::s" : Return vbCr & Values("SN") & ack
         End Select
         If Not cmd.StartsWith("S") Then Return Nothing
+        Dim rec As New List(Of Integer)
+        If RegularExpressions.Regex.IsMatch(cmd, "^S[0-9]([0-9A-Fa-f]{2})+$") Then
+            For i As Integer = 2 To cmd.Length - 2 Step 2
+                rec.Add(Convert.ToInt32(cmd.Substring(i, 2), 16))
+            Next
+        End If
+        If rec.Count < 2 OrElse rec.Count <> rec(0) + 1 OrElse (rec.Sum() And &HFF) <> &HFF Then Return ChrW(21) & ChrW(17) & vbCrLf
         Records.Add(cmd)
         If cmd.StartsWith("S3") AndAlso cmd.Length >= 22 Then
             Select Case cmd.Substring(4, 8)
