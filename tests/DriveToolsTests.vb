@@ -216,6 +216,7 @@ Public Class DriveToolsTests
         Assert.Equal("1.000", u.txtCurVer.Text)
         Answering("OK", AddressOf u.btnUpgrade.PerformClick)
         Assert.Equal("Upgrade", u.btnUpgrade.Text)
+        Assert.Equal("123456", u.txtSN.Text)
         u.btnUpgrade.PerformClick()
         Assert.Equal("Done", u.btnUpgrade.Text)
         u.btnUpgrade.PerformClick()

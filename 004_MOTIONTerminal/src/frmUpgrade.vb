@@ -1157,7 +1157,8 @@ Public Class frmUpgrade
                                 If bSendComm("::s" & vbCr, bDummy, AckXonCrLf) Then    'Get Serial Number
                                     txtSN.Text = ""
                                     If strComm.Length > 5 Then
-                                        txtSN.Text = Mid(strComm, InStr(strComm, ":s", CompareMethod.Binary) + 4, strComm.Length - 5)
+                                        ' The text runs to the end of the reply: the ACK XON CR LF waited for is not the serial's.
+                                        txtSN.Text = Mid(strComm, InStr(strComm, ":s", CompareMethod.Binary) + 4, strComm.Length - 5).Replace(AckXonCrLf, "")
                                     End If
                                     btnUpgrade.Text = "Upgrade"
                                     bFound = True

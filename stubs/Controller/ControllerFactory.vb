@@ -6,7 +6,7 @@
 ' its CR before the answer, ACK XON CR LF:
 '   :VELLENOInc         opens the boot loader
 '   ::c  ::v  ::s       then the boot version (hex text), the firmware version (binary, low byte
-'                       first) or the serial number
+'                       first) or, after CR LF, the serial number
 '   ::e  ::E26,33       erase: the records kept so far are dropped
 '   S...                an S-record whose count and checksum fit, kept (NAK XON CR LF refuses
 '                       any other): an S3 record at FFFF7FB8 holds the drive type (5
@@ -60,7 +60,7 @@ Partial Module Controller
             Case "::e" : Records.Clear() : Return ack
             Case "::c" : Return vbCr & "00060000" & ack
             Case "::v" : Return vbCr & ChrW(FwMajor And 255) & ChrW(FwMajor >> 8) & ChrW(FwMinor And 255) & ChrW(FwMinor >> 8) & ack
-            Case "::s" : Return vbCr & Values("SN") & ack
+            Case "::s" : Return vbCrLf & Values("SN") & ack
         End Select
         If Not cmd.StartsWith("S") Then Return Nothing
         Dim rec As New List(Of Integer)
