@@ -155,6 +155,21 @@ Public Class CANopenToolsTests
         Assert.Equal(good, Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form3.txtFile.Text)
     End Sub
 
+    ' N12: the firmware window, closed and opened again, shows the file it was closed with, and keeps it.
+    <Fact>
+    Public Sub N12_FirmwareWindowOpenedAgainShowsTheKeptFile()
+        Dim kept As String = Path.Combine(Path.GetTempPath(), "CAN_MDI_V5.52.velleno")
+        Simple.Show()
+        Simple.Button2.PerformClick()
+        Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form3.txtFile.Text = kept
+        For i As Integer = 1 To 2
+            Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form3.Close()
+            Simple.Button2.PerformClick()
+            Assert.Equal(kept, Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form3.txtFile.Text)
+        Next
+        Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form3.Close()
+    End Sub
+
     ''' <summary>Starts the program as the README does, hiding the test's own simple screen.</summary>
     Private Shared Function StartProgram() As Process
         Simple.Hide()

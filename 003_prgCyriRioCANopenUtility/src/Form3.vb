@@ -35,6 +35,11 @@ Public Class Form3
         End If
     End Sub
 
+    ''' <summary>Each time the window opens it shows the place and file kept in CANupgrader.ini.</summary>
+    Private Sub Form3_Load(sender As Object, e As EventArgs) Handles Me.Load
+        frmCyriRioCANopenIntLIGHT.LoadInfoFromIniFile()
+    End Sub
+
     Private Sub Form3_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         Dim iFile As Integer = FreeFile()
         FileOpen(iFile, strGetAndOrEstablish_AppUserDataLocation() + "\" + "CANupgrader.ini", OpenMode.Output)
