@@ -102,6 +102,16 @@ Public Class EthernetConfigTests
         Assert.True(WaitFor(Function() Main.rtxtComWin.Text = "X=5" & vbLf & ">PR X" & vbLf & "5" & vbLf & ">"), Main.rtxtComWin.Text)
     End Sub
 
+    ' E13: a Backspace typed in the Port tab's line drops the character before it, so a corrected
+    ' command is answered.
+    <Fact>
+    Public Sub PortTabTerminalTakesACorrectedCommand()
+        Connect("503", modEthernet.TABSEM_IDX)
+        TypeLine("Y=7")
+        TypeLine("PR YX" & vbBack)
+        Assert.True(WaitFor(Function() Main.rtxtComWin.Text.EndsWith(vbLf & "7" & vbLf & ">")), Main.rtxtComWin.Text)
+    End Sub
+
     ' E13: the gateway baud sync (View > Gateway Sync) shows the baud the unit reports.
     <Fact>
     Public Sub GatewaySyncShowsTheBaud()

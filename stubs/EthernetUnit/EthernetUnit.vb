@@ -327,12 +327,12 @@ Module EthernetUnit
 
     ''' <summary>
     ''' MCode text: the controller echoes each character and answers each line at its carriage
-    ''' return, then prompts; with EM set to other than 0 only the answers come back. ESC drops
-    ''' the line. The unit answers its own I/O setup lines (IoSetup).
+    ''' return, then prompts; with EM set to other than 0 only the answers come back. ESC or ^C drops
+    ''' the line, Backspace the character before it. The unit answers its own I/O setup lines (IoSetup).
     ''' </summary>
     Function Terminal(p As Byte()) As Byte()
         Dim out As New StringBuilder
-        Dim quiet As Boolean = Val(Controller.Answer("PR EM")) <> 0
+        Dim quiet As Boolean = Val(Controller.PrintList("EM")) <> 0
         For Each b As Byte In p
             If b = 13 Then
                 Dim cmd As String = Line.ToString().Trim()
@@ -340,11 +340,11 @@ Module EthernetUnit
                 If answer Is Nothing Then answer = Controller.Answer(cmd)
                 out.Append(If(quiet, answer, vbCrLf & answer & ">"))
                 Line.Clear()
-                quiet = Val(Controller.Answer("PR EM")) <> 0
-            ElseIf b = 27 Then
+                quiet = Val(Controller.PrintList("EM")) <> 0
+            ElseIf b = 27 Or b = 3 Then
                 Line.Clear()
             ElseIf b <> 10 And b <> 0 Then
-                Line.Append(ChrW(b))
+                If b = 8 Then Line.Length = Math.Max(0, Line.Length - 1) Else Line.Append(ChrW(b))
                 If Not quiet Then out.Append(ChrW(b))
             End If
         Next
