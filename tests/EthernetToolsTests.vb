@@ -202,18 +202,21 @@ Public Class EthernetToolsTests
         frmTraffic.Close()
     End Sub
 
-    ' E22: File > Download user pgm. (factory item) sends the chosen program to the unit's MCode port.
+    ' E22: File > Download user pgm. (factory item), from the Config tab where Connect lands, sends
+    ' the chosen program to the unit's MCode port with no error box; L then lists just its lines.
     <Fact>
     Public Sub DownloadsAUserProgram()
         Dim file As String = Path.Combine(Folder, "move.mxt")
         IO.File.WriteAllLines(file, {"PG 100", "MOVR 2000", "E", "PG"})
         Connect()
-        Main.tabMain.SelectedIndex = modEthernet.TABSEM_IDX
         Main.rtxtComWin.Text = ""
         Main.DownloadUserPgmToolStripMenuItem.Visible = True ' as -f shows it
         Answering({"Open"}, AddressOf Main.DownloadUserPgmToolStripMenuItem.PerformClick, file)
         Assert.True(WaitFor(Function() Main.rtxtComWin.Text.Contains("MOVR 2000")), Main.rtxtComWin.Text)
         Assert.Equal({"Select Application to Download"}, Dialogs)
+        Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each key As Char In "L" & vbCr : onKeyPress.Invoke(Main.txtLineCmd, {New KeyPressEventArgs(key)}) : Next
+        Assert.True(WaitFor(Function() Main.rtxtComWin.Text.EndsWith("L" & vbLf & ">" & vbLf & "100 MOVR 2000" & vbLf & "101 E" & vbLf & ">")), Main.rtxtComWin.Text)
         Disconnect()
     End Sub
 

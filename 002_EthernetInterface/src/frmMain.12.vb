@@ -252,6 +252,7 @@ Partial Public Class frmMain
                 ' The chosen path is handed over through strDownloadFile, so it is set before
                 ' DownloadUSERpgm runs.
                 strDownloadFile = ofdOpenApp.FileName '0 Put file name in download variable
+                tabMain.SelectedIndex = TABSEM_IDX ' the unit's echoes show on the terminal tab
 
                 DownloadUSERpgm()'  1 Call Download Routine
                 ' frmMsg is closed only after DownloadUSERpgm returns without throwing.
