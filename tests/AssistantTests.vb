@@ -209,7 +209,22 @@ Public Class AssistantTests
         End Try
     End Sub
 
-    ' User variables declared, and printed with a text.
+    ' On an MDI drive the encoder dialog shows its buttons, and the panel stays open after it.
+    <Fact>
+    Public Sub OnAnMdiDriveTheEncoderDialogShowsItsButtonsAndThePanelStaysOpen()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant(MT.DEVICETYPE.DVC_MDI)
+        Dim shown As Boolean
+        Try
+            Answering(Of MT.frmEncoder)(f.btnEncoder, Sub(d) shown = d.ClientRectangle.Contains(d.btnCancel.Bounds), "btnSet")
+            Assert.True(shown)
+            Assert.Equal({"EE = 1"}, Lines())
+            Assert.True(f.pnlPgmmgAssistant.Visible)
+        Finally
+            EditorAssistant()
+        End Try
+    End Sub
+
+    ' User variables declared, and printed with a text and the first variable of the list.
     <Fact>
     Public Sub VariableAndPrintDialogsPutTheirLinesInTheProgram()
         Dim f As MT.frmVELLENOTerminal = EditorAssistant()
@@ -220,7 +235,7 @@ Public Class AssistantTests
         Answering(Of MT.frmLocalUserVar)(f.btnDeclareVar, Sub(d) d.txtName.Text = "C1", "btnSet")
         Answering(Of MT.frmPrint)(f.btnPrint, Sub(d)
                                                   d.txtText.Text = "Speed"
-                                                  d.cboVariable.Text = "V1"
+                                                  d.cboVariable.SelectedIndex = 0
                                               End Sub, "btnSet")
         Assert.Equal({"VA V1 = 100", "VA C1 = 0", "PR ""Speed"", V1"}, Lines())
     End Sub
@@ -245,11 +260,16 @@ Public Class AssistantTests
         Application.DoEvents()
     End Sub
 
-    ' With the terminal active and joined to the controller stand-in, the dialogs' commands go to
-    ' the controller: a variable declared and set, the encoder switched off, then both printed.
+    ' With the terminal active (maximized) and joined to the controller stand-in, the dialogs'
+    ' commands go to the controller: a variable the program declares too declared and set there,
+    ' the encoder switched off, then both printed.
     <Fact>
     Public Sub WithTheTerminalActiveTheCommandsReachTheController()
         Dim f As MT.frmVELLENOTerminal = EditorAssistant()
+        Answering(Of MT.frmGlobalUserVars)(f.btnUserVariables, Sub(d)
+                                                                   d.txtName.Text = "V7"
+                                                                   d.txtValue.Text = "1"
+                                                               End Sub, "btnSet")
         f.mnuAssistant.PerformClick()
         Dim t As MT.userctlTerminal = MT.NT(1).CTLt
         MakeActive(MT.NT(1), t.vellenoComm.rtfTerm, 2, MT.CTLe(Doc).rtbEditor)
@@ -270,20 +290,24 @@ Public Class AssistantTests
         answer.Dispose()
         Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         Try
+            MT.NT(1).WindowState = FormWindowState.Maximized
             f.mnuAssistant.PerformClick()
             Assert.True(f.gbVariables.Visible)
             Answering(Of MT.frmGlobalUserVars)(f.btnUserVariables, Sub(d)
                                                                        d.txtName.Text = "V7"
                                                                        d.txtValue.Text = "250"
-                                                                   End Sub, "btnSet")
+                                                                   End Sub, "btnSet", "btnCancel")
             Answering(Of MT.frmEncoder)(f.btnEncoder, Sub(d) d.ckbEncoder.Checked = False, "btnSet")
             Answering(Of MT.frmPrint)(f.btnVarPrint, Sub(d) d.cboVariable.Text = "V7", "btnSet")
             Answering(Of MT.frmPrint)(f.btnVarPrint, Sub(d) d.cboVariable.Text = "Ee", "btnSet")
             Dim shown As Func(Of String) = Function() t.vellenoComm.rtfTerm.Text.Replace(vbCr, "")
             Assert.True(WaitFor(Function() shown().Contains("Pr EE" & vbLf & "0" & vbLf)), shown())
             Assert.Contains("Va V7 = 250" & vbLf & ">Ee = 0" & vbLf & ">Pr V7" & vbLf & "250" & vbLf, shown())
-            Assert.Empty(Lines())
+            Assert.Equal({"VA V7 = 1"}, Lines())
+            Assert.Equal(1, MT.CTLe(Doc).iGlobalUV_Ct)
+            Assert.Empty(Boxes)
         Finally
+            MT.NT(1).WindowState = FormWindowState.Normal
             Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         End Try
     End Sub

@@ -56,7 +56,7 @@ Public Class CommPortTests
         Term.Output = "PR X" & vbCr
         Assert.True(WaitFor(Function() Lines(Term.ctlText).Contains("PR X" & vbLf & "5" & vbLf & ">")), Term.ctlText)
 
-        Term.AutoProcess = SerComm.VELLENO_AUTOPROCESS.BOTH
+        Term.AutoProcess = 1        ' keys only: the bytes received wait for LineInput
         Term.RTimeOut = 2000
         Term.Output = "PR Y" & vbCr
         Assert.Equal("PR Y" & vbCr, Term.LineInput)
@@ -67,6 +67,21 @@ Public Class CommPortTests
     Private Shared Function Lines(text As String) As String
         Return text.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf) ' Mono's box keeps the CR
     End Function
+
+    ' C3: with AutoProcess 3 (keys and Comm.) the control shows the replies itself, as the
+    ' README's example does.
+    <Fact>
+    Public Sub WithCommInAutoProcessTheRepliesAreShown()
+        Term.TerminalVisible = True
+        Term.ScrollRows = 100
+        Term.CommPort = 7
+        Term.PortOpen = True
+        Term.AutoProcess = 3
+        Term.Output = "X=5" & vbCr
+        Term.Output = "PR X" & vbCr
+        Assert.True(WaitFor(Function() Lines(Term.ctlText).Contains("PR X" & vbLf & "5" & vbLf & ">")), Term.ctlText)
+        Term.PortOpen = False
+    End Sub
 
     ' C3: text and escape sequences shown in the terminal window; typed keys go to the port.
     <Fact>
@@ -148,7 +163,7 @@ Public Class CommPortTests
         Assert.Equal("Y one  " & vbLf & "Z two" & vbLf & "tWhree", Lines(Term.ctlText))
 
         Term.CommPort = 7
-        Term.AutoProcess = SerComm.VELLENO_AUTOPROCESS.KEYBOARD
+        Term.AutoProcess = 1
         Term.PortOpen = True
         Term.Output = "X=5" & vbCr
         Assert.True(WaitFor(Function() Term.InBufferCount >= 6))

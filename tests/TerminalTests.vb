@@ -239,6 +239,17 @@ Public Class TerminalTests
         IO.File.Delete(file)
     End Sub
 
+    ' T6: a click into the terminal (its box gets the focus) makes it the active window, which
+    ' Capture, Find Comm Settings and the assistant act on.
+    <Fact>
+    Public Sub AClickIntoTheTerminalMakesItTheActiveWindow()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        MT.CTLe(f.MdiChildren.OfType(Of MT.frmEdit).First().iDocCt).rtbEditor.Focus()
+        Assert.True(WaitFor(Function() MT.ActiveWindow.Type = 1 And Not f.mnuCapture.Enabled))
+        MT.NT(1).CTLt.vellenoComm.rtfTerm.Focus()
+        Assert.True(WaitFor(Function() MT.ActiveWindow.Type = 2 And f.mnuCapture.Enabled And MT.iActiveCom = 1))
+    End Sub
+
     ' T4: View > Find Comm Settings finds a controller in party and checksum mode (the stand-in on
     ' Com10, started so) at the first baud it tries, and Accept applies it to the terminal.
     <Fact>

@@ -1701,8 +1701,9 @@ WriteDisp_Error:
     Event OnComm(ByVal iEvent As Integer, ByVal iEventType As Integer)
     Private Sub SerPort_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerPort.DataReceived
         ' The Integer converts to True for any nonzero mode, so DATA_RECEIVED is raised only while
-        ' AutoProcess is NONE. The event arrives on a secondary thread, so handlers that show data
-        ' must go through Disp.
+        ' AutoProcess is NONE; with 2 (Comm.) or 3 (Both) the control shows what it receives. The
+        ' event arrives on a secondary thread, so handlers that show data must go through Disp.
+        If _iAutoProcess >= 2 Then Disp = Input
         If _iAutoProcess Then Exit Sub
 
         RaiseEvent OnComm(DATA_RECEIVED, e.EventType)

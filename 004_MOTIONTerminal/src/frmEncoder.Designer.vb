@@ -115,7 +115,7 @@
         'frmEncoder
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.ClientSize = New System.Drawing.Size(197, 155)
+        Me.ClientSize = New System.Drawing.Size(197, 179)
         Me.ControlBox = False
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.txtLabel)

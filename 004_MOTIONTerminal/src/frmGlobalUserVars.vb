@@ -20,7 +20,7 @@ Public Class frmGlobalUserVars
     Private Sub txtName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtName.TextChanged
         ' A new variable takes a name of the label form that nothing in the program has yet.
         With txtName
-            If .Text.Length > 0 AndAlso bTestLabel(.Text.ToUpper) AndAlso wFindLabel(.Text.ToUpper, True, DummyUV, ANSI_Win(iActiveCom).Device, iActiveDoc).Table = 0 Then
+            If .Text.Length > 0 AndAlso bTestLabel(.Text.ToUpper) AndAlso wFindLabel(.Text.ToUpper, AssistantTypes.WinTyp <> 2, DummyUV, ANSI_Win(iActiveCom).Device, iActiveDoc).Table = 0 Then
                 iValid = iValid Or 2
                 .ForeColor = Color.Blue
             Else
@@ -44,12 +44,15 @@ Public Class frmGlobalUserVars
 
     Private Sub btnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSet.Click
         If iValid = 7 Then
-            ' The variable joins the program's GlobalUV user variables, which the other dialogs list.
-            With CTLe(iActiveDoc)
-                .iGlobalUV_Ct += 1
-                ReDim Preserve .GlobalUV(.iGlobalUV_Ct)
-                .GlobalUV(.iGlobalUV_Ct) = New USER_VAR With {.UV_Name = txtName.Text.ToUpper, .UV_Value = txtValue.Text, .UV_Comment = txtComment.Text}
-            End With
+            ' The variable joins the program's GlobalUV user variables, which the other dialogs list;
+            ' one sent to the terminal stays the controller's.
+            If AssistantTypes.WinTyp <> 2 Then
+                With CTLe(iActiveDoc)
+                    .iGlobalUV_Ct += 1
+                    ReDim Preserve .GlobalUV(.iGlobalUV_Ct)
+                    .GlobalUV(.iGlobalUV_Ct) = New USER_VAR With {.UV_Name = txtName.Text.ToUpper, .UV_Value = txtValue.Text, .UV_Comment = txtComment.Text}
+                End With
+            End If
             MakeLoad_Cmd("Va " + txtName.Text.ToUpper + " = " + txtValue.Text, txtComment.Text, True, False)
             Me.Dispose()
         Else

@@ -28,7 +28,7 @@ Public Class frmPrint
         Dim cboDevice As New ComboBox
         FillVars(cboDevice, If(AssistantTypes.WinTyp = 2, ANSI_Win(iActiveCom).Device, Doc_Win(iActiveDoc).Device))
         cboVariable.Items.AddRange(cboDevice.Items.Cast(Of Object).ToArray())
-        cboVariable.Text = ""
+        cboVariable.SelectedIndex = -1
     End Sub
 
     Private Sub txtLabel_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtLabel.LostFocus

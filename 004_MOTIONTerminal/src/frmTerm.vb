@@ -74,6 +74,7 @@ Public Class frmTerm
         Me.Left = ANSI_Win(iComCt).Window.Left
         Me.Size = New Size(ANSI_Win(iComCt).Window.Width, ANSI_Win(iComCt).Window.Height)
         Me.Controls.Add(CTLt)
+        AddHandler CTLt.vellenoComm.GotFocus, AddressOf frmTerm_GotFocus ' Mono does not activate the window on a click in it
         CTLt.Size = Me.ClientSize
         Me.Show()
         ' Resize is ignored until here, so the size and position applied while loading never

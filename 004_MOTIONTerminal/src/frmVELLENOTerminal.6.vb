@@ -16,7 +16,7 @@ Partial Public Class frmVELLENOTerminal
       ' Any failing step is skipped, and the rest of the menu setup still runs.
       On Error Resume Next
 
-      If AssistantTypes.WinTyp <> ActiveWindow.Type Or AssistantTypes.DrvTyp <> ActiveWindow.Type Then
+      If AssistantTypes.WinTyp <> ActiveWindow.Type Or AssistantTypes.DrvTyp <> If(ActiveWindow.Type = WINDOWTYPE.TYPE_DOCS, Doc_Win(ActiveWindow.Pointer).Device, ANSI_Win(ActiveWindow.Pointer).Device) Then
          pnlPgmmgAssistant.Visible = False
          pnlConfigAssistant.Visible = False
          mnuAssistant.Checked = False
