@@ -202,18 +202,21 @@ Public Class EthernetToolsTests
         frmTraffic.Close()
     End Sub
 
-    ' E22: File > Download user pgm. (factory item) sends the chosen program to the unit's MCode port.
+    ' E22: File > Download user pgm. (factory item), from the Config tab where Connect lands, sends
+    ' the chosen program to the unit's MCode port with no error box; L then lists just its lines.
     <Fact>
     Public Sub DownloadsAUserProgram()
         Dim file As String = Path.Combine(Folder, "move.mxt")
         IO.File.WriteAllLines(file, {"PG 100", "MOVR 2000", "E", "PG"})
         Connect()
-        Main.tabMain.SelectedIndex = modEthernet.TABSEM_IDX
         Main.rtxtComWin.Text = ""
         Main.DownloadUserPgmToolStripMenuItem.Visible = True ' as -f shows it
         Answering({"Open"}, AddressOf Main.DownloadUserPgmToolStripMenuItem.PerformClick, file)
         Assert.True(WaitFor(Function() Main.rtxtComWin.Text.Contains("MOVR 2000")), Main.rtxtComWin.Text)
         Assert.Equal({"Select Application to Download"}, Dialogs)
+        Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each key As Char In "L" & vbCr : onKeyPress.Invoke(Main.txtLineCmd, {New KeyPressEventArgs(key)}) : Next
+        Assert.True(WaitFor(Function() Main.rtxtComWin.Text.EndsWith("L" & vbLf & ">" & vbLf & "100 MOVR 2000" & vbLf & "101 E" & vbLf & ">")), Main.rtxtComWin.Text)
         Disconnect()
     End Sub
 
@@ -241,11 +244,11 @@ Public Class EthernetToolsTests
         Return "S" & type & (hex.Length \ 2 + 1).ToString("X2") & hex & (Not sum And 255).ToString("X2")
     End Function
 
-    ''' <summary>A firmware file for the unit's hardware (S0 header as the program checks it) whose image holds the version.</summary>
+    ''' <summary>A firmware file for the unit's hardware (S0 header as the program checks it) whose image, in three records, holds "@VER" across them.</summary>
     Private Function Firmware(name As String, version As String) As String
         Dim file As String = Path.Combine(Folder, name)
         Dim data As String = String.Concat(Text.Encoding.ASCII.GetBytes("@VER" & version & " image").Select(Function(b) b.ToString("X2")))
-        IO.File.WriteAllText(file, SRecord("0", "0000" & "4B36342E73726563") & vbCrLf & SRecord("1", "1000" & data) & vbCrLf & SRecord("9", "0000") & vbCrLf)
+        IO.File.WriteAllText(file, SRecord("0", "0000" & "4B36342E73726563") & vbCrLf & SRecord("1", "1000" & data.Substring(0, 2)) & vbCrLf & SRecord("1", "1001" & data.Substring(2, 4)) & vbCrLf & SRecord("1", "1003" & data.Substring(6)) & vbCrLf & SRecord("9", "0000") & vbCrLf)
         Return file
     End Function
 
@@ -299,6 +302,22 @@ Public Class EthernetToolsTests
             Assert.True(WaitFor(Function() Main.txtAppVer.Text = strVer))
         Next
         Assert.Equal({"File transfer enable.", "Select Firmware File to Download", "File transfer enable.", "Select Firmware File to Download"}, Dialogs)
+        Disconnect()
+    End Sub
+
+    ' E17: Rx Upgrade with a code the program does not name is refused with the program's
+    ' message, and the unit keeps its version.
+    <Fact>
+    Public Sub RxUpgradeWithAWrongCodeIsRefused()
+        Connect()
+        Dim strVer As String = Main.txtAppVer.Text
+        WaitFor(Function() False, 0.5)
+        Main.tabMain.SelectedIndex = modEthernet.TABTEST_IDX
+        Answering({"OK", "Open"}, AddressOf Main.cmdRxUpgrade.PerformClick, Firmware("rx.srec", "1.6.0.0"), "1234567")
+        Assert.Contains("Verify version/file name", Dialogs) ' the "Incorrect unlock code error!" box
+        Main.txtAppVer.Text = ""
+        Main.cmdReadAppVer.PerformClick()
+        Assert.True(WaitFor(Function() Main.txtAppVer.Text = strVer))
         Disconnect()
     End Sub
 End Class
