@@ -102,6 +102,16 @@ Public Class EthernetConfigTests
         Assert.True(WaitFor(Function() Main.rtxtComWin.Text = "X=5" & vbLf & ">PR X" & vbLf & "5" & vbLf & ">"), Main.rtxtComWin.Text)
     End Sub
 
+    ' E13: a Backspace typed in the Port tab's line drops the character before it, so a corrected
+    ' command is answered.
+    <Fact>
+    Public Sub PortTabTerminalTakesACorrectedCommand()
+        Connect("503", modEthernet.TABSEM_IDX)
+        TypeLine("Y=7")
+        TypeLine("PR YX" & vbBack)
+        Assert.True(WaitFor(Function() Main.rtxtComWin.Text.EndsWith(vbLf & "7" & vbLf & ">")), Main.rtxtComWin.Text)
+    End Sub
+
     ' E13: the gateway baud sync (View > Gateway Sync) shows the baud the unit reports.
     <Fact>
     Public Sub GatewaySyncShowsTheBaud()
@@ -204,7 +214,8 @@ Public Class EthernetConfigTests
     End Sub
 
     ' E14: an FC16 write of two registers is read back by FC3; FC5 sets a coil that FC1 reads;
-    ' FC2 goes with the I/O transaction id; device identification shows the unit's objects.
+    ' FC2 goes with the I/O transaction id and reads the unit's inputs; device identification
+    ' shows the unit's objects.
     <Fact>
     Public Sub ModbusRegistersCoilsAndDeviceIdentification()
         Connect("502", modEthernet.TABMODBUS_IDX)
@@ -222,7 +233,7 @@ Public Class EthernetConfigTests
         ModbusClick(Main.cmdWriteCoil, "0x5")
         ModbusClick(Main.cmdDiscInputs, "0x2")
         Assert.StartsWith("TransID:0x09;", Main.txtRcvData.Text)
-        Assert.Equal("0 dec.", Main.txtIN.Text)
+        Assert.Equal("5 dec.", Main.txtIN.Text) ' the inputs the unit started with
         ' The coil read-back controls are hidden in the designer: FC1 from the Manual tab.
         Main.tabMain.SelectedIndex = modEthernet.TABMANUAL_IDX
         SetBoxes({Main.txtMBAP0, Main.txtMBAP1, Main.txtMBAP2, Main.txtMBAP3, Main.txtPDU_00, Main.txtPDU_01, Main.txtPDU_02, Main.txtPDU_03, Main.txtPDU_04}, "1 0 6 1 1 0 0 0 4")
@@ -367,5 +378,17 @@ Public Class EthernetConfigTests
         TypeLine("PR EE")
         Assert.True(WaitFor(Function() Main.rtxtComWin.Text = "4" & vbLf), Main.rtxtComWin.Text)
         TypeLine("EM=0")
+    End Sub
+
+    ' E16: an encoder that shows only some of its four states (the controller's ENCODER=9) fails the remap.
+    <Fact>
+    Public Sub EncoderRemapReportsAFailingEncoder()
+        Connect("503", modEthernet.TABSEM_IDX)
+        TypeLine("EM=2")
+        TypeLine("ENCODER=9")
+        Dim boxes As List(Of String) = Answering(AddressOf Main.mnuLMDremap.PerformClick, "OK")
+        TypeLine("ENCODER=15")
+        TypeLine("EM=0")
+        Assert.Equal("Encoder Remap Utility: Failed to remap!" & vbNewLine & "Consult factory.", boxes.Last())
     End Sub
 End Class

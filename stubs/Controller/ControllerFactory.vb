@@ -1,14 +1,15 @@
 ' The controller stand-in's factory side, for part 004's drive tools (a part of Controller.vb):
 ' the values a drive holds from the factory (options R1, part and serial number PN and SN, its
 ' motion settings, firmware version VR, motor PWM values PW, error ER), the encoder remap (FT=16
-' leaves its phase counts in R1), relative moves (MR n) and save (S), and the boot loader's own
+' leaves its phase counts in R1 for FT mode 16), relative moves (MR n) and save (S), and the boot loader's own
 ' commands in the upgrade mode of Upgrade.vb. There Ctrl-C answers $, and each line is echoed with
 ' its CR before the answer, ACK XON CR LF:
 '   :VELLENOInc         opens the boot loader
 '   ::c  ::v  ::s       then the boot version (hex text), the firmware version (binary, low byte
-'                       first) or the serial number
+'                       first) or, after CR LF, the serial number
 '   ::e  ::E26,33       erase: the records kept so far are dropped
-'   S...                an S-record, kept: an S3 record at FFFF7FB8 holds the drive type (5
+'   S...                an S-record whose count and checksum fit, kept (NAK XON CR LF refuses
+'                       any other): an S3 record at FFFF7FB8 holds the drive type (5
 '                       letters), one at FFFF7FC0 the version (low byte first); S7 ends the mode
 '                       and the drive runs the new firmware (PR VR)
 Imports System.IO
@@ -32,17 +33,28 @@ Partial Module Controller
     End Sub
 
     ''' <summary>
-    ''' The remap (FT=16) measures the encoder's phases and leaves their counts in R1; MR n moves
+    ''' The remap (FT=16) measures the encoder's phases and leaves their counts in R1.16; MR n moves
     ''' the position P by n and S saves (True: nothing more to answer).
     ''' </summary>
     Function FactoryCommand(cmd As String) As Boolean
-        If cmd.Replace(" ", "").Equals("FT=16", StringComparison.OrdinalIgnoreCase) Then Values("R1") = "P: 13 M: 14 A: 0"
+        If cmd.Replace(" ", "").Equals("FT=16", StringComparison.OrdinalIgnoreCase) Then Values("R1.16") = RemapCounts()
         If cmd.Equals("S", StringComparison.OrdinalIgnoreCase) Then Return True
         If Not cmd.StartsWith("MR ", StringComparison.OrdinalIgnoreCase) Then Return False
         Dim p As String = Nothing
         Values.TryGetValue("P", p)
         Values("P") = CStr(CLng(Val(p)) + CLng(Val(cmd.Substring(3))))
         Return True
+    End Function
+
+    ''' <summary>
+    ''' The remap's result: the motor turns one revolution each way and back to its start (A: 0),
+    ''' and P (plus) and M (minus) are the set of the four encoder states (bits 1, 2, 4, 8) it saw,
+    ''' all four (15) from a sound encoder; the start argument ENCODER=n gives an encoder that shows
+    ''' only the states n (e.g. 9: a stuck phase), which fails the remap.
+    ''' </summary>
+    Function RemapCounts() As String
+        Dim seen As Integer = If(Values.ContainsKey("ENCODER"), CInt(Val(Values("ENCODER"))), 15) And 15
+        Return "P: " & seen & " M: " & seen & " A: 0"
     End Function
 
     ''' <summary>Ctrl-C drops the line typed so far; the boot loader answers it with $.</summary>
@@ -59,9 +71,16 @@ Partial Module Controller
             Case "::e" : Records.Clear() : Return ack
             Case "::c" : Return vbCr & "00060000" & ack
             Case "::v" : Return vbCr & ChrW(FwMajor And 255) & ChrW(FwMajor >> 8) & ChrW(FwMinor And 255) & ChrW(FwMinor >> 8) & ack
-            Case "::s" : Return vbCr & Values("SN") & ack
+            Case "::s" : Return vbCrLf & Values("SN") & ack
         End Select
         If Not cmd.StartsWith("S") Then Return Nothing
+        Dim rec As New List(Of Integer)
+        If RegularExpressions.Regex.IsMatch(cmd, "^S[0-9]([0-9A-Fa-f]{2})+$") Then
+            For i As Integer = 2 To cmd.Length - 2 Step 2
+                rec.Add(Convert.ToInt32(cmd.Substring(i, 2), 16))
+            Next
+        End If
+        If rec.Count < 2 OrElse rec.Count <> rec(0) + 1 OrElse (rec.Sum() And &HFF) <> &HFF Then Return ChrW(21) & ChrW(17) & vbCrLf
         Records.Add(cmd)
         If cmd.StartsWith("S3") AndAlso cmd.Length >= 22 Then
             Select Case cmd.Substring(4, 8)

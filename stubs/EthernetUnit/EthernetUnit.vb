@@ -1,5 +1,6 @@
 ' Stand-in for the Ethernet fieldbus unit that 002_EthernetInterface configures. It listens on
-' one address (default 127.0.0.1, first argument) and holds its settings in memory:
+' one address (default 127.0.0.1, first argument) and holds its settings in memory; its discrete
+' inputs start as the second argument gives them, in hex (bit 0 = input 1; default 0):
 '   TCP 502  Modbus/TCP server: holding registers (FC3, FC6, FC16), coils (FC1, FC5), discrete
 '            inputs (FC2), device identification (FC 0x2B/0x0E); other codes get exception 1.
 '   TCP 503  the unit's byte commands: version (@VER), stack error and SPI mode (SKE, SPIr, SPI0/1),
@@ -70,6 +71,8 @@ Module EthernetUnit
     Sub Main(args As String())
         Dim addr As IPAddress = IPAddress.Parse(If(args.Length > 0, args(0), "127.0.0.1"))
         Ip = addr.GetAddressBytes()
+        Dim bits As Long = CLng("&H" & If(args.Length > 1, args(1), "0"))
+        For i As Integer = 0 To 31 : Inputs(i) = ((bits >> i) And 1) = 1 : Next
         Controller.Factory() ' the controller behind the unit holds a drive's factory values
         Listen(addr, 502, AddressOf Modbus)
         Listen(addr, 503, AddressOf Command)
@@ -327,12 +330,12 @@ Module EthernetUnit
 
     ''' <summary>
     ''' MCode text: the controller echoes each character and answers each line at its carriage
-    ''' return, then prompts; with EM set to other than 0 only the answers come back. ESC drops
-    ''' the line. The unit answers its own I/O setup lines (IoSetup).
+    ''' return, then prompts; with EM set to other than 0 only the answers come back. ESC or ^C drops
+    ''' the line, Backspace the character before it. The unit answers its own I/O setup lines (IoSetup).
     ''' </summary>
     Function Terminal(p As Byte()) As Byte()
         Dim out As New StringBuilder
-        Dim quiet As Boolean = Val(Controller.Answer("PR EM")) <> 0
+        Dim quiet As Boolean = Val(Controller.PrintList("EM")) <> 0
         For Each b As Byte In p
             If b = 13 Then
                 Dim cmd As String = Line.ToString().Trim()
@@ -340,11 +343,11 @@ Module EthernetUnit
                 If answer Is Nothing Then answer = Controller.Answer(cmd)
                 out.Append(If(quiet, answer, vbCrLf & answer & ">"))
                 Line.Clear()
-                quiet = Val(Controller.Answer("PR EM")) <> 0
-            ElseIf b = 27 Then
+                quiet = Val(Controller.PrintList("EM")) <> 0
+            ElseIf b = 27 Or b = 3 Then
                 Line.Clear()
             ElseIf b <> 10 And b <> 0 Then
-                Line.Append(ChrW(b))
+                If b = 8 Then Line.Length = Math.Max(0, Line.Length - 1) Else Line.Append(ChrW(b))
                 If Not quiet Then out.Append(ChrW(b))
             End If
         Next
