@@ -132,8 +132,11 @@ Public Class TerminalTests
     End Function
 
     ' Typed keys as the terminal box gets them: Enter as a key down, the rest as characters.
+    ' Keys come a little apart, as typed: a reply that arrives while the program checks its
+    ' Ethernet connection before a send is taken for a closed one (ClientSocket.IsConnected).
     Private Shared Sub Type(t As MT.userctlTerminal, text As String)
         For Each c As Char In text
+            Threading.Thread.Sleep(30)
             If c = vbCr Then
                 Raise(t.vellenoComm.rtfTerm, "OnKeyDown", New KeyEventArgs(Keys.Return))
             Else
