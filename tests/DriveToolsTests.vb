@@ -162,6 +162,17 @@ Public Class DriveToolsTests
     End Sub
 
     ' An S3 record: count, address, data and the checksum that completes them.
+    ''' <summary>The controller's replies to the commands, read as the remap reads them (input mode 6).</summary>
+    Private Shared Function Replies(t As MT.userctlTerminal, ParamArray commands As String()) As String
+        t.iInputMode = 6
+        t.strReMap_Response = ""
+        For Each c As String In commands
+            t.Send_To_Comm(c & vbCr, True)
+        Next
+        t.iInputMode = 1
+        Return t.strReMap_Response
+    End Function
+
     Private Shared Function S3(addr As UInteger, data As Byte()) As String
         Dim b As New List(Of Byte) From {CByte(data.Length + 5)}
         b.AddRange(BitConverter.GetBytes(addr).Reverse())
@@ -221,11 +232,7 @@ Public Class DriveToolsTests
         Assert.Equal("Done", u.btnUpgrade.Text)
         u.btnUpgrade.PerformClick()
         Assert.True(u.IsDisposed)
-        t.iInputMode = 6
-        t.strReMap_Response = ""
-        t.Send_To_Comm("pr vr" & vbCr, True)
-        t.iInputMode = 1
-        Assert.Contains("LMDxM 5.012", t.strReMap_Response)
+        Assert.Contains("LMDxM 5.012", Replies(t, "pr vr"))
     End Sub
 
     ' T13: a record whose checksum is wrong (the version's) is refused by the boot loader: the
@@ -244,11 +251,7 @@ Public Class DriveToolsTests
         Assert.Equal("Retry", u.btnUpgrade.Text)
         u.btnCancel.PerformClick()
         Terminal().Send_To_Comm("S70500000000FA" & vbCr, True)
-        t.iInputMode = 6
-        t.strReMap_Response = ""
-        t.Send_To_Comm("pr vr" & vbCr, True)
-        t.iInputMode = 1
-        Assert.DoesNotContain("5.013", t.strReMap_Response)
+        Assert.DoesNotContain("5.013", Replies(t, "pr vr"))
     End Sub
 
     ' T13: a file with no records is refused with a box, and the dialog ends as the menu shows it
@@ -328,13 +331,9 @@ Public Class DriveToolsTests
         Assert.Equal("Position: 250", s.lblPos.Text)
         s.btnSet.PerformClick()
         s.Dispose()
-        t.iInputMode = 6
-        t.strReMap_Response = ""
-        t.Send_To_Comm("pr ms" & vbCr, True)
-        t.Send_To_Comm("pr p" & vbCr, True)
-        t.iInputMode = 1
-        Assert.Contains("pr ms" & vbCrLf & "128" & vbCrLf, t.strReMap_Response)
-        Assert.Contains("pr p" & vbCrLf & "0" & vbCrLf, t.strReMap_Response)
+        Dim answers As String = Replies(t, "pr ms", "pr p")
+        Assert.Contains("pr ms" & vbCrLf & "128" & vbCrLf, answers)
+        Assert.Contains("pr p" & vbCrLf & "0" & vbCrLf, answers)
     End Sub
 
     ' T19: an encoder that shows only some of its four states (the stand-in's ENCODER=9) fails the remap.
