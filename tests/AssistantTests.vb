@@ -254,12 +254,6 @@ Public Class AssistantTests
         End Try
     End Sub
 
-    ' A protected event raiser of a control or item (OnDoubleClick, OnActivated, ...).
-    Private Shared Sub Raise(target As Object, name As String, e As EventArgs)
-        target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
-        Application.DoEvents()
-    End Sub
-
     ' With the terminal active (maximized) and joined to the controller stand-in, the dialogs'
     ' commands go to the controller: a variable the program declares too declared and set there,
     ' the encoder switched off, then both printed.
@@ -276,18 +270,7 @@ Public Class AssistantTests
         Assert.Equal(2, MT.ActiveWindow.Type)
         ' The port is opened anew on this class's stand-in, as its settings dialog chooses it.
         If MT.ANSI_Win(1).Connected Then Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
-        Dim answer As New Timer With {.Interval = 200}
-        AddHandler answer.Tick, Sub()
-                                    Dim d As MT.frmCommSettings = MT.My.MyProject.Forms.frmCommSettings
-                                    If d.Visible Then
-                                        answer.Stop()
-                                        d.cboPort.SelectedItem = "COM15"
-                                        d.btnOK.PerformClick()
-                                    End If
-                                End Sub
-        answer.Start()
-        Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
-        answer.Dispose()
+        ChooseTerminalPort(t, "COM15")
         Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         Try
             MT.NT(1).WindowState = FormWindowState.Maximized

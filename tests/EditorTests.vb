@@ -184,12 +184,6 @@ Public Class EditorTests
         Assert.False(f.mnuErrList.Checked)
     End Sub
 
-    ' A protected event raiser of a control or item (OnDoubleClick, ...).
-    Private Shared Sub Raise(target As Object, name As String, e As EventArgs)
-        target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
-        Application.DoEvents()
-    End Sub
-
     Private Shared iPortBefore As Integer
 
     ' The first terminal's port opened afresh on port 9, where the class fixture put the stand-in.
@@ -198,20 +192,7 @@ Public Class EditorTests
         iPortBefore = MT.ANSI_Win(1).Port
         MainWindow()
         If MT.ANSI_Win(1).Connected Then Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
-        Dim answer As New Timer With {.Interval = 200}
-        AddHandler answer.Tick, Sub()
-                                    Dim d As MT.frmCommSettings = MT.My.MyProject.Forms.frmCommSettings
-                                    If d.Visible Then
-                                        answer.Stop()
-                                        d.cboPort.SelectedItem = "COM9"
-                                        d.btnOK.PerformClick()
-                                    End If
-                                End Sub
-        If MT.ANSI_Win(1).Port <> 9 Then          ' (its OK stays disabled while nothing changes)
-            answer.Start()
-            Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
-        End If
-        answer.Dispose()
+        If MT.ANSI_Win(1).Port <> 9 Then ChooseTerminalPort(t, "COM9") ' (its OK stays disabled while nothing changes)
         Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         Assert.True(MT.ANSI_Win(1).Connected, t.tsslPortSettings.Text)
         Return t

@@ -39,4 +39,26 @@ Public Module StandIns
         Loop
         Return True
     End Function
+
+    ''' <summary>Calls a control's protected event method (OnDoubleClick, ...), as the user's action does.</summary>
+    Public Sub Raise(target As Object, name As String, e As EventArgs)
+        target.GetType().GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Opens a 004 terminal's settings from its status bar and chooses the port there (OK).</summary>
+    Public Sub ChooseTerminalPort(t As MOTION_Terminal.userctlTerminal, port As String)
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    Dim d As MOTION_Terminal.frmCommSettings = MOTION_Terminal.My.MyProject.Forms.frmCommSettings
+                                    If d.Visible Then
+                                        answer.Stop()
+                                        d.cboPort.SelectedItem = port
+                                        d.btnOK.PerformClick()
+                                    End If
+                                End Sub
+        answer.Start()
+        Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        answer.Dispose()
+    End Sub
 End Module

@@ -99,12 +99,6 @@ Public Class TerminalTests
         Directory.Delete(strStart, True)
     End Sub
 
-    ' A protected event raiser of a control or item (OnDoubleClick, OnKeyPress, ...).
-    Private Shared Sub Raise(target As Object, name As String, e As EventArgs)
-        target.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {e.GetType()}, Nothing).Invoke(target, {e})
-        Application.DoEvents()
-    End Sub
-
     ' Answers the terminal settings dialog that open() shows: change() sets its controls, then Set.
     Private Shared Sub Settings(change As Action(Of MT.frmCommSettings), open As Action)
         Dim answer As New Timer With {.Interval = 200}

@@ -123,7 +123,8 @@ Module Controller
                                   "A=1000000 D=1000000 MT=0 EE=0 VI=1000 VM=768000 V=0 MV=0 VC=0 SL=0 VF=100 FE=0 FM=2 CM=0 CI=0 ID=0 DD=0 " &
                                   "SD=0 IT=25,30 EA=1 IA=0 AO=8 SP=1 WT=80 AS=0 EL=1000 CB=1 LL=0 LD=102400 LG=102400 MU=0 MF=768000 " &
                                   "TQ=25 T=0 TS=2500000 LT=2000 LR=0 ST=0 AF=4095 AC=0 AD=0 AA=1 AM=0 AI=0 VT=24 ER=0 FX=0 MM=1").Split(" "c)
-            If Not {"VR", "PN", "SN"}.Contains(kv.Substring(0, kv.IndexOf("="c))) OrElse Not Values.ContainsKey(kv.Substring(0, kv.IndexOf("="c))) Then Values(kv.Substring(0, kv.IndexOf("="c))) = kv.Substring(kv.IndexOf("="c) + 1)
+            Dim name As String = kv.Substring(0, kv.IndexOf("="c))
+            If Not (Values.ContainsKey(name) AndAlso {"VR", "PN", "SN"}.Contains(name)) Then Values(name) = kv.Substring(kv.IndexOf("="c) + 1)
         Next
     End Sub
 
