@@ -66,6 +66,14 @@ Public Class EthernetToolsTests
         Assert.True(WaitFor(Function() Main.txtAppVer.Text <> ""))
     End Sub
 
+    ''' <summary>Connects, or reads the version again, and waits for the replies that follow the version reply,
+    ''' which are read on the Config tab; the SPI mode's, the last, shows the legacy mode menu.</summary>
+    Private Sub ReadVersion(read As Action)
+        Main.mnuEIPPNIOLegacyMode.Available = False
+        read()
+        Assert.True(WaitFor(Function() Main.mnuEIPPNIOLegacyMode.Available))
+    End Sub
+
     ''' <summary>Disconnects and waits for the closed socket's report (it clears btnRstDrive).</summary>
     Private Sub Disconnect()
         Main.cmdConnect.PerformClick()
@@ -142,7 +150,7 @@ Public Class EthernetToolsTests
 
     ''' <summary>Connects again once the closed socket's pending receive has reported.</summary>
     Private Sub Reconnect()
-        Assert.Equal("Connect", Main.cmdConnect.Text)
+        Assert.True(WaitFor(Function() Main.cmdConnect.Text = "Connect"))
         WaitFor(Function() False, 1)
         Connect()
     End Sub
@@ -292,14 +300,13 @@ Public Class EthernetToolsTests
     ' unit whose version reply marks block firmware (as that image's does), as the file's own bytes.
     <Fact>
     Public Sub RxUpgradeSendsRecordsThenRawBlocks()
-        Connect()
+        ReadVersion(AddressOf Connect)
         For Each strVer As String In {"2.5.0.1", "2.4.0.4"}
-            WaitFor(Function() False, 0.5) ' the version reply's follow-ups are read on the Config tab
             Main.tabMain.SelectedIndex = modEthernet.TABTEST_IDX
             Answering({"OK", "Open"}, AddressOf Main.cmdRxUpgrade.PerformClick, Firmware("rx.srec", strVer & If(strVer = "2.5.0.1", ChrW(7), "")), "3653900")
             WaitFor(Function() False, 0.5) ' the last block's acknowledgement, which nothing waits for, comes alone
-            Main.cmdReadAppVer.PerformClick()
-            Assert.True(WaitFor(Function() Main.txtAppVer.Text = strVer))
+            ReadVersion(AddressOf Main.cmdReadAppVer.PerformClick)
+            Assert.Equal(strVer, Main.txtAppVer.Text)
         Next
         Assert.Equal({"File transfer enable.", "Select Firmware File to Download", "File transfer enable.", "Select Firmware File to Download"}, Dialogs)
         Disconnect()
@@ -309,9 +316,8 @@ Public Class EthernetToolsTests
     ' message, and the unit keeps its version.
     <Fact>
     Public Sub RxUpgradeWithAWrongCodeIsRefused()
-        Connect()
+        ReadVersion(AddressOf Connect)
         Dim strVer As String = Main.txtAppVer.Text
-        WaitFor(Function() False, 0.5)
         Main.tabMain.SelectedIndex = modEthernet.TABTEST_IDX
         Answering({"OK", "Open"}, AddressOf Main.cmdRxUpgrade.PerformClick, Firmware("rx.srec", "1.6.0.0"), "1234567")
         Assert.Contains("Verify version/file name", Dialogs) ' the "Incorrect unlock code error!" box
