@@ -255,8 +255,9 @@ Public Class AssistantTests
     End Sub
 
     ' With the terminal active (maximized) and joined to the controller stand-in, the dialogs'
-    ' commands go to the controller: a variable the program declares too declared and set there,
-    ' the encoder switched off, then both printed.
+    ' commands go to the controller: variables the program declares too (global and local)
+    ' declared and set there, not added to the program's lists, the encoder switched off, then
+    ' printed.
     <Fact>
     Public Sub WithTheTerminalActiveTheCommandsReachTheController()
         Dim f As MT.frmVELLENOTerminal = EditorAssistant()
@@ -264,6 +265,7 @@ Public Class AssistantTests
                                                                    d.txtName.Text = "V7"
                                                                    d.txtValue.Text = "1"
                                                                End Sub, "btnSet")
+        Answering(Of MT.frmLocalUserVar)(f.btnDeclareVar, Sub(d) d.txtName.Text = "C7", "btnSet")
         f.mnuAssistant.PerformClick()
         Dim t As MT.userctlTerminal = MT.NT(1).CTLt
         MakeActive(MT.NT(1), t.vellenoComm.rtfTerm, 2, MT.CTLe(Doc).rtbEditor)
@@ -280,14 +282,19 @@ Public Class AssistantTests
                                                                        d.txtName.Text = "V7"
                                                                        d.txtValue.Text = "250"
                                                                    End Sub, "btnSet", "btnCancel")
+            Answering(Of MT.frmLocalUserVar)(f.btnVarDeclareVar, Sub(d)
+                                                                  d.txtName.Text = "C7"
+                                                                  d.txtValue.Text = "5"
+                                                              End Sub, "btnSet", "btnCancel")
             Answering(Of MT.frmEncoder)(f.btnEncoder, Sub(d) d.ckbEncoder.Checked = False, "btnSet")
             Answering(Of MT.frmPrint)(f.btnVarPrint, Sub(d) d.cboVariable.Text = "V7", "btnSet")
             Answering(Of MT.frmPrint)(f.btnVarPrint, Sub(d) d.cboVariable.Text = "Ee", "btnSet")
             Dim shown As Func(Of String) = Function() t.vellenoComm.rtfTerm.Text.Replace(vbCr, "")
             Assert.True(WaitFor(Function() shown().Contains("Pr EE" & vbLf & "0" & vbLf)), shown())
-            Assert.Contains("Va V7 = 250" & vbLf & ">Ee = 0" & vbLf & ">Pr V7" & vbLf & "250" & vbLf, shown())
-            Assert.Equal({"VA V7 = 1"}, Lines())
+            Assert.Contains("Va V7 = 250" & vbLf & ">Va C7 = 5" & vbLf & ">Ee = 0" & vbLf & ">Pr V7" & vbLf & "250" & vbLf, shown())
+            Assert.Equal({"VA V7 = 1", "VA C7 = 0"}, Lines())
             Assert.Equal(1, MT.CTLe(Doc).iGlobalUV_Ct)
+            Assert.Equal(1, MT.CTLe(Doc).iLocalUV_Ct)
             Assert.Empty(Boxes)
         Finally
             MT.NT(1).WindowState = FormWindowState.Normal

@@ -172,6 +172,29 @@ Public Class TerminalTests
         Assert.True(MT.ANSI_Win(1).Connected)
     End Sub
 
+    ' T2: the status bar names the device chosen in the terminal's settings, whatever device the
+    ' assistant last had (here an editor's MDI).
+    <Fact>
+    Public Sub StatusBarNamesTheDeviceChosenInTheSettings()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim kept As MT.VELLENO_ANSI_WINDOW = MT.ANSI_Win(1)
+        Dim device As Integer = kept.Device, charDelay As Long = kept.CharDelay, lineDelay As Long = kept.LineDelay
+        Dim open As Action = Sub() Raise(t.tsslDevice, "OnDoubleClick", EventArgs.Empty)
+        kept.Device = 0             ' "None", so that each choice below is a change the dialog applies
+        MT.AssistantTypes.DrvTyp = MT.DEVICETYPE.DVC_MDI_MAI
+        Try
+            Settings(Sub(d) d.cboDevice.SelectedIndex = 1, open)
+            Assert.Equal("LMDxM", t.tsslDevice.Text)
+            Settings(Sub(d) d.cboDevice.SelectedIndex = 5, open)
+            Assert.Equal("MAI", t.tsslDevice.Text)
+            Settings(Sub(d) d.cboDevice.SelectedIndex = 6, open)
+            Assert.Equal("MDI", t.tsslDevice.Text)
+        Finally
+            MT.AssistantTypes.DrvTyp = 1
+            kept.Device = device : kept.CharDelay = charDelay : kept.LineDelay = lineDelay
+        End Try
+    End Sub
+
     ' T5: F1 set in its dialog (right click) to PR X^M sends PR X and CR when pressed, and the
     ' preferences keep it.
     <Fact>

@@ -166,8 +166,9 @@ Partial Module StartUpModule
         Friend Const LMDAP As Integer = LMDAM
         Friend Const LMDxP As Integer = StartUpModule.LMDxP
         Friend Const LMMxM As Integer = StartUpModule.LMMxM
-        Friend Const MAI As Integer = DeviceType.DVC_MDI_MAI
-        Friend Const MDI As Integer = DeviceType.DVC_MDI
+        ' As the terminal's Device list and the editor's status name them: 5 MAI, 6 MDI
+        Friend Const MAI As Integer = DeviceType.DVC_MDI
+        Friend Const MDI As Integer = DeviceType.DVC_MDI_MAI
         Friend Const MAMs As Integer = StartUpModule.MAMs
         Friend Const LYNX As Integer = StartUpModule.LYNX
     End Class

@@ -53,7 +53,7 @@ Public Class frmLocalUserVar
     Private Sub txtName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtName.TextChanged
         ' A new variable takes a name of the label form that nothing in the program has yet.
         With txtName
-            If .Text.Length > 0 AndAlso bTestLabel(.Text.ToUpper) AndAlso wFindLabel(.Text.ToUpper, True, DummyUV, ANSI_Win(iActiveCom).Device, iActiveDoc).Table = 0 Then
+            If .Text.Length > 0 AndAlso bTestLabel(.Text.ToUpper) AndAlso wFindLabel(.Text.ToUpper, AssistantTypes.WinTyp <> 2, DummyUV, ANSI_Win(iActiveCom).Device, iActiveDoc).Table = 0 Then
                 iValid = iValid Or 2
                 .ForeColor = Color.Blue
             Else
@@ -78,12 +78,15 @@ Public Class frmLocalUserVar
     Private Sub btnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSet.Click
         If iValid = 7 Then
             If txtLabel.Text.Length > 0 Then MakeLoad_Cmd("Lb " + PgmUV.UV_Name, PgmUV.UV_Comment, True, False)
-            ' The variable joins the program's LocalUV user variables, which the other dialogs list.
-            With CTLe(iActiveDoc)
-                .iLocalUV_Ct += 1
-                ReDim Preserve .LocalUV(.iLocalUV_Ct)
-                .LocalUV(.iLocalUV_Ct) = New USER_VAR With {.UV_Name = txtName.Text.ToUpper, .UV_Value = txtValue.Text, .UV_Comment = txtComment.Text}
-            End With
+            ' The variable joins the program's LocalUV user variables, which the other dialogs list;
+            ' one sent to the terminal stays the controller's.
+            If AssistantTypes.WinTyp <> 2 Then
+                With CTLe(iActiveDoc)
+                    .iLocalUV_Ct += 1
+                    ReDim Preserve .LocalUV(.iLocalUV_Ct)
+                    .LocalUV(.iLocalUV_Ct) = New USER_VAR With {.UV_Name = txtName.Text.ToUpper, .UV_Value = txtValue.Text, .UV_Comment = txtComment.Text}
+                End With
+            End If
             MakeLoad_Cmd("Va " + txtName.Text.ToUpper + " = " + txtValue.Text, txtComment.Text, True, False)
             Me.Dispose()
         Else

@@ -165,7 +165,7 @@ Public Class userctlTerminal
                 tsslPortConnect.Text = "Port Open"
             End If
             Select Case ANSI_Win(iTComCt).Device
-                Case AssistantTypes.DrvTyp
+                Case LMDxM
                     strDevice = "LMDxM"
                 Case AssistantTypes.LMDAP
                     strDevice = "LMDAM"
