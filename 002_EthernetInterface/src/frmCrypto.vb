@@ -75,6 +75,7 @@ Public Class frmCrypto
             Using memstream As New MemoryStream()
                 Using cryptostream As New CryptoStream(memstream, AES_encryptor, CryptoStreamMode.Write)
                     cryptostream.Write(bytesToBeEncrypted, 0, bytesToBeEncrypted.Length)
+                    cryptostream.FlushFinalBlock()
                     bytesEncrypted = memstream.ToArray
                 End Using
             End Using
@@ -125,6 +126,7 @@ Public Class frmCrypto
             Using memstream As New MemoryStream()
                 Using cryptostream As New CryptoStream(memstream, AES_encryptor, CryptoStreamMode.Write)
                     cryptostream.Write(bytesToBeEncrypted, 0, bytesToBeEncrypted.Length)
+                    cryptostream.FlushFinalBlock()
                     bytesEncrypted = memstream.ToArray
                 End Using
             End Using
@@ -158,6 +160,7 @@ Public Class frmCrypto
         Try
 
             AES.Key = g_arySharedKy   'updated upon key exchange
+            AES.IV = g_aryGUIaesIV
             AES.Mode = CipherMode.CBC
             Dim DESDecrypter As ICryptoTransform = AES.CreateDecryptor()
             decrypted = DESDecrypter.TransformFinalBlock(input, 0, input.Length)
@@ -186,6 +189,7 @@ Public Class frmCrypto
 
             'contiune as in normal function
             AES.Key = key
+            AES.IV = g_aryGUIaesIV
             AES.Mode = CipherMode.CBC
             Dim DESDecrypter As ICryptoTransform = AES.CreateDecryptor()
             decrypted = DESDecrypter.TransformFinalBlock(input, 0, input.Length)
@@ -217,6 +221,7 @@ Public Class frmCrypto
             System.Array.Copy(bb, 0, key, 16, 16)
 
             AES.Key = key
+            AES.IV = g_aryGUIaesIV
             AES.Mode = CipherMode.CBC
             Dim DESDecrypter As ICryptoTransform = AES.CreateDecryptor()
             Dim Buffer As Byte() = Convert.FromBase64String(input)
@@ -456,6 +461,7 @@ Public Class frmCrypto
 
             If (txtAuthPW.Text <> txtConfPW.Text) Then
                 MsgBox("Passwords must match." + vbNewLine + "   Try again", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Password mismatch")
+                Me.txtAuthPW.Enabled = True
                 Me.txtConfPW.Enabled = True
                 Me.pwLabel2.Enabled = True
                 Exit Sub
@@ -469,6 +475,7 @@ Public Class frmCrypto
                     MsgBox("Passwords must be less than sixteen characters." + vbNewLine + "   Try again", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Password length error")
                 End If
 
+                Me.txtAuthPW.Enabled = True
                 Me.txtConfPW.Enabled = True
                 Me.pwLabel2.Enabled = True
                 Exit Sub
