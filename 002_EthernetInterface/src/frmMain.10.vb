@@ -16,13 +16,9 @@ Partial Public Class frmMain
             If blnFreshConn = False Then cmdSetAsyObj.Enabled = True
 
             'check BIN1=0,BINS2=0
-            For j = 0 To strBITary100.Length - 1
-                ' This counts list entries that match either box, not boxes. Two boxes showing the
-                ' same entry reach only 1, so both turn red.
-                If strBITary100(j) = cboAOins100_0.Text Or strBITary100(j) = cboAOins100_1.Text Then 'flag for 2 values found here
-                    i += 1
-                End If
-            Next
+            ' This counts boxes whose text is in the list, not list entries, so two boxes
+            ' showing the same entry reach 2.
+            i = CountListed(strBITary100, cboAOins100_0.Text, cboAOins100_1.Text) 'flag for 2 values found here
             If i = 2 Then
                 cboAOins100_0.ForeColor = Color.Black
                 cboAOins100_1.ForeColor = Color.Black
@@ -48,12 +44,7 @@ Partial Public Class frmMain
             End If
 
             i = 0
-            For j = 0 To strI32ary100.Length - 1
-                If strI32ary100(j) = cboAOins100_5.Text Or strI32ary100(j) = cboAOins100_6.Text _
-                Or strI32ary100(j) = cboAOins100_7.Text Then
-                    i += 1
-                End If
-            Next
+            i = CountListed(strI32ary100, cboAOins100_5.Text, cboAOins100_6.Text, cboAOins100_7.Text)
             If i = 3 Then
                 cboAOins100_5.ForeColor = Color.Black
                 cboAOins100_6.ForeColor = Color.Black
@@ -70,15 +61,10 @@ Partial Public Class frmMain
 
             'dint
             i = 0
-            For j = 0 To strI32ary112.Length - 1
-                If strI32ary112(j) = cboAOins112_0.Text Or strI32ary112(j) = cboAOins112_1.Text _
-                 Or strI32ary112(j) = cboAOins112_2.Text Or strI32ary112(j) = cboAOins112_3.Text _
-                 Or strI32ary112(j) = cboAOins112_8.Text Or strI32ary112(j) = cboAOins112_9.Text _
-                 Or strI32ary112(j) = cboAOins112_10.Text Then
-                    i += 1
-                End If
-            Next
-            ' All seven boxes need distinct matching entries. The U8 group below works the same
+            i = CountListed(strI32ary112, cboAOins112_0.Text, cboAOins112_1.Text, _
+             cboAOins112_2.Text, cboAOins112_3.Text, cboAOins112_8.Text, cboAOins112_9.Text, _
+             cboAOins112_10.Text)
+            ' All seven boxes need text found in the list. The U8 group below works the same
             ' way and needs five.
             If i = 7 Then
                 cboAOins112_0.ForeColor = Color.Black
@@ -102,13 +88,8 @@ Partial Public Class frmMain
 
             'u8
             i = 0
-            For j = 0 To strU8ary112.Length - 1
-                If strU8ary112(j) = cboAOins112_4.Text Or strU8ary112(j) = cboAOins112_5.Text _
-                 Or strU8ary112(j) = cboAOins112_6.Text Or strU8ary112(j) = cboAOins112_11.Text _
-                 Or strU8ary112(j) = cboAOins112_12.Text Then
-                    i += 1
-                End If
-            Next
+            i = CountListed(strU8ary112, cboAOins112_4.Text, cboAOins112_5.Text, _
+             cboAOins112_6.Text, cboAOins112_11.Text, cboAOins112_12.Text)
             If i = 5 Then
                 cboAOins112_4.ForeColor = Color.Black
                 cboAOins112_5.ForeColor = Color.Black
@@ -130,11 +111,17 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Each typed key is echoed to the window when local echo is on, then sent as a single byte.
+    ''' Each typed key with a code up to 255 is echoed to the window when local echo is on, then
+    ''' sent as a single byte. Other keys are not accepted.
     ''' </summary>
     Private Sub txtLineCmd_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtLineCmd.KeyPress
         'send key presses via UART
         Dim nullArr(0) As Byte
+
+        If AscW(e.KeyChar) > 255 Then
+            e.Handled = True
+            Exit Sub
+        End If
 
         If chkLocalEcho.Checked Then
             rtxtComWin.Text = rtxtComWin.Text & e.KeyChar
@@ -144,7 +131,7 @@ Partial Public Class frmMain
         'populate byte array
         nullArr(0) = CByte(AscW(e.KeyChar))
 
-        ' Every key is sent as one byte, Backspace and Enter included as their character codes,
+        ' Every accepted key is sent as one byte, Backspace and Enter included as their character codes,
         ' whether or not local echo is on.
         send_socket(nullArr, 1, False)
 
@@ -348,6 +335,14 @@ Partial Public Class frmMain
     Public Function intToByteArray(ByVal intValue As Integer) As [Byte]()
         Dim buffer As [Byte]() = BitConverter.GetBytes(intValue)
         Return buffer
+    End Function
+
+    Private Function CountListed(ByVal list As Array, ByVal ParamArray texts() As String) As Integer
+        Dim n As Integer = 0
+        For Each t As String In texts
+            If Array.IndexOf(list, t) >= 0 Then n += 1
+        Next
+        Return n
     End Function
 
 
