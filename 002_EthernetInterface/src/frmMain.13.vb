@@ -169,7 +169,7 @@ SetIPToolTip:
                 ' even, so 2.5 becomes 2. A value such as 0.4 passes the first pass, rounds to "0"
                 ' and is then rejected on the second pass.
                 txtSEMaltPort.Text = Math.Round(Val(txtSEMaltPort.Text))
-                cmdAltSEMportWR.Enabled = True
+                cmdAltSEMportWR.Enabled = (txtSEMaltPort.ForeColor = Color.Blue)
             End If
         Catch
             txtSEMaltPort.ForeColor = Color.Red 'inform user a wrong value
