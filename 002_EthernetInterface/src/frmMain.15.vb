@@ -85,11 +85,12 @@ Partial Public Class frmMain
                 Next
             Next
 
+            If strTemp >= cboNICs.Items.Count Then strTemp = cboNICs.Items.Count - 1
             cboNICs.SelectedIndex = strTemp
 
         Catch ex As Exception
             MsgBox(ex.ToString)
-            cboNICs.SelectedIndex = strTemp
+            If strTemp < cboNICs.Items.Count Then cboNICs.SelectedIndex = strTemp
         End Try
 
     End Sub
@@ -167,6 +168,7 @@ Partial Public Class frmMain
                     msDelay(2)
                 Next
                 b = Encoding.ASCII.GetBytes(osSpd(16))
+                SpeedSetHz = send_socket(b, 1, False)
                 ' DoEvents lets the user clear chkTestC2; that, or an exception, is the only way
                 ' out of the loop.
                 Application.DoEvents()
@@ -302,8 +304,8 @@ Partial Public Class frmMain
                 For i = 0 To strU32olst.Length - 1
                     cboPNmnem.Items.Add(strU32olst(i))
                 Next
-                ' Sorted is never reset, so every later fill of this combo is sorted too,
-                ' including the (Tggl) and (Str) entries.
+                ' Sorted stays on for later fills of this combo, including the (Tggl) entries;
+                ' the (Str) fill turns it off.
                 cboPNmnem.Sorted = True
                 cboPNmnem.SelectedIndex = 0
 
@@ -363,9 +365,9 @@ Partial Public Class frmMain
                 cboPNmnem.Items.Add("Fixed")
                 cboPNmnem.SelectedIndex = 0
             End If
-            ' When Sorted is still on from an earlier fill, "null" is sorted with the rest and
-            ' index 0 may select another entry.
+            ' Sorted is turned off first, so "null" stays at index 0.
             If InStr(cControl.Text, "(Str)") > 0 Then
+                cboPNmnem.Sorted = False
                 cboPNmnem.Items.Add("null")
                 tblName = cControl.Name
                 ' Str mnemonics are chosen by the label's control Name, so a renamed RegNN label
