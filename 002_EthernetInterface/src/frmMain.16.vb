@@ -80,6 +80,7 @@ Partial Public Class frmMain
             ' The string list is unsorted so that "null" stays first. At four characters it is
             ' sent as two zero bytes.
             If InStr(cControl.Text, "(Str)") > 0 Then
+                cboPNmnem2.Sorted = False
                 cboPNmnem2.Items.Add("null")
                 Select Case cControl.Name
                     Case "Reg38" : cboPNmnem2.Items.Add("IS")     'string
