@@ -204,6 +204,7 @@ Partial Public Class frmMain
             ' Up to here only PR queries have gone out, so the Cancel path only sends FT= 0 before
             ' leaving. None of the values captured above are sent back on that path.
             If Response = MsgBoxResult.Ok Then
+                Try
                 ' set the microsteps for 256
                 ReDim bytTmpData(7)
                 ' This buffer has eight bytes: six characters, a carriage return in byte 6 and a
@@ -307,6 +308,9 @@ Partial Public Class frmMain
                 Else
                     bytEncoderFail = True
                 End If
+                Catch exMotion As Exception
+                    bytEncoderFail = True
+                End Try
             Else
                 ' ** disable the fault tolerance 
                 ReDim bytTmpData(6)
@@ -343,8 +347,15 @@ Partial Public Class frmMain
             '
             '
             ' --- RESTORE NON-VOLATILE CHANGED VALUES BACK TO THEIR VALUES
-            strTmpData = "RC=" & strMS
             Dim K As Integer, L As Integer
+            ' ** restore the microstep resolution
+            strTmpData = "MS=" & strMsgType
+            L = Len(strTmpData) : ReDim bytTmpData(1 + L) : Array.Clear(bytTmpData, bytTmpData.GetLowerBound(0), bytTmpData.Length)
+            K = ByteAssemb(strTmpData, L, bytTmpData)
+            strReMapStr = ""
+            send_socket(bytTmpData, 1, False)
+            msDelay(500)
+            strTmpData = "RC=" & strMS
             ' ReDim(1 + L) gives L + 2 elements, the same size the fixed buffers above use for a
             ' text of that length. Example: "PR PN" has L = 5, which gives seven elements, like
             ' bytTmpData(6).
@@ -437,7 +448,7 @@ Partial Public Class frmMain
                              "Encoder Remap Utility")
             End If
         Catch ex As Exception
-            ' Any exception inside the Try ends here, including a Mid error while parsing. This
+            ' Any exception inside the Try outside the motion steps ends here. This
             ' path resets the flag and the cursor but sends nothing to the drive, so settings stay
             ' as they were when the error occurred.
             strReMapStr = ""
