@@ -61,7 +61,7 @@ Partial Public Class frmMain
                     Try
                         ' Val returns a Double, so a decimal such as 12.5 passes, and CUShort
                         ' rounds it to a whole number.
-                        If (Val(txtPNaddyOffset.Text) >= 0 And Val(txtPNaddyOffset.Text) < 30001) Then
+                        If (Val(txtPNaddyOffset.Text) >= 0 And Math.Round(Val(txtPNaddyOffset.Text)) <= 30000) Then
                             sval = CUShort(Val(txtPNaddyOffset.Text))
                             'call to set offset here
                             SetPNIOaddyOffset(sval, 0)
@@ -69,6 +69,7 @@ Partial Public Class frmMain
                             MsgBox("Must be a numeric value from 0 to 30,000", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Range error")
                         End If
                     Catch ex As Exception
+                        MsgBox(ex.ToString, MsgBoxStyle.Critical, "f(x) txtPNaddyOffset_TextChanged")
                     End Try
                 End If
             Catch ex As Exception
@@ -96,10 +97,10 @@ Partial Public Class frmMain
                 ElseIf IsNumeric(txtPNaddyOffsetIns.Text) = False Then
                     MsgBox("Must be a numeric value from 0 to 30,000", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Range error")
                 Else
-                    ' Errors from the range test, the conversion or the send are dropped without a
+                    ' Errors from the range test, the conversion or the send are shown in a
                     ' message.
                     Try
-                        If (Val(txtPNaddyOffsetIns.Text) >= 0 And Val(txtPNaddyOffsetIns.Text) < 30001) Then
+                        If (Val(txtPNaddyOffsetIns.Text) >= 0 And Math.Round(Val(txtPNaddyOffsetIns.Text)) <= 30000) Then
                             sval = CUShort(Val(txtPNaddyOffsetIns.Text))
                             'call to set offset here
                             SetPNIOaddyOffset(sval, 1)
@@ -107,6 +108,7 @@ Partial Public Class frmMain
                             MsgBox("Must be a numeric value from 0 to 30,000", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Range error")
                         End If
                     Catch ex As Exception
+                        MsgBox(ex.ToString, MsgBoxStyle.Critical, "f(x) txtPNaddyOffsetIns_TextChanged")
                     End Try
                 End If
             Catch ex As Exception
