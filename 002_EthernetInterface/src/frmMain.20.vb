@@ -179,7 +179,7 @@ Partial Public Class frmMain
                 ' Only an auth flag of exactly 1 allows disabling.
                 If g_CryptoAuthIsGood <> 1 Then
                     MsgBox("Cyber security connection needs to be authenticated to disable feature!", MsgBoxStyle.Critical, "Invalid")
-                    mnuCryptoDisable.Checked = True
+                    mnuCryptoDisable.Checked = False
                     Exit Sub
                 End If
 
@@ -221,16 +221,16 @@ Partial Public Class frmMain
 
                 'Resume sending AT messages
                 result = MsgBox("Are you sure you want to re-enable cyber security?" & vbCrLf & "Previous stored password will be enforced.", MsgBoxStyle.YesNo, "Caution")
-                ' On Yes the menu is rechecked and 1 is sent. On No it stays unchecked.
+                ' On Yes the menu stays unchecked and 1 is sent. On No it is rechecked.
                 If result = vbYes Then
-                    mnuCryptoDisable.Checked = True
+                    mnuCryptoDisable.Checked = False
                     AES_send_DISABLEmsg(1)
                     msDelay(1000)
                     If cmdConnect.Text = "Disconnect" Then
                         cmdConnect_Click(sender, e)
                     End If
                 Else
-                    mnuCryptoDisable.Checked = False
+                    mnuCryptoDisable.Checked = True
 
                 End If
             End If
