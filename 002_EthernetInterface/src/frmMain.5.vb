@@ -95,7 +95,7 @@ Partial Public Class frmMain
                     lblMaxTime.Text = lblDebugTime.Text
                 End If
                 If chkERpause.Checked = True Then
-                    If Val(Hex(ucTmpBytes(7))) > 128 Then Application.DoEvents()
+                    If ucTmpBytes(7) >= &H80 Then Application.DoEvents()
                 End If
             ElseIf tabMain.SelectedIndex = 1 Then
                 ' The loop bound is one past the last byte. The length check exits before that
@@ -274,14 +274,14 @@ Partial Public Class frmMain
                     cboApp.SelectedIndex = 0
                     fraApp.Enabled = False
                     lblEIPwarning.Enabled = True
-                    If iRvcLen > 5 Then
+                    If iRvcLen > 14 Then
                         txtSubMsk3.Text = ucTmpBytes(6).ToString
                         txtSubMsk2.Text = ucTmpBytes(7).ToString
                         txtSubMsk1.Text = ucTmpBytes(8).ToString
                         txtSubMsk0.Text = ucTmpBytes(9).ToString
                         ' The alternate port is big-endian in bytes 13 and 14. For example, 0x01
                         ' and 0xF6 give 1 * 256 + 246 = 502. These bytes are read when the length
-                        ' is only over 5.
+                        ' is over 14.
                         txtSEMaltPort.Text = (ucTmpBytes(13) * 256 + ucTmpBytes(14)).ToString
                         If iRvcLen > 15 Then
                             txtGateWY3.Text = ucTmpBytes(16).ToString
@@ -348,7 +348,7 @@ Partial Public Class frmMain
                                         ' The device name is 32 characters taken from bytes 25
                                         ' through 56. A shorter reply shows the reset prompt
                                         ' instead.
-                                        If ucTmpBytes.Length >= 56 Then
+                                        If ucTmpBytes.Length >= 57 Then
                                             For j = 0 To 31
                                                 c(j) = Chr(ucTmpBytes(j + 25))
                                             Next j
