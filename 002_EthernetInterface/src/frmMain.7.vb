@@ -167,7 +167,7 @@ Partial Public Class frmMain
                     l_last_read_address = strTempSRec + l_read_length    'Record last read address for finding a multi-record line.
 
 
-                    If blnEmptyLine Then
+                    If Not blnEmptyLine Then
                         ' Position of the checksum pair: the type and count take 4 characters,
                         ' then 2 per counted byte. For example, a count of &H13 gives 41, so the
                         ' sum covers characters 3 to 40.
@@ -418,6 +418,7 @@ Partial Public Class frmMain
                     vbNewLine & vbNewLine & Format(100 * (lngNumOfBytes / dblNumOfBytes), "0.0").ToString & "% Complete" & vbNewLine & _
                     "Error: " & strPassword & vbNewLine
             Else
+                intReturn = 0
                 frmTFTP.txtMessage.Text = "Transfer complete.  Click 'Close' to hide server form." & vbNewLine & _
                       vbNewLine & vbNewLine & Format(100 * (lngNumOfBytes / dblNumOfBytes), "0.0").ToString & " % Complete" & vbNewLine
                 frmTFTP.sspbFlood.Value = 100
@@ -435,6 +436,7 @@ Partial Public Class frmMain
             msDelay(250)
         Catch ex As Exception
 
+            If l_file_counter <> 0 Then FileClose(l_file_counter)
             MsgBox(ex.ToString)
 
         End Try
