@@ -123,10 +123,13 @@ Partial Public Class frmMain
             If strMsg <> "n" Then
                 iRet = -1
                 MsgBox(strMsg, MsgBoxStyle.Critical, "Error")
+            Else
+                iRet = 0
             End If
             FileClose(iFile)
             msDelay(250)
         Catch ex As Exception
+            If iFile <> 0 Then FileClose(iFile)
             MsgBox(ex.ToString)
         End Try
         Return iRet
@@ -371,6 +374,7 @@ Partial Public Class frmMain
             txtTest.Text = txtTest.Text & txtRcvData.Text & vbCrLf
 
             While blnRespRcvd = False
+                ucRespData(10) = "1" 'Fubar the response data.
                 SetMBpacket(uMSGcnt, 0, 6, 1, 3, 0, &H4A, 0, 1, 0, 0, 0, 0, 0)
                 cmdSend1_Click(0, e)
                 msDelay(1)
