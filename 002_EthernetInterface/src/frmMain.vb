@@ -320,6 +320,6 @@ Partial Public Class frmMain
     ''' or entry point therefore surfaces as an exception at that call site. Ansi only governs
     ''' string marshaling, and no parameter here is a string.
     ''' </summary>
-    Private Declare Ansi Function SendARP Lib "iphlpapi.dll" (ByVal DestIP As Long, ByVal SrcIP As Long, ByVal pMacAddr As Long, ByVal PhyAddrLen As Long) As Long
+    Private Declare Ansi Function SendARP Lib "iphlpapi.dll" (ByVal DestIP As Integer, ByVal SrcIP As Integer, ByVal pMacAddr As Byte(), ByRef PhyAddrLen As Integer) As Integer
 
 End Class
