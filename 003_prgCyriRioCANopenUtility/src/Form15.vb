@@ -18,6 +18,7 @@ Friend Class Form15
         Dim OK As Object
         Dim startTime As Object
 
+		If CmdContinue.Tag <> "" Then Exit Sub
 		RichTextBox1.Text = ""
 		Dim dummy0 As Object
 		Dim dummy10 As Object
@@ -77,6 +78,7 @@ Friend Class Form15
 			
 			OK = Read_Index_Direct(False, glbNodeId, &H522D, 0, 311, True, dummy0)
 			dummy19 = DateAndTime.Timer * 1000 - startTime
+			If dummy19 < 0 Then dummy19 = dummy19 + 86400000
 			DelayMs(10)
         Loop Until (dummy19 >= 3200) Or (dummy10 <> dummy0)
 		
@@ -89,6 +91,7 @@ Friend Class Form15
         Dim OK As Object
         Dim startTime As Object
 
+		If CmdContinue.Tag <> "" Then Exit Sub
 		RichTextBox1.Text = ""
 		Dim i As Object
         Dim expectedEncoderPos As Object
@@ -151,6 +154,7 @@ Friend Class Form15
                     OK = Read_Index_Direct(False, glbNodeId, &H522D, 0, 311, True, dummy)
 
                     dummy16 = DateAndTime.Timer * 1000 - startTime
+                    If dummy16 < 0 Then dummy16 = dummy16 + 86400000
                     DelayMs(10)
                 Loop Until (dummy16 >= 3200) Or (startSyncPos <> dummy)
 
@@ -196,10 +200,12 @@ Friend Class Form15
 	Private Sub Form15_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
-		' Every close request is cancelled and the form only hidden, so it and its log remain for
-		' the next show.
-		Cancel = True
-		Me.Hide()
+		' Close requests other than the MDI parent closing are cancelled and the form only hidden,
+		' so it and its log remain for the next show.
+		If UnloadMode <> System.Windows.Forms.CloseReason.MdiFormClosing Then
+			Cancel = True
+			Me.Hide()
+		End If
         eventArgs.Cancel = Cancel
 	End Sub
 End Class
