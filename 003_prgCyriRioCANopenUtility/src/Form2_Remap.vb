@@ -49,7 +49,7 @@ Public Class Form2_Remap
                     bErrors = True
                     ' Bit 2 of the device type (val2 And &H4) is enough on its own to accept the
                     ' drive, whatever the part number says.
-                    If ((Mid(str_type, 1, 3) = "LMD" Or (val2 And &HFF000000) = 0) And Mid(str_type, 1, 4) = "C") Or (val2 And &H4) = 4 Then
+                    If ((Mid(str_type, 1, 3) = "LMD" Or (val2 And &HFF000000) = 0) And Mid(str_type, 4, 1) = "C") Or (val2 And &H4) = 4 Then
                         bErrors = False
                     Else
                     End If
