@@ -92,8 +92,9 @@ Partial Module Module1
         rec = rec + "ID: x" + Microsoft.VisualBasic.Right("00000" + Hex(pMsg.ID), 6)
         rec = rec + "  LEN: " + Format(pMsg.Len, "#0 ")
         i = 0
-        If pMsg.Len >= 8 Then pMsg.Len = 0
-        While (i <= pMsg.Len - 1)
+        Dim n As Integer = pMsg.Len
+        If n > 8 Then n = 8
+        While (i <= n - 1)
             rec = rec + " x" + Microsoft.VisualBasic.Right("0" + Hex(pMsg.DATA(i)), 2)
             i = i + 1
         End While
@@ -138,6 +139,7 @@ Partial Module Module1
                 k = 0
                 Do
                     eDt = DateAndTime.Timer * 1000 - T0
+                    If eDt < 0 Then eDt = eDt + 86400000
                     ErrRead = CAN_Rx_Sdo(glbNodeId, MyMsg)
                     If eDt >= 311 Then Application.DoEvents()
                     k = k + 1
@@ -193,6 +195,7 @@ Partial Module Module1
         If ReplyNegative Then acc = acc - 256 ^ NumBytes
         ' A reply whose command byte is 128 returns 123456 instead of decoded data.
         If MyMsg.DATA(0) = 128 Then acc = 123456 ' Abort/Error/NoRespoce
+        If ErrRead <> 0 Or RxIndex <> Index Or RxSubIndex <> SubIndex Then acc = 123456
         glbMyActualMsg = MyMsg
         Read_Index = acc
     End Function
