@@ -48,6 +48,7 @@ Partial Module Module1
         K = 0
         Do
             TT = (VB.Timer * 1000 - T0)
+            If TT < 0 Then TT = TT + 86400000
             errRet = CAN_Rx_Sdo(glbNodeId, rxMsg)
 
             ' The UI is only serviced after 311 ms, so quick replies are polled without yielding.
@@ -119,6 +120,7 @@ Partial Module Module1
                 K = 0
                 Do
                     TT = (VB.Timer * 1000 - T0)
+                    If TT < 0 Then TT = TT + 86400000
                     errRet = CAN_Rx_Sdo(glbNodeId, rxMsg)
 
                     If TT >= 311 Then System.Windows.Forms.Application.DoEvents()
@@ -127,7 +129,10 @@ Partial Module Module1
                     If errRet = 0 Or (TT >= 2311 And K >= 2) Then Exit Do
                 Loop
 
-                If errRet <> 0 Then Display_Line("ErrRet=" & Str(errRet) & ", Index =" & fHex(Index, 2) & "h." & Trim(Str(SubIndex)))
+                If errRet <> 0 Then
+                    Display_Line("ErrRet=" & Str(errRet) & ", Index =" & fHex(Index, 2) & "h." & Trim(Str(SubIndex)))
+                    Exit Do
+                End If
                 If TT > VB.Val(Form1.Text1Overtime.Text) Then
                     Form1.Text1Overtime.Text = FormatNumber(TT, 0)
                     glbRxOverTime = glbRxOverTime + 1
@@ -285,6 +290,7 @@ Partial Module Module1
             rc = CANLight.Read(msg)
             System.Windows.Forms.Application.DoEvents()
             vt = VB.Timer * 1000 - T0
+            If vt < 0 Then vt = vt + 86400000
         Loop Until rc = 0 Or vt >= 1311
 
         CAN_Read_d0_Or_Timeout = rc
@@ -317,6 +323,7 @@ Partial Module Module1
             rc = CANLight.Read(Msg)
             System.Windows.Forms.Application.DoEvents()
             vt = VB.Timer * 1000 - T0
+            If vt < 0 Then vt = vt + 86400000
         Loop Until rc = 0 Or vt >= TimeoutMs
         CAN_Read_Msg_Or_Timeout = rc
     End Function
