@@ -19,9 +19,9 @@ Partial Module Module1
             ' (voltage) and bit 7 (warning).
             Select Case (Idx6041StatusWord And &H6F)
                Case &H40 '"start_sent" case rotate left off, or rotate right off
-                  ' And binds tighter than Or, so this is (control And &HFFF0) Or &H4, which
-                  ' clears bits 0-3 and then sets bit 2.
-                  Idx6040ControlWord = Read_Index(&H6040, 0, True) And &HFFF0 Or &H4 'Read control index, change state transistion bits (0-6) to '0'b0000100 to do init_request
+                  ' And binds tighter than Or, so this is (control And &HFFF0) Or &H6, which
+                  ' clears bits 0-3 and then sets bits 1 and 2.
+                  Idx6040ControlWord = Read_Index(&H6040, 0, True) And &HFFF0 Or &H6 'Read control index, change state transistion bits (0-6) to '0'b0000110 to do init_request
                   ' Every case reads the control word, changes some low bits and writes it back,
                   ' which keeps the other control bits as they were.
                   Write_Index(&H6040, 0, Idx6040ControlWord, 2)
@@ -226,7 +226,7 @@ Partial Module Module1
          If bitN = 15 Then bitDescription = "Bit15 = TBD"
       End If
       ' Bits with no entry above, such as 0-3, 6 and 8, get this generic label.
-      If bitDescription = "" Then bitDescription = "Bit" & VB6.Format(bitN, "##") & " = TBD"
+      If bitDescription = "" Then bitDescription = "Bit" & VB6.Format(bitN, "#0") & " = TBD"
       Return bitDescription & NotVal
    End Function
 
