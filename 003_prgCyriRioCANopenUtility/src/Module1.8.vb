@@ -149,6 +149,9 @@ Partial Module Module1
         ' nonzero code from CANLight.Read.
         t1 = 32
         qresult = PopQueIfNotEmpty(tGlbSdoRx, Msg, t3)
+        Do While qresult And NodeId <> (Msg.ID And &H7F)
+            qresult = PopQueIfNotEmpty(tGlbSdoRx, Msg, t3)
+        Loop
         If qresult Then
             t1 = 0
         Else
@@ -161,6 +164,7 @@ Partial Module Module1
                     t1 = CANLight.Read(Msg)
                     Application.DoEvents()
                     t3 = DateAndTime.Timer * 1000 - t2
+                    If t3 < 0 Then t3 = t3 + 86400000
                 Loop Until t1 = 0 Or t3 >= 1311 Or t1 = &H1C00   '1311 at baud = 1M, 3 bytes incoming
                 If t1 <> 0 Then
                     sdo_qresult = False
@@ -220,6 +224,7 @@ Partial Module Module1
                     t1 = CANLight.Read(Msg)
                     Application.DoEvents()
                     t3 = DateAndTime.Timer * 1000 - t2
+                    If t3 < 0 Then t3 = t3 + 86400000
                 Loop Until t1 = 0 Or t3 >= TimeoutMs
                 tTime = CSng(DateAndTime.Timer)
 
@@ -334,6 +339,7 @@ Partial Module Module1
             Do
                 Application.DoEvents()
                 dt = DateAndTime.Timer * 1000 - t
+                If dt < 0 Then dt = dt + 86400000
             Loop Until rw1 = 0 Or dt >= 511
             Form1.Cmd1SaveWindow.Tag = "R"
 
@@ -369,6 +375,7 @@ Partial Module Module1
             Do
                 Application.DoEvents()
                 dt = DateAndTime.Timer * 1000 - t
+                If dt < 0 Then dt = dt + 86400000
             Loop Until rw1 = 0 Or dt >= 511
 
             Form1.Cmd1LoadWindow.Tag = "R"
