@@ -245,6 +245,7 @@ BadFileWriteEH:
             If Index < tGlbObjDict(iLeft).indexx100 Then iLeft = Fix((iLeft + iOldLeft) / 2)
             If Index = tGlbObjDict(iLeft).indexx100 Then bIndexFound = True
         Loop
+        Read_tGlbObjDict = bIndexFound
 
     End Function
     Public Function strGetAndOrEstablish_AppUserDataLocation() As String
