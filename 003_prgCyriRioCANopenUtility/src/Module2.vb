@@ -19,9 +19,9 @@ Module Module2
 
         b0_ControlByte = Msg.DATA(0)
 
-        ' Per CANopen SDO, 67, 75 and 79 are expedited upload replies carrying 4, 2 and 1 data
-        ' bytes. 128 is an abort.
-        If (b0_ControlByte = 67 Or b0_ControlByte = 75 Or b0_ControlByte = 79) Then
+        ' Per CANopen SDO, 67, 71, 75 and 79 are expedited upload replies carrying 4, 3, 2 and 1
+        ' data bytes. 128 is an abort.
+        If (b0_ControlByte = 67 Or b0_ControlByte = 71 Or b0_ControlByte = 75 Or b0_ControlByte = 79) Then
             If cob = cobid And idx = Index And SIdx = SubIndex Then
                 retval = 0
                 RetValue = Convert_d4to7_Value(Msg, NumSigned)
@@ -114,8 +114,9 @@ retval = CAN_Tx_SDO_Request_Write(NodeId, Index, SubIndex, vValue, DataLen)
 retval = CAN_Read_Msg_Or_Timeout(TimeoutMs, Msg)
 If retval = 0 Then
     If bScript Then Script_Check_And_Display(1, "<< ", Msg, DateAndTime.Timer)
-
+    If Msg.DATA(0) = 128 Then retval = 4
 End If
+Write_Index_Direct = retval
 End Function
 
 Function ExpectVsActual(ByRef ln, ByRef expect, ByRef actual, ByRef desc) As Object
