@@ -103,7 +103,7 @@ Public Class frmCyriRioCANopenIntLIGHT
                 If iCounter = 65 Then
                     Application.DoEvents()
                 End If
-                If (Val(Hex(sReadString)) = 539) Or (Val(Hex(sReadString)) = 134217818) Then
+                If (Val(sReadString) = 539) Or (Val(sReadString) = 134217818) Then
                     blnUnitFound = True
                     Exit For
                 End If
@@ -209,6 +209,7 @@ Public Class frmCyriRioCANopenIntLIGHT
                     lngCanRead = CANLight.Read(CanMessage)
                     DelayMs(10)
                     lngReadstopTime = (DateAndTime.Timer * 1000) - lngReadStarTime
+                    If lngReadstopTime < 0 Then lngReadstopTime = lngReadstopTime + 86400000
                 Loop While (lngReadstopTime <= 700) And lngCanRead <> CANResult.ERR_OK And lngCanRead <> CANResult.ERR_BUSLIGHT And lngCanRead <> CANResult.ERR_BUSHEAVY And lngCanRead <> CANResult.ERR_BUSOFF
 
                 'Check the outcome
