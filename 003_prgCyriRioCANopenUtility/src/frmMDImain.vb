@@ -229,6 +229,9 @@ Public Class frmMDImain
 
     Private Sub AdvancedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AdvancedToolStripMenuItem.Click
         If (OptionsToolStripMenuItem.Checked = True) Then
+            ' Leaving simple mode goes through the same caution dialog as the Simple item.
+            Call OptionsToolStripMenuItem_Click(sender, e)
+            Exit Sub
         End If
         ' Clicking Advanced while already in advanced mode unchecks it and returns to simple mode.
         AdvancedToolStripMenuItem.Checked = (AdvancedToolStripMenuItem.Checked = False)
