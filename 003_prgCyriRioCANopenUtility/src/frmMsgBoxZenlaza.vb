@@ -81,7 +81,9 @@ Public Class frmMsgBoxZenlaza
         Try
             ' A missing or unreadable file keeps the current image; a relative name resolves from
             ' the working directory.
+            Dim imgOld As Drawing.Image = picMsgPic.Image
             picMsgPic.Image = Drawing.Image.FromFile(strImageFile)
+            If imgOld IsNot Nothing Then imgOld.Dispose()
         Catch
         End Try
 
