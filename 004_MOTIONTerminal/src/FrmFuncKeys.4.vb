@@ -169,6 +169,7 @@ Partial Public Class frmFuncKeys
                     End If
                 End With
                 xmlReader = New XmlTextReader(strIniFileName)
+                Try
                 ' With no resolver, no external DTD or entity is fetched while reading.
                 xmlReader.XmlResolver = Nothing
                 xmlReader.WhitespaceHandling = WhitespaceHandling.None
@@ -189,6 +190,7 @@ Partial Public Class frmFuncKeys
                                 Case Else
                                     If Mid(strElement, 1, 5) = "Comm_" Then
                                         If CInt(Mid(strElement, 6)) > 0 Then
+                                            iComm = CInt(Mid(strElement, 6))
                                             If iProgram = 0 Then
                                                 iButtonCt = 5
                                                 iStart = 1
@@ -237,6 +239,7 @@ Partial Public Class frmFuncKeys
                                                             If strValue <> "" Then
                                                                 iSep = InStr(1, strValue, vbTab)
                                                                 iSep = iSep + InStr(1, strValue, Chr(149))
+                                                                If iSep > 0 Then
                                                                 .Nodes(strWinKey).Nodes(strGrpKey).Nodes.Add(strKeyNode, "F" & iKey.ToString & ": " & Mid(strValue, 1, iSep - 1))
                                                                 If Len(strValue) > 0 Then
                                                                     .Nodes(strWinKey).Nodes(strGrpKey).Nodes(strKeyNode).Nodes.Add(strKeyNode & "C", Mid(strValue, 1, iSep - 1))
@@ -244,6 +247,10 @@ Partial Public Class frmFuncKeys
                                                                 Else
                                                                     .Nodes(strWinKey).Nodes(strGrpKey).Nodes(strKeyNode).Nodes.Add(strKeyNode & "C", "")
                                                                     .Nodes(strWinKey).Nodes(strGrpKey).Nodes(strKeyNode).Nodes.Add(strKeyNode & "D", "")
+                                                                End If
+                                                                Else
+                                                                    MDMsgBox("""" & fiPref.Name & """ is Corrupt!" & vbCrLf & "Please try again.", MsgBoxStyle.Exclamation, "", False, "")
+                                                                    Exit Sub
                                                                 End If
                                                             Else
                                                                 iButtons(iBtnGrpCt) = iBtn - 1
@@ -260,7 +267,9 @@ Partial Public Class frmFuncKeys
                         End If
                     End While
                 End With
-                xmlReader.Close()
+                Finally
+                    xmlReader.Close()
+                End Try
             ElseIf fiPref.Extension.ToLower = ".ltm" Then
                 strSecName = "CYRIRIO PROGRAMMER VERSION"
                 strVer(0) = GetIniString(strSecName, "Ver", "")
@@ -405,13 +414,13 @@ Partial Public Class frmFuncKeys
     ''' </summary>
     Private Sub CutText(ByRef CapCont As TextBox)
         Clipboard.Clear()
-        Clipboard.SetText(CapCont.Text)
+        If CapCont.Text <> "" Then Clipboard.SetText(CapCont.Text)
         CapCont.Text = ""
     End Sub
 
     Private Sub CopyText(ByRef CapCont As TextBox)
         Clipboard.Clear()
-        Clipboard.SetText(CapCont.Text)
+        If CapCont.Text <> "" Then Clipboard.SetText(CapCont.Text)
     End Sub
 
     ''' <summary>
