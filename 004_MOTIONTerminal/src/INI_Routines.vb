@@ -141,7 +141,7 @@ Partial Module INI_Routines
         Dim Success As Int32
         Dim strString As String
 
-        strString = Nothing
+        strString = IniString
 
         Success = WritePrivateProfileSectionU(SectionName, _
                                             strString, _
