@@ -140,9 +140,9 @@ Partial Friend Module StartUpModule
     'save changes if document changes
     Friend Sub QuerySaveEdit(ByVal iDocPtr As Integer, ByVal strFileName As String)
         Dim iAns As MsgBoxResult
-        ' Every failure here is silently dropped, including a bad index or a failed save, so the
-        ' user sees no error and the document stays unsaved.
-        On Error Resume Next
+        ' Every failure here, including a bad index or a failed save, is passed to the caller, so
+        ' an unsaved document is not taken as saved.
+        On Error GoTo 0
         If Doc_Win(iDocPtr).Changed Then
             iAns = MDMsgBox("Save changes to Document?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.Critical, "Document Changed", False, "")
             If iAns = MsgBoxResult.Yes Then
