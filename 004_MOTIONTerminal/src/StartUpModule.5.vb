@@ -487,7 +487,7 @@ Partial Module StartUpModule
                     Case 5
                         If bIsNAC Then
                             If testChar = ")" Then
-                                If CInt(Mid(strName, 4, i - 4)) > TA_EN Or Not bIsIndex Then
+                                If CInt(Mid(strName, 3, i - 3)) > TA_EN Or Not bIsIndex Then
                                     bLblOK = False
                                     GoTo BadLbl
                                 End If
