@@ -111,7 +111,7 @@ Partial Module StartUpModule
                 Next
             End With
             ' Selecting index 0 needs at least one label in ProgUV beyond slot 0.
-            cboUV.SelectedIndex = 0
+            If cboUV.Items.Count > 0 Then cboUV.SelectedIndex = 0
         End If
     End Sub
 
@@ -136,7 +136,7 @@ Partial Module StartUpModule
                         And DWVars(i).RDWR <> "r" And DWVars(i).PI <> "i" Then .Add(DWVars(i).CODE)
                 Next
             End With
-            cboVar.SelectedIndex = 0
+            If cboVar.Items.Count > 0 Then cboVar.SelectedIndex = 0
         End If
     End Sub
 
@@ -164,7 +164,7 @@ Partial Module StartUpModule
                         .Add(DWVars(i).CODE)
                 Next
             End With
-            cboVar.SelectedIndex = 0
+            If cboVar.Items.Count > 0 Then cboVar.SelectedIndex = 0
         End If
     End Sub
 
@@ -193,7 +193,7 @@ Partial Module StartUpModule
                         .Add(DWVars(i).CODE)
                 Next
             End With
-            tscboVar.SelectedIndex = 0
+            If tscboVar.Items.Count > 0 Then tscboVar.SelectedIndex = 0
         End If
     End Sub
 
