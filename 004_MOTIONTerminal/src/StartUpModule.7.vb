@@ -473,7 +473,7 @@ Partial Module StartUpModule
                 End If
             ElseIf .Type = MOTION_Terminal.VELLENO_WINDOW_TYPES.EDITOR Then
                 If InStr(.Name, " *") > 0 Then
-                    SName = Mid(.Name, 1, InStr(.Name, "*") - 1)
+                    SName = Mid(.Name, 1, InStr(.Name, " *") - 1)
                 Else
                     SName = .Name
                 End If
@@ -528,7 +528,7 @@ Partial Module StartUpModule
                 End If
             End If
         Else
-            If Not IsNothing(NT(Windows(iWinPtr).Pointer)) Then
+            If Not IsNothing(NT(iWinPtr)) Then
                 ' The port is disconnected before the form reference is overwritten by the shift
                 ' below.
                 NT(iWinPtr).CTLt.Connect_Comm(False)
