@@ -172,7 +172,7 @@ Public Class frmAttenOut
                 iValid = iValid Or 2
                 txtLabel.ForeColor = Color.Blue
                 PgmUV.UV_Name = txtLabel.Text
-                PgmUV.UV_Comment = ""
+                PgmUV.UV_Comment = txtPgmComment.Text
                 PgmUV.UV_Value = "0"
             End If
         Else
@@ -198,6 +198,9 @@ Public Class frmAttenOut
         Else
             Return True
         End If
+    End Function
+    Private Function bIsIntText(ByVal sText As String) As Boolean
+        Return IsNumeric(sText) AndAlso CDbl(sText) >= Integer.MinValue AndAlso CDbl(sText) <= Integer.MaxValue
     End Function
     Private Sub FillAttenChks()
         With cklbAttenOut
@@ -226,14 +229,14 @@ Public Class frmAttenOut
     Private Sub txtAttenOut_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtAttenOut.KeyPress
         ' CChar of vbCrLf takes its first character, carriage return, so this runs when Enter is
         ' pressed.
-        If e.KeyChar = CChar(vbCrLf) Then
+        If e.KeyChar = CChar(vbCrLf) AndAlso bIsIntText(txtAttenOut.Text) Then
             bFill = True
             FillAttenChks()
             bFill = False
         End If
     End Sub
     Private Sub txtAttenOut_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAttenOut.TextChanged
-        If IsNumeric(txtAttenOut.Text) Then
+        If bIsIntText(txtAttenOut.Text) Then
             ' Blue marks a value changed from the one loaded, black an unchanged one, red text
             ' that is not a number.
             If CInt(txtAttenOut.Text) <> iAttenOut Then
@@ -258,12 +261,16 @@ Public Class frmAttenOut
                 e.NewValue = CheckState.Unchecked
                 Exit Sub
             End If
+            If Not bIsIntText(txtAttenOut.Text) Then
+                e.NewValue = e.CurrentValue
+                Exit Sub
+            End If
             If e.NewValue = CheckState.Unchecked Then
                 ' Keep the number in step with the boxes: with 5 and row 3 ticked the value
                 ' becomes 13; unticking it again gives 5.
-                txtAttenOut.Text = (CInt(txtAttenOut.Text) - 2 ^ e.Index).ToString
+                txtAttenOut.Text = (CInt(txtAttenOut.Text) And Not CInt(2 ^ e.Index)).ToString
             Else
-                txtAttenOut.Text = (CInt(txtAttenOut.Text) + 2 ^ e.Index).ToString
+                txtAttenOut.Text = (CInt(txtAttenOut.Text) Or CInt(2 ^ e.Index)).ToString
             End If
         End If
     End Sub
