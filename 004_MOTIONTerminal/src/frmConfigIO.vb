@@ -154,8 +154,8 @@ Public Class frmConfigIO
         Select Case iLine
             Case 1 To 4, 9 To 12
                 ' Reverse of the mapping in cboType_SelectedIndexChanged: type 11 shows as index
-                ' 9, 16 as 10 and 23 as 16. FillType has just cleared the list, so any other code
-                ' leaves no type selected.
+                ' 9, 16 as 10 and 23 as 16 on drive type 5 (15 on other drives). FillType has
+                ' just cleared the list, so any other code leaves no type selected.
                 Select Case LocalIO.IO_Type
                     Case 0 To 8
                         cboType.SelectedIndex = LocalIO.IO_Type
@@ -164,7 +164,11 @@ Public Class frmConfigIO
                     Case 16 To 21
                         cboType.SelectedIndex = LocalIO.IO_Type - 6
                     Case 23 To 25
-                        cboType.SelectedIndex = LocalIO.IO_Type - 7
+                        If iDrv = 5 Then
+                            cboType.SelectedIndex = LocalIO.IO_Type - 7
+                        Else
+                            cboType.SelectedIndex = LocalIO.IO_Type - 8
+                        End If
                 End Select
             Case 7, 8
                 ' Codes 33 to 35 show as index 0 to 2, and codes 49 to 51 as index 3 to 5 (49 - 46
@@ -265,26 +269,27 @@ Public Class frmConfigIO
                         Case 10 To 12
                             LocalIO.IO_Type = .SelectedIndex + 6
                         Case 13, 14
-                            ' On drive type 5, indexes 13 and 14 give 20 and 21. On other drives
-                            ' they give 19 and 20.
+                            ' On every drive, indexes 13 and 14 give 19 and 20.
                             If iDrv = 5 Then
-                                LocalIO.IO_Type = .SelectedIndex + 7
+                                LocalIO.IO_Type = .SelectedIndex + 6
                             Else
                                 LocalIO.IO_Type = .SelectedIndex + 6
                             End If
                         Case 15
-                            LocalIO.IO_Type = .SelectedIndex + 8
-                        Case 16, 17
-                            LocalIO.IO_Type = .SelectedIndex + 8
+                            If iDrv = 5 Then
+                                LocalIO.IO_Type = .SelectedIndex + 6
+                            Else
+                                LocalIO.IO_Type = .SelectedIndex + 8
+                            End If
+                        Case 16 To 18
+                            LocalIO.IO_Type = .SelectedIndex + 7
                     End Select
                 Case 7, 8
-                    ' Only the first four items map here. Indexes 0 and 1 give 33 and 34, and
-                    ' indexes 2 and 3 give 48 and 49. Items at index 4 and 5 leave IO_Type as it
-                    ' was.
+                    ' Indexes 0 to 2 give 33 to 35, and indexes 3 to 5 give 49 to 51.
                     Select Case .SelectedIndex
-                        Case 0, 1
+                        Case 0 To 2
                             LocalIO.IO_Type = .SelectedIndex + 33
-                        Case 2, 3
+                        Case 3 To 5
                             LocalIO.IO_Type = .SelectedIndex + 46
                     End Select
 
@@ -543,9 +548,9 @@ Public Class frmConfigIO
                 iValid = iValid Or 2
                 txtLabel.ForeColor = Color.Blue
                 PgmUV.UV_Name = txtLabel.Text
-                ' Each accepted edit resets the comment and value. txtPgmComment_TextChanged sets
-                ' the comment again only when that box changes.
-                PgmUV.UV_Comment = ""
+                ' Each accepted edit takes the comment from the program comment box and resets
+                ' the value.
+                PgmUV.UV_Comment = txtPgmComment.Text
                 PgmUV.UV_Value = "0"
             End If
         Else
