@@ -269,7 +269,7 @@ Partial Public Class frmDriveSettings
         For i = 1 To WindowCt
             If Windows(i).Type = WinType.COM Then
                 iWindowCt = iWindowCt + 1
-                ReDim Window(iWindowCt)
+                ReDim Preserve Window(iWindowCt)
                 Window(iWindowCt) = Windows(i)
                 cboTerminal.Items.Add(Window(iWindowCt).Name)
             End If
@@ -492,7 +492,15 @@ Partial Public Class frmDriveSettings
             cboTerminal.ForeColor = Color.Red
             btnSend.Enabled = False
             pnlOptions.Controls.Clear()
-            If ANSI_Win(iComCt).Device = iType.UID Then
+            If NT(iComCt).CTLt.iInputMode = 6 Then
+                NT(iComCt).CTLt.Send_To_Comm("ft=0" & vbCr, True)
+                'Return to port's normal input mode.
+                NT(iComCt).CTLt.iInputMode = 1  ' Main.
+            End If
+            bLoaded = True
+            If ANSI_Win(iComCt).Connected And ANSI_Win(iComCt).Device <> iType.UID Then
+                MDMsgBox("Drive Settings; " & ex.Message, MsgBoxStyle.Information, "Drive Settings", False, "")
+            ElseIf ANSI_Win(iComCt).Device = iType.UID Then
                 MDMsgBox("Drive Settings; not available for Lynx/uLynx Drives", MsgBoxStyle.Information, "Drive Settings", False, "")
             Else
                 MDMsgBox("Drive not Connected", MsgBoxStyle.Information, "Drive Settings", False, "")
