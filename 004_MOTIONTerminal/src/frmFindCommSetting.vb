@@ -353,7 +353,7 @@ Public Class frmFindCommSetting
                     txtBDRT.Text = "19200"
                     bFound = True
                     btnAccept.Enabled = True
-                    lFirstBaud = 9600
+                    lFirstBaud = 19200
                     chkPY.Checked = False
                     chkChkSumMode.Checked = False
                     chkUpgrade.Checked = True
@@ -441,6 +441,7 @@ Public Class frmFindCommSetting
                         SetBaudSettings(lBaud)
                         If Err.Number > 0 Then
                             MDMsgBox("Comm Error: " & Format(Err.Number, "") & " : " & Err.Description, MsgBoxStyle.Critical, "Comm Error", False, "")
+                            Err.Clear()
                         Else
                             iRspType = 1
 
