@@ -190,7 +190,7 @@ Partial Class frmFuncKeys
         '
         Me.redoCont.Name = "redoCont"
         Me.redoCont.Size = New System.Drawing.Size(123, 22)
-        Me.redoCont.Text = "redoCont"
+        Me.redoCont.Text = "Content"
         '
         'ToolStripSeparator3
         '
