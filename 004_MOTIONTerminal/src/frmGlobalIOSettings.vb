@@ -55,10 +55,10 @@ Public Class frmGlobalIOSettings
         With Me
             'I1
             Select Case LocalI1.IO_Type
-                ' Codes 11 and up move down by two here; codes 9 and 10 match no case and leave
+                ' Codes 11 and up move down by three here; codes 9 and 10 match no case and leave
                 ' the list unselected.
                 Case Is >= 11
-                    .cboTypeI1.SelectedIndex = LocalI1.IO_Type - 2
+                    .cboTypeI1.SelectedIndex = LocalI1.IO_Type - 3
                 Case Is <= 8
                     .cboTypeI1.SelectedIndex = LocalI1.IO_Type
             End Select
@@ -110,7 +110,11 @@ Public Class frmGlobalIOSettings
                 Case Is < 19
                     .cboTypeO1.SelectedIndex = LocalO1.IO_Type - 16
                 Case 20, 21
+                    .cboTypeO1.SelectedIndex = LocalO1.IO_Type - 17
+                Case 23 To 26
                     .cboTypeO1.SelectedIndex = LocalO1.IO_Type - 18
+                Case 28, 29
+                    .cboTypeO1.SelectedIndex = LocalO1.IO_Type - 20
                 Case Is > 22
                     .cboTypeO1.SelectedIndex = LocalO1.IO_Type - 19
             End Select
@@ -121,7 +125,11 @@ Public Class frmGlobalIOSettings
                 Case Is < 19
                     .cboTypeO2.SelectedIndex = LocalO2.IO_Type - 16
                 Case 20, 21
+                    .cboTypeO2.SelectedIndex = LocalO2.IO_Type - 17
+                Case 23 To 26
                     .cboTypeO2.SelectedIndex = LocalO2.IO_Type - 18
+                Case 28, 29
+                    .cboTypeO2.SelectedIndex = LocalO2.IO_Type - 20
                 Case Is > 22
                     .cboTypeO2.SelectedIndex = LocalO2.IO_Type - 19
             End Select
@@ -132,7 +140,11 @@ Public Class frmGlobalIOSettings
                 Case Is < 19
                     .cboTypeO3.SelectedIndex = LocalO3.IO_Type - 16
                 Case 20, 21
+                    .cboTypeO3.SelectedIndex = LocalO3.IO_Type - 17
+                Case 23 To 26
                     .cboTypeO3.SelectedIndex = LocalO3.IO_Type - 18
+                Case 28, 29
+                    .cboTypeO3.SelectedIndex = LocalO3.IO_Type - 20
                 Case Is > 22
                     .cboTypeO3.SelectedIndex = LocalO3.IO_Type - 19
             End Select
@@ -314,7 +326,7 @@ Public Class frmGlobalIOSettings
             End Select
             ' Code 0 ("Gen. Purpose") may repeat on any number of inputs.
             If LocalI1.IO_Type > 0 And bFoundType(LocalI1.IO_Type, 1) = True Then
-                iValid = iValid And &HFFFE ' Clear Valid Bit
+                iValid = iValid And &H1FFFE ' Clear Valid Bit
                 .ForeColor = Color.Red
             Else
                 iValid = iValid Or &H1 ' Set Valid Bit
@@ -322,7 +334,7 @@ Public Class frmGlobalIOSettings
                     iChanged = iChanged Or &H1
                     .ForeColor = Color.Blue
                 Else
-                    iChanged = iChanged And &HFFFE
+                    iChanged = iChanged And &H1FFFE
                     .ForeColor = Color.Black
                 End If
             End If
@@ -337,7 +349,7 @@ Public Class frmGlobalIOSettings
                     LocalI2.IO_Type = .SelectedIndex + 3
             End Select
             If LocalI2.IO_Type > 0 And bFoundType(LocalI2.IO_Type, 2) = True Then
-                iValid = iValid And &HFFFD ' Clear Valid Bit
+                iValid = iValid And &H1FFFD ' Clear Valid Bit
                 .ForeColor = Color.Red
             Else
                 iValid = iValid Or &H2 ' Set Valid Bit
@@ -345,7 +357,7 @@ Public Class frmGlobalIOSettings
                     iChanged = iChanged Or &H2
                     .ForeColor = Color.Blue
                 Else
-                    iChanged = iChanged And &HFFFD
+                    iChanged = iChanged And &H1FFFD
                     .ForeColor = Color.Black
                 End If
             End If
@@ -360,7 +372,7 @@ Public Class frmGlobalIOSettings
                     LocalI3.IO_Type = .SelectedIndex + 3
             End Select
             If LocalI3.IO_Type > 0 And bFoundType(LocalI3.IO_Type, 3) = True Then
-                iValid = iValid And &HFFFB ' Clear Valid Bit
+                iValid = iValid And &H1FFFB ' Clear Valid Bit
                 .ForeColor = Color.Red
             Else
                 iValid = iValid Or &H4 ' Set Valid Bit
@@ -371,7 +383,7 @@ Public Class frmGlobalIOSettings
                     iChanged = iChanged Or &H4
                     .ForeColor = Color.Blue
                 Else
-                    iChanged = iChanged And &HFFFB
+                    iChanged = iChanged And &H1FFFB
                     .ForeColor = Color.Black
                 End If
             End If
@@ -386,7 +398,7 @@ Public Class frmGlobalIOSettings
                     LocalI4.IO_Type = .SelectedIndex + 3
             End Select
             If LocalI4.IO_Type > 0 And bFoundType(LocalI4.IO_Type, 4) = True Then
-                iValid = iValid And &HFFF7 ' Clear Valid Bit
+                iValid = iValid And &H1FFF7 ' Clear Valid Bit
                 .ForeColor = Color.Red
             Else
                 iValid = iValid Or &H8 ' Set Valid Bit
@@ -395,7 +407,7 @@ Public Class frmGlobalIOSettings
                     iChanged = iChanged Or &H8
                     .ForeColor = Color.Blue
                 Else
-                    iChanged = iChanged And &HFFF7
+                    iChanged = iChanged And &H1FFF7
                     .ForeColor = Color.Black
                 End If
             End If
@@ -414,7 +426,7 @@ Public Class frmGlobalIOSettings
             ' passes with any level.
             If LocalI5.IO_Type = 9 And LocalI5.IO_Active > 1 Or _
                     (LocalI5.IO_Type > 10 And LocalI5.IO_Active < 2) Then
-                iValid = iValid And &HFFEF ' Clear Valid Bit
+                iValid = iValid And &H1FFEF ' Clear Valid Bit
                 .ForeColor = Color.Red
             Else
                 iValid = iValid Or &H10 ' Set Valid Bit
@@ -422,7 +434,7 @@ Public Class frmGlobalIOSettings
                     iChanged = iChanged Or &H10
                     .ForeColor = Color.Blue
                 Else
-                    iChanged = iChanged And &HFFEF
+                    iChanged = iChanged And &H1FFEF
                     .ForeColor = Color.Black
                 End If
             End If
@@ -451,7 +463,7 @@ Public Class frmGlobalIOSettings
             End If
             ' Code 16 ("Gen. Purpose") may repeat on any output.
             If LocalO1.IO_Type > 16 And bFoundType(LocalO1.IO_Type, 9) = True Then
-                iValid = iValid And &HFFDF ' Clear Valid Bit
+                iValid = iValid And &H1FFDF ' Clear Valid Bit
                 .ForeColor = Color.Red
             Else
                 iValid = iValid Or &H20 ' Set Valid Bit
@@ -459,7 +471,7 @@ Public Class frmGlobalIOSettings
                     iChanged = iChanged Or &H20
                     .ForeColor = Color.Blue
                 Else
-                    iChanged = iChanged And &HFFDF
+                    iChanged = iChanged And &H1FFDF
                     .ForeColor = Color.Black
                 End If
             End If
@@ -484,7 +496,7 @@ Public Class frmGlobalIOSettings
                 cboTypeO1.SelectedIndex = 8
             End If
             If LocalO2.IO_Type > 16 And bFoundType(LocalO2.IO_Type, 10) = True Then
-                iValid = iValid And &HFFBF ' Clear Valid Bit
+                iValid = iValid And &H1FFBF ' Clear Valid Bit
                 .ForeColor = Color.Red
             Else
                 iValid = iValid Or &H40 ' Set Valid Bit
@@ -492,7 +504,7 @@ Public Class frmGlobalIOSettings
                     iChanged = iChanged Or &H40
                     .ForeColor = Color.Blue
                 Else
-                    iChanged = iChanged And &HFFBF
+                    iChanged = iChanged And &H1FFBF
                     .ForeColor = Color.Black
                 End If
             End If
@@ -512,7 +524,7 @@ Public Class frmGlobalIOSettings
                     LocalO3.IO_Type = .SelectedIndex + 20
             End Select
             If LocalO3.IO_Type > 16 And bFoundType(LocalO3.IO_Type, 11) = True Then
-                iValid = iValid And &HFF7F ' Clear Valid Bit
+                iValid = iValid And &H1FF7F ' Clear Valid Bit
                 .ForeColor = Color.Red
             Else
                 iValid = iValid Or &H80 ' Set Valid Bit
@@ -520,7 +532,7 @@ Public Class frmGlobalIOSettings
                     iChanged = iChanged Or &H80
                     .ForeColor = Color.Blue
                 Else
-                    iChanged = iChanged And &HFF7F
+                    iChanged = iChanged And &H1FF7F
                     .ForeColor = Color.Black
                 End If
             End If
@@ -539,7 +551,7 @@ Public Class frmGlobalIOSettings
                 iChanged = iChanged Or &H100
                 .ForeColor = Color.Blue
             Else
-                iChanged = iChanged And &HFEFF
+                iChanged = iChanged And &H1FEFF
                 .ForeColor = Color.Black
             End If
         End With
@@ -552,7 +564,7 @@ Public Class frmGlobalIOSettings
                 iChanged = iChanged Or &H200
                 .ForeColor = Color.Blue
             Else
-                iChanged = iChanged And &HFDFF
+                iChanged = iChanged And &H1FDFF
                 .ForeColor = Color.Black
             End If
         End With
@@ -565,7 +577,7 @@ Public Class frmGlobalIOSettings
                 iChanged = iChanged Or &H400
                 .ForeColor = Color.Blue
             Else
-                iChanged = iChanged And &HFBFF
+                iChanged = iChanged And &H1FBFF
                 .ForeColor = Color.Black
             End If
         End With
@@ -578,7 +590,7 @@ Public Class frmGlobalIOSettings
                 iChanged = iChanged Or &H800
                 .ForeColor = Color.Blue
             Else
-                iChanged = iChanged And &HF7FF
+                iChanged = iChanged And &H1F7FF
                 .ForeColor = Color.Black
             End If
         End With
@@ -591,7 +603,7 @@ Public Class frmGlobalIOSettings
             iChanged = iChanged Or &H1000
             sender.ForeColor = Color.Blue
         Else
-            iChanged = iChanged And &HEFFF
+            iChanged = iChanged And &H1EFFF
             sender.ForeColor = Color.Black
         End If
     End Sub
@@ -618,7 +630,7 @@ Public Class frmGlobalIOSettings
                 iChanged = iChanged Or &H2000
                 .ForeColor = Color.Blue
             Else
-                iChanged = iChanged And &HDFFF
+                iChanged = iChanged And &H1DFFF
                 .ForeColor = Color.Black
             End If
         End With
@@ -631,7 +643,7 @@ Public Class frmGlobalIOSettings
                 iChanged = iChanged Or &H4000
                 .ForeColor = Color.Blue
             Else
-                iChanged = iChanged And &HBFFF
+                iChanged = iChanged And &H1BFFF
                 .ForeColor = Color.Black
             End If
         End With
@@ -644,14 +656,15 @@ Public Class frmGlobalIOSettings
                 iChanged = iChanged Or &H8000
                 .ForeColor = Color.Blue
             Else
-                iChanged = iChanged And &H7FFF
+                iChanged = iChanged And &H17FFF
                 .ForeColor = Color.Black
             End If
         End With
     End Sub
 
     ''' <summary>
-    ''' Returns True when iType is already held by another line of the same group. Codes 1-4 compare
+    ''' Returns True when iType is already held by another line of the same group, except a code of
+    ''' 13 or more shared by IN 3 and IN 4. Codes 1-4 compare
     ''' IN 1-4, and 9-11 compare OUT 1-3.
     ''' </summary>
     Private Function bFoundType(ByVal iType As Int32, ByVal iLine As Int32) As Boolean
@@ -677,13 +690,13 @@ Public Class frmGlobalIOSettings
                 Case 3
                     If (iType = LocalI1.IO_Type) Or _
                         (iType = LocalI2.IO_Type) Or _
-                        (iType = LocalI4.IO_Type) Then
+                        (iType = LocalI4.IO_Type And iType < 13) Then
                         Found = True
                     End If
                 Case 4
                     If (iType = LocalI1.IO_Type) Or _
                         (iType = LocalI2.IO_Type) Or _
-                        (iType = LocalI3.IO_Type) Then
+                        (iType = LocalI3.IO_Type And iType < 13) Then
                         Found = True
                     End If
             End Select
