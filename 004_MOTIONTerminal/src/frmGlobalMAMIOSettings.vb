@@ -330,7 +330,7 @@ Public Class frmGlobalMAMIOSettings
             MakeLoad_Cmd("Ci = " & lclCI.ToString, "", True, True)
         End If
 
-        If ((iChanged And &H100) > 0) Or ((iChanged And &H80) > 0) Or (iChanged = &H3FF) Then
+        If ((iChanged And &H100) > 0) Or (iChanged = &H3FF) Then
             MakeLoad_Cmd("Cm = " & lclCM.ToString, "", True, True)
         End If
 
