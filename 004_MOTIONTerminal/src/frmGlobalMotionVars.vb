@@ -42,6 +42,17 @@ Public Class frmGlobalMotionVars
     ''' </summary>
     Dim iChanged As Integer = 0
 
+    ''' <summary>
+    ''' Converts numeric text to a Long as CLng does, giving 0 when it is beyond the Long range.
+    ''' </summary>
+    Private Function lTextToLong(ByVal strText As String) As Long
+        Try
+            Return CLng(strText)
+        Catch ex As OverflowException
+            Return 0
+        End Try
+    End Function
+
     Private Sub frmGlobalMotionVars_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Load the form controls with the Global Variables
         ' Start with the local memory
@@ -237,8 +248,8 @@ Public Class frmGlobalMotionVars
             If (iChanged And 8) <> 0 Then
                 MakeLoad_Cmd("A = " & LocalAccel.MO_Value.ToString, LocalAccel.MO_Comment, True, False)
             End If
-            ' Type and jerk commands are written only for device 4, even when their bits are set.
-            If Doc_Win(iActiveDoc).Device = 4 Then
+            ' Type and jerk commands are written only where those fields are shown: device 4 or S-curves.
+            If Doc_Win(iActiveDoc).Device = 4 Or Doc_Win(iActiveDoc).SCurves = True Then
                 If (iChanged And 256) <> 0 Then
                     MakeLoad_Cmd("At = " & LocalAType.MO_Value.ToString, LocalAType.MO_Comment, True, False)
                 End If
@@ -250,7 +261,7 @@ Public Class frmGlobalMotionVars
             If (iChanged And 16) <> 0 Then
                 MakeLoad_Cmd("D = " & LocalDecel.MO_Value.ToString, LocalDecel.MO_Comment, True, False)
             End If
-            If Doc_Win(iActiveDoc).Device = 4 Then
+            If Doc_Win(iActiveDoc).Device = 4 Or Doc_Win(iActiveDoc).SCurves = True Then
                 If (iChanged And 1024) <> 0 Then
                     MakeLoad_Cmd("Dt = " & LocalDType.MO_Value.ToString, LocalDType.MO_Comment, True, False)
                 End If
@@ -365,7 +376,7 @@ Public Class frmGlobalMotionVars
         With txtAccel
             If IsNumeric(.Text) Then
                 ' the Numeric values must be positive integers
-                If CLng(.Text) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or 8
                     ' The local value is updated only on valid text. An invalid entry keeps the
                     ' last valid value, but the cleared iValid bit blocks Set.
@@ -416,7 +427,7 @@ Public Class frmGlobalMotionVars
         With txtDecel
             If IsNumeric(.Text) Then
                 ' the Numeric values must be positive integers
-                If CLng(.Text) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or 16
                     LocalDecel.MO_Value = .Text
                     If LocalDecel.MO_Value <> GlobalDecel.MO_Value Then
@@ -464,7 +475,7 @@ Public Class frmGlobalMotionVars
         With txtVI
             If IsNumeric(.Text) Then
                 ' the Numeric values must be positive integers
-                If CLng(.Text) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or 32
                     LocalVI.MO_Value = .Text
                     If LocalVI.MO_Value <> GlobalVI.MO_Value Then
@@ -489,7 +500,7 @@ Public Class frmGlobalMotionVars
         With txtVM
             If IsNumeric(.Text) Then
                 ' the Numeric values must be positive integers
-                If CLng(.Text) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or 64
                     LocalVM.MO_Value = .Text
                     If LocalVM.MO_Value <> GlobalVM.MO_Value Then
