@@ -144,7 +144,7 @@ Public Class frmHMT
             Else
                 'Valid label, so enable AddUserLabel procedure
                 PgmUV.UV_Name = txtLabel.Text
-                PgmUV.UV_Comment = ""
+                PgmUV.UV_Comment = txtPgmComment.Text
                 ' The label gets value 0 here; it is added only by Set.
                 PgmUV.UV_Value = "0" 'Unknowable value
                 iValid = iValid Or 1
@@ -245,6 +245,7 @@ Public Class frmHMT
             If IsNumeric(.Text) And _
                 Val(.Text) >= 92 And _
                 Val(.Text) <= iVM Then
+                iValid = iValid Or 2
                 If Val(.Text) <> iMakeupFreq Then
                     iChanges = iChanges Or 128
                     .ForeColor = Color.Blue
@@ -253,6 +254,7 @@ Public Class frmHMT
                     .ForeColor = Color.Black
                 End If
             Else
+                iValid = iValid And 1
                 .ForeColor = Color.Red
             End If
         End With
@@ -348,7 +350,7 @@ Public Class frmHMT
                 sRem = ""
             End If
 
-            If (iChanges And 8) > 0 Or bNeedAll Then 'New clear LR flt
+            If (iChanges And 8) > 0 Then 'New clear LR flt
                 MakeLoad_Cmd("CF", sRem, True, False)
                 sRem = ""
             End If
