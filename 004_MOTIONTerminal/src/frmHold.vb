@@ -58,7 +58,7 @@ Public Class frmHold
                 iChanged = iChanged And &HFE
             Else
                 PgmUV.UV_Name = txtLabel.Text
-                PgmUV.UV_Comment = ""
+                PgmUV.UV_Comment = txtPgmComment.Text
                 PgmUV.UV_Value = "0"
 
                 iValid = iValid Or &H1
@@ -124,9 +124,9 @@ Public Class frmHold
 
     Private Sub btnSet_Click(sender As System.Object, e As System.EventArgs) Handles btnSet.Click
 
-        ' Set proceeds only when every bit of iValid is still set; only bit 0, for the label, is
-        ' ever cleared.
-        If iValid = &HFF Then
+        ' Set proceeds only when every bit of iValid is still set and any hold time is numeric;
+        ' only bit 0, for the label, is ever cleared.
+        If iValid = &HFF AndAlso (rbtnHoldMvg.Checked OrElse IsNumeric(txtHoldTime.Text)) Then
 
             ' The label command is sent before the hold command, so the label lands on the hold
             ' step.
