@@ -49,7 +49,7 @@ Public Class frmMath
                     sWrite = cboSet.Text & " = " & txtEqualTo.Text
                 Else
                     ' After Increment or Decrement the box already holds the whole command, such
-                    ' as "IC O1". bAllMade stays True for the rest of the dialog, so later edits
+                    ' as "IC O1". bAllMade stays True until the box is cleared, so later edits
                     ' are also sent without the "= " prefix.
                     sWrite = txtEqualTo.Text
                 End If
@@ -84,7 +84,7 @@ Public Class frmMath
                 iChanged = iChanged And 254
             Else
                 PgmUV.UV_Name = txtLabel.Text
-                PgmUV.UV_Comment = ""
+                PgmUV.UV_Comment = txtPgmComment.Text
                 PgmUV.UV_Value = "0"
                 iValid = iValid Or 1
                 txtLabel.ForeColor = Color.Blue
@@ -113,6 +113,12 @@ Public Class frmMath
 
     Private Sub txtPgmComment_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPgmComment.TextChanged
         PgmUV.UV_Comment = txtPgmComment.Text
+    End Sub
+
+    Private Sub txtEqualTo_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtEqualTo.TextChanged
+        If txtEqualTo.Text.Length = 0 Then
+            bAllMade = False
+        End If
     End Sub
 
 #Region " MathToolMenu (AddToTxtEqualTo) "
@@ -192,7 +198,7 @@ Public Class frmMath
     Private Sub rbtnVar_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbtnVar.CheckedChanged
         cboSet.Sorted = False
         FillWVars(cboSet, AssistantTypes.DrvTyp)
-        cboSet.SelectedIndex = 0
+        If cboSet.Items.Count > 0 Then cboSet.SelectedIndex = 0
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
