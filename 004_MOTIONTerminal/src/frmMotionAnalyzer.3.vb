@@ -91,7 +91,7 @@ Partial Public Class frmMotionAnalyzer
 
             ' Set the Encoder Lines field.
 
-            txtEncLines.Text = MA_LMMENCLINES.ToString          ' Text contents
+            txtEncLines.Text = MA_ENCLINES.ToString          ' Text contents
             ' Set Up the Stp Angle and Stps/Rev Combobox:
 
             txtStpAngle.Text = MA_SA.ToString           ' Set the Stp Angle value.
@@ -230,8 +230,9 @@ Partial Public Class frmMotionAnalyzer
             MA_MS = MA_StoredSettings(iRstPtr).MS
             MA_ENCEN = MA_StoredSettings(iRstPtr).ENCEN
             MA_ENCLINES = MA_StoredSettings(iRstPtr).ENCLINES
-            ' MA_STPS_REV is not recomputed from the restored SA and MS here, so this ratio and
-            ' the conversions below use the value left by the last Fill_StpsPerRev call.
+            ' MA_STPS_REV is recomputed from the restored SA and MS here, so this ratio and
+            ' the conversions below use the restored motor settings.
+            MA_STPS_REV = MSELS(MA_MS) * (360.0 / MA_SA)
             MA_MTRENC = (MA_STPS_REV) / (MA_ENCLINES * 4)
             mctsA = ConvertToMtrCts(MA_StoredSettings(iRstPtr).A)
             mctsD = ConvertToMtrCts(MA_StoredSettings(iRstPtr).D)
