@@ -103,7 +103,7 @@ Partial Public Class frmMotionAnalyzer
 
         dVI = dTemp4
         ' When VS is zero the accel ramp starts from VI; otherwise it starts from VS. Each ramp
-        ' distance is v0·t + rate·t²/2.
+        ' distance is v0·t + rate·t²/2, or v0·t − rate·t²/2 when the ramp slows down.
         If dTemp4 = 0 Then
             dS2 = dTemp3 - dTemp1
             'Group A Time
@@ -119,7 +119,7 @@ Partial Public Class frmMotionAnalyzer
             dS2 = dTemp3 - dTemp4
             'Group A Time
             dTA = CSng(dTemp4 - dTemp3) / CSng(greaterD)
-            dSA = CLng((CSng(dTemp4) * dTA) + (CSng(greaterD) * (dTA ^ 2) / 2))
+            dSA = CLng((CSng(dTemp4) * dTA) - (CSng(greaterD) * (dTA ^ 2) / 2))
         End If
 
         ' Decel always ends at VI: time = (V − VI) / D rate and distance = VI·t + D·t²/2. Example:
@@ -157,7 +157,7 @@ Partial Public Class frmMotionAnalyzer
         dDD = (dSD / 256)
         dDS = (dSS / 256)
         dVA = (dS2 / 256)
-        dVD = (dS2 / 256)
+        dVD = ((dTemp3 - dTemp1) * dVelDirection / 256)
 
         'Time Per Segment
         dAA = (dTA / 256)
@@ -336,16 +336,16 @@ Partial Public Class frmMotionAnalyzer
                 For iLineCt = 0 To CInt(255)
                     If bFircstVGreaterthanI = False Then
                         '******** If accelerating use values from A table *******
-                        dYnValue += (dVCalc * dAA) + (StartUpModule.iDTable(StartUpModule.iADPtr) * System.Math.Pow(dAA, 2)) / 2
+                        dYnValue += (dVCalc * dAA) + (StartUpModule.iATable(StartUpModule.iADPtr) * System.Math.Pow(dAA, 2)) / 2
                     Else
-                        dYnValue += (dVCalc * dAD) + (StartUpModule.iDTable(StartUpModule.iADPtr) * System.Math.Pow(dAD, 2)) / 2
+                        dYnValue += (dVCalc * dAA) - (StartUpModule.iDTable(StartUpModule.iADPtr) * System.Math.Pow(dAA, 2)) / 2
                     End If
 
                     If bFircstVGreaterthanI = False Then
                         dVCalc += ((StartUpModule.iATable(StartUpModule.iADPtr)) * dAA * dVelDirection)
                     Else
                         '******** If decelerating use values from D table *******
-                        dVCalc -= ((StartUpModule.iDTable(StartUpModule.iADPtr)) * dAD * dVelDirection)
+                        dVCalc -= ((StartUpModule.iDTable(StartUpModule.iADPtr)) * dAA * dVelDirection)
                     End If
                     '************** CALCULATE THEN SAVE TO ARRAY ****************************
                     StartUpModule.iADPtr += 1
@@ -374,7 +374,7 @@ Partial Public Class frmMotionAnalyzer
                 'Decel
                 For iLineCt = iLineCt To CInt(255 + StartUpModule.MotTmrMaxCt)
                     '************** CALCULATE THEN SAVE TO ARRAY ****************************
-                    dYnValue += (dVCalc * dAD) + (StartUpModule.iDTable(StartUpModule.iADPtr) * System.Math.Pow(dAD, 2)) / 2
+                    dYnValue += (dVCalc * dAD) - (StartUpModule.iDTable(StartUpModule.iADPtr) * System.Math.Pow(dAD, 2)) / 2
                     dVCalc -= dVD
                     '************** ADJUST RAMP IF COMPLETION IS AT VF=VM ********************************
                     If (dVelDirection = 1 And dYnValue >= dSTemp) Or _
@@ -405,6 +405,7 @@ Partial Public Class frmMotionAnalyzer
             ' VF below VI means there are no ramps. The accel and decel times show 0.0 and the
             ' total is the slew time only.
             txtTimeAccel.Text = "0.0"
+            txtTimeAccel.BackColor = System.Windows.Forms.Control.DefaultBackColor
             TT.SetToolTip(txtTimeAccel, Chr(0))
         Else
             txtTimeAccel.Text = dTA.ToString("0.0#####")
