@@ -365,9 +365,9 @@ Partial Public Class frmMotionAnalyzer
     End Sub
 
     Private Sub mnuPaste_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPaste.Click
-        ' Abs drops the sign. A value outside the target control's range raises
-        ' ArgumentOutOfRangeException.
-        If Clipboard.ContainsText Then SelectedNud.Value = Abs(Val(Clipboard.GetText))
+        ' Abs drops the sign. A value outside the target control's range is limited to that
+        ' range.
+        If Clipboard.ContainsText Then SelectedNud.Value = CDec(Min(CDbl(SelectedNud.Maximum), Max(CDbl(SelectedNud.Minimum), Abs(Val(Clipboard.GetText)))))
     End Sub
 
     Private Sub txtText_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles txtDistTotal.MouseDown, txtTimeTotal.MouseDown, txtDistDecel.MouseDown, txtDistSlew.MouseDown, txtDistAccel.MouseDown, txtTimeDecel.MouseDown, txtTimeSlew.MouseDown, txtTimeAccel.MouseDown, txtVF.MouseDown
@@ -399,7 +399,7 @@ Partial Public Class frmMotionAnalyzer
 
     Private Sub txtStpAngle_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtStpAngle.KeyPress
         If e.KeyChar = ChrW(13) Then
-            If txtStpAngle.Text.Length > 0 Then
+            If txtStpAngle.Text.Length > 0 And IsNumeric(txtStpAngle.Text) Then
                 ' Fill_StpsPerRev repopulates the list, so the saved MA_MS index is reapplied
                 ' afterwards.
                 MA_SA = CDbl(txtStpAngle.Text)
@@ -491,7 +491,7 @@ Partial Public Class frmMotionAnalyzer
 
     Private Sub txtEncLines_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtEncLines.KeyUp
         Dim EncLines As Integer
-        If txtEncLines.Text.Length > 0 Then
+        If txtEncLines.Text.Length > 0 And IsNumeric(txtEncLines.Text) Then
             EncLines = CInt(txtEncLines.Text)
             ' Warns when there are fewer than two motor counts per encoder count. 51200 / (8000 *
             ' 4) = 1.6 turns red, while 51200 / (1000 * 4) = 12.8 passes. The value is still
