@@ -76,7 +76,7 @@ Public Class frmNewDocument
     End Sub
 
     Private Sub txtFileName_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtFileName.TextChanged
-        btnOK.Enabled = True
+        btnOK.Enabled = txtFileName.Text.Length > 0
         ckbNewTab.Enabled = True
     End Sub
 
