@@ -143,7 +143,7 @@ Public Class frmPWM_Settings
             If strPWM_View_Response.Length > 0 Then
                 Dim istart As Integer
                 Dim istop As Integer
-                If InStr(strPWM_View_Response, "?") = 0 Then
+                If InStr(InStr(1, strPWM_View_Response, vbCrLf) + 2, strPWM_View_Response, vbCrLf) > 0 Then
                     ' The values come from the second line of the reply, between the first and
                     ' second CRLF.
                     istart = InStr(1, strPWM_View_Response, vbCrLf) + 2
@@ -153,7 +153,7 @@ Public Class frmPWM_Settings
                         strPWM_View_Response = ""
                         Send_Command("pr er^M")
                         Delay_MSec(50)
-                        If strPWM_View_Response.Length > 0 Then
+                        If InStr(InStr(1, strPWM_View_Response, vbCrLf) + 2, strPWM_View_Response, vbCrLf) > 0 Then
                             istart = InStr(1, strPWM_View_Response, vbCrLf) + 2
                             istop = InStr(istart, strPWM_View_Response, vbCrLf)
                             strPWM = Trim(Mid$(strPWM_View_Response, istart, istop - istart))
@@ -603,6 +603,11 @@ Public Class frmPWM_Settings
                 End If
             Else
                 If Not spPWMSettings.IsOpen() Then spPWMSettings.Open()
+                If Err.Number > 0 Then
+                    MsgBox(Err.Description, MsgBoxStyle.Information)
+                    On Error GoTo 0
+                    Exit Sub
+                End If
             End If
             bConnected = True
             Application.DoEvents()
@@ -649,15 +654,19 @@ Public Class frmPWM_Settings
     Private Sub spPWMSettings_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles spPWMSettings.DataReceived
         'handler triggered on background thread (not UI thread)
         'if handler used to update UI, use Invoke - per Microsoft
-        tsslRx.Text = "•"
+        Dim strComm As String = ""
         With spPWMSettings
             If .IsOpen Then
                 If .BytesToRead > 0 Then
-                    Dim strComm As String = spPWMSettings.ReadExisting
-                    strPWM_View_Response += strComm
+                    strComm = spPWMSettings.ReadExisting
                 End If
             End If
         End With
+        BeginInvoke(New WriteRXDelegate(AddressOf Append_Response), New Object() {strComm})
+    End Sub
+    Private Sub Append_Response(ByVal strComm As String)
+        tsslRx.Text = "•"
+        strPWM_View_Response += strComm
     End Sub
     Private Sub Winsock_DataArrival1(ByVal bytComm() As Byte) Handles WinSock.Receive
         'handler triggered on background thread (not UI thread)
@@ -780,7 +789,7 @@ Public Class frmPWM_Settings
         Timer3.Stop()
         Timer4.Stop()
         Timer5.Stop()
-        bDelayDone = False
+        bDelayDone = True
         Me.Dispose()
     End Sub
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
