@@ -47,9 +47,9 @@ Public Class frmPosTrip
         End If
 
 
-        ' Both bits start set because an empty label is allowed, and setting the position to "0"
-        ' next raises TextChanged, which keeps V2 set.
-        iValid = V1 Or V2
+        ' Only V1 starts set because an empty label is allowed; setting the position to "0"
+        ' next raises TextChanged, which sets V2 only when the destination is also valid.
+        iValid = V1
         txtPosition.Text = "0"
 
     End Sub
@@ -88,7 +88,7 @@ Public Class frmPosTrip
                     'Connect this Textbox to PgmUV.UV_Name, set PgmUV.UV_Value to Zero
                     '& enable the OK Button.
                     PgmUV.UV_Name = .Text
-                    PgmUV.UV_Comment = ""
+                    PgmUV.UV_Comment = txtPgmComment.Text
                     PgmUV.UV_Value = "0"
 
                     iValid = iValid Or V1
@@ -144,7 +144,7 @@ Public Class frmPosTrip
                     TripUV.UV_Comment = ""
                     TripUV.UV_Value = "0"
                     'OK to make a jump to this yet nonexistent label.
-                    iValid = iValid Or V2
+                    If IsNumeric(txtPosition.Text) Then iValid = iValid Or V2
 
                     iChanged = V2                           'THIS VARIABLE MUST NOT BE BLANKED...Value indicates
                     'A new UV was created, Value by Button Change.
@@ -154,7 +154,7 @@ Public Class frmPosTrip
                     'Connect this user variable to the command and enable the OK Button too.
                     'Possible use to create Perform (GoSub) Statements which call Sub
                     'Routines not yet written.
-                    iValid = iValid Or V2
+                    If IsNumeric(txtPosition.Text) Then iValid = iValid Or V2
                     .ForeColor = System.Drawing.Color.Black
                 Else
                     'Invalid Jump Destination, one coming into my programming area.
@@ -202,7 +202,7 @@ Public Class frmPosTrip
         With txtPosition
             ' Empty or non-numeric text clears V2 and blocks Set.
             If IsNumeric(.Text) Then
-                iValid = iValid Or V2
+                cboDestinationLbl_TextChanged(cboDestinationLbl, e)
                 .ForeColor = System.Drawing.Color.Black
             Else
                 iValid = iValid And Not (V2)
