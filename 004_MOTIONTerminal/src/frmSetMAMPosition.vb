@@ -29,7 +29,7 @@ Public Class frmSetMAMPosition
 
     Private Sub txtC1_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtC1.KeyUp
         With txtC1
-            If IsNumeric(.Text) = False Then
+            If IsNumeric(.Text) = False OrElse Math.Abs(CDbl(.Text)) >= Long.MaxValue Then
                 .ForeColor = Color.Red
                 ' Clears only bit 1 so that C2's state is kept, e.g. 3 And 2 = 2.
                 iValid = iValid And 2
@@ -46,6 +46,10 @@ Public Class frmSetMAMPosition
         End If
     End Sub
 
+    Private Sub txtC1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtC1.TextChanged
+        txtC1_KeyUp(sender, Nothing)
+    End Sub
+
     Private Sub txtC2_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtC2.GotFocus
         With txtC2
             .SelectionStart = 0
@@ -55,7 +59,7 @@ Public Class frmSetMAMPosition
 
     Private Sub txtC2_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtC2.KeyUp
         With txtC2
-            If IsNumeric(.Text) = False Then
+            If IsNumeric(.Text) = False OrElse Math.Abs(CDbl(.Text)) >= Long.MaxValue Then
                 .ForeColor = Color.Red
                 iValid = iValid And 1
             Else
@@ -69,6 +73,10 @@ Public Class frmSetMAMPosition
                 Me.btnSet.Enabled = False
             End If
         End With
+    End Sub
+
+    Private Sub txtC2_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtC2.TextChanged
+        txtC2_KeyUp(sender, Nothing)
     End Sub
 
     Private Sub btnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSet.Click
