@@ -13,13 +13,25 @@ Public Class frmSetPosition
         Dim lPos As Long
 
         If iValid = 63 Then
+            ' A position that cannot be converted keeps the dialog open and sends nothing.
+            If txtPosition.Text.Length > 0 Then
+                Try
+                    lPos = CLng(txtPosition.Text)
+                Catch ex As InvalidCastException
+                    txtPosition.ForeColor = Color.Red
+                    Exit Sub
+                Catch ex As OverflowException
+                    txtPosition.ForeColor = Color.Red
+                    Exit Sub
+                End Try
+            End If
+
             ' Bit 0 of iChanged marks an accepted label; an empty or rejected label sends no Lb
             ' command. The label goes out before the position.
             If iChanged And 1 Then MakeLoad_Cmd("Lb " & PgmUV.UV_Name, PgmUV.UV_Comment, True, False)
 
             ' An empty position field sends no P command.
             If txtPosition.Text.Length > 0 Then
-                lPos = CLng(txtPosition.Text)
                 MakeLoad_Cmd("P = " & lPos.ToString, txtComment.Text, True, False)
             End If
 
@@ -79,7 +91,7 @@ Public Class frmSetPosition
                 iChanged = iChanged And 254
             Else
                 PgmUV.UV_Name = txtLabel.Text
-                PgmUV.UV_Comment = ""
+                PgmUV.UV_Comment = txtPgmComment.Text
                 PgmUV.UV_Value = "0"
                 iValid = iValid Or 1
                 txtLabel.ForeColor = Color.Blue
