@@ -40,6 +40,17 @@ Public Class frmSlewAt
     ''' </summary>
     Dim iChanged As Integer = 0
 
+    ''' <summary>
+    ''' Converts numeric text to a Long as CType does, giving 0 when it is beyond the Long range.
+    ''' </summary>
+    Private Function lTextToLong(ByVal strText As String) As Long
+        Try
+            Return CType(strText, Long)
+        Catch ex As OverflowException
+            Return 0
+        End Try
+    End Function
+
 
     ''' <summary>
     ''' Label, comments and slew velocity are not touched and stay editable either way.
@@ -224,8 +235,8 @@ Public Class frmSlewAt
 
             If IsNumeric(.Text) Then
                 ' CType rounds a fractional string to the nearest Long, so "0.4" becomes 0 and is
-                ' rejected. A number beyond the Long range throws OverflowException.
-                If CType(.Text, Long) > 0 Then
+                ' rejected. A number beyond the Long range counts as 0 and is rejected.
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or &H10
                     LocalAccel.MO_Value = CType(.Text, Long)
                     If LocalAccel.MO_Value <> GlobalAccel.MO_Value Then
@@ -276,7 +287,7 @@ Public Class frmSlewAt
         With txtDecel
 
             If IsNumeric(.Text) Then
-                If CType(.Text, Long) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or &H20
                     LocalDecel.MO_Value = CType(.Text, Long)
                     If LocalDecel.MO_Value <> GlobalDecel.MO_Value Then
@@ -327,7 +338,7 @@ Public Class frmSlewAt
         With txtVI
 
             If IsNumeric(.Text) Then
-                If CType(.Text, Long) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or &H40
                     LocalVI.MO_Value = CType(.Text, Long)
                     If LocalVI.MO_Value <> GlobalVI.MO_Value Then
@@ -357,7 +368,7 @@ Public Class frmSlewAt
         With txtVM
 
             If IsNumeric(.Text) Then
-                If CType(.Text, Long) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or &H80
                     LocalVM.MO_Value = CType(.Text, Long)
                     If LocalVM.MO_Value <> GlobalVM.MO_Value Then
@@ -383,9 +394,10 @@ Public Class frmSlewAt
 
     Private Sub txtSlewVel_TextChanged(sender As Object, e As EventArgs) Handles txtSlewVel.TextChanged
         With txtSlewVel
-            ' Only text that IsNumeric accepts sets &H1000. Any other text clears it, and btnSet
-            ' then refuses.
-            If IsNumeric(.Text) Then
+            ' Only text that IsNumeric accepts, or a name listed in the variable choices, sets
+            ' &H1000. Any other text clears it, and btnSet then refuses.
+            If IsNumeric(.Text) OrElse tscboVariable.FindStringExact(.Text) >= 0 _
+              OrElse tscboUserVar.FindStringExact(.Text) >= 0 Then
                 iValid = iValid Or &H1000
                 .ForeColor = Color.Blue
             Else
@@ -466,7 +478,7 @@ Public Class frmSlewAt
         End If
 
         ' The slew text is sent as typed, e.g. "Sl 5000". Zero or negative values pass, because
-        ' only IsNumeric is checked.
+        ' no range is checked.
         strCmd = "Sl " & txtSlewVel.Text
         MakeLoad_Cmd(strCmd, txtComment.Text, True, False)
 
@@ -522,11 +534,10 @@ Public Class frmSlewAt
                 iChanged = iChanged And &H1FFE
             Else
                 ' The name is stored as typed. LostFocus upper-cases the text, which fires this
-                ' handler again and stores the upper-case form. Each accepted edit also clears
-                ' UV_Comment, so a program comment typed before the label changes is dropped from
-                ' the Lb command.
+                ' handler again and stores the upper-case form. Each accepted edit also reloads
+                ' UV_Comment from the program comment box, so it goes with the Lb command.
                 PgmUV.UV_Name = txtLabel.Text
-                PgmUV.UV_Comment = ""
+                PgmUV.UV_Comment = txtPgmComment.Text
                 PgmUV.UV_Value = "0"
                 iValid = iValid Or &H1
                 txtLabel.ForeColor = Color.Blue
