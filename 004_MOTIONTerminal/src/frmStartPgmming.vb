@@ -78,7 +78,7 @@ Public Class frmStartPgmming
 	Private Sub txtAddress_TextChanged(sender As Object, e As System.EventArgs) Handles txtAddress.TextChanged
 		'Validate
 		With txtAddress
-			If IsNumeric(.Text) Then
+			If IsNumeric(.Text) AndAlso Math.Abs(CDbl(.Text)) <= Integer.MaxValue Then
 				If CInt(.Text) > 0 Then
 					.ForeColor = Color.Black
 					iValid = iValid Or &H2
