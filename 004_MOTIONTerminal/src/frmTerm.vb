@@ -39,6 +39,7 @@ Public Class frmTerm
                                             vbOKCancel + vbQuestion, "Losing Function Key Settings", False, "")
                         Case MsgBoxResult.Cancel
                             e.Cancel = True
+                            Exit Sub
                     End Select
                 End If
                 .Timer4.Stop()
