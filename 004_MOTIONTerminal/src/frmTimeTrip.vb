@@ -5,6 +5,7 @@ Public Class frmTimeTrip
     ''' </summary>
     Dim iValid As Integer
     Dim iChanged As Integer
+    Dim bDestValid As Boolean
     Dim PgmUV As New USER_VAR
     Dim TripUV As New USER_VAR
 
@@ -30,9 +31,9 @@ Public Class frmTimeTrip
             txtPgmComment.Enabled = False
         End If
 
-        ' Start as valid, since an empty label is allowed. Setting the time to "0" raises
-        ' TextChanged, which keeps bit 2 set.
-        iValid = 3
+        ' Start with bit 1 set, since an empty label is allowed. Setting the time to "0" raises
+        ' TextChanged, which sets bit 2 once the destination label is valid.
+        iValid = 1
         txtTime.Text = "0"
     End Sub
 
@@ -59,7 +60,7 @@ Public Class frmTimeTrip
                 iChanged = (iChanged And 254)
             Else
                 PgmUV.UV_Name = txtLabel.Text
-                PgmUV.UV_Comment = ""
+                PgmUV.UV_Comment = txtPgmComment.Text
                 PgmUV.UV_Value = "0"
                 iValid = (iValid Or 1)
                 txtLabel.ForeColor = Color.Blue
@@ -108,18 +109,22 @@ Public Class frmTimeTrip
                     TripUV.UV_Name = LblStr
                     TripUV.UV_Comment = ""
                     TripUV.UV_Value = "0"
-                    iValid = (iValid Or 2)
+                    bDestValid = True
+                    If IsNumeric(txtTime.Text) Then iValid = (iValid Or 2)
                     iChanged = 2
                     .ForeColor = Color.Blue
                 ElseIf fLbl.Table = 3 Then    'Is this a Label or User Variable?
-                    iValid = (iValid Or 2)
+                    bDestValid = True
+                    If IsNumeric(txtTime.Text) Then iValid = (iValid Or 2)
                     .ForeColor = Color.Black
                 Else    'A Location or Register is not allowed here.
                     ' And 1 clears the trip bit and keeps the label bit.
+                    bDestValid = False
                     iValid = (iValid And 1)
                     .ForeColor = Color.Red
                 End If
             Else    'No valid label
+                bDestValid = False
                 iValid = (iValid And 1)
                 .ForeColor = Color.Red
             End If
@@ -146,7 +151,7 @@ Public Class frmTimeTrip
         With txtTime
             ' IsNumeric also passes decimal and negative values.
             If IsNumeric(.Text) Then
-                iValid = (iValid Or 2)
+                If bDestValid Then iValid = (iValid Or 2)
                 .ForeColor = Color.Black
             Else
                 iValid = (iValid And 253)
