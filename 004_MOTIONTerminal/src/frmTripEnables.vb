@@ -46,32 +46,32 @@ Public Class frmTripEnables
             chkHMT.Visible = True
         End If
 
-        ' Ticking boxes here runs their CheckedChanged handlers before the matching b flag is set.
+        ' Ticking boxes here runs their CheckedChanged handlers, so the matching b flag is set first.
         ' iValid and iChanged are reset at the end of Load to undo what those handlers did to
         ' them.
         For N = 0 To 6
             If (iTripEn And (2 ^ N)) Then
                 Select Case N
                     Case 0
-                        chkInput.Checked = True
                         bInput = True
+                        chkInput.Checked = True
                     Case 1
-                        chkPos.Checked = True
                         bPos = True
+                        chkPos.Checked = True
                     Case 2
-                        chkCapt.Checked = True
                         bCapt = True
+                        chkCapt.Checked = True
                     Case 3
-                        chkTime.Checked = True
                         bTime = True
+                        chkTime.Checked = True
                     Case 4
-                        chkRelPos.Checked = True
                         bRel = True
+                        chkRelPos.Checked = True
                     Case 5
                         ' A hidden HMT box is still ticked from the device value, so its bit is
                         ' kept and sent back.
-                        chkHMT.Checked = True
                         bHMT = True
+                        chkHMT.Checked = True
                     Case 6
                         chkTripMainPwr.Checked = True
                         bMnPwr = True
@@ -119,9 +119,8 @@ Public Class frmTripEnables
                 iChanged = iChanged And &HFE
             Else
                 PgmUV.UV_Name = txtLabel.Text
-                ' Each accepted label edit clears UV_Comment, so the program comment kept is
-                ' whatever txtPgmComment sets after the last label edit.
-                PgmUV.UV_Comment = ""
+                ' Each accepted label edit takes UV_Comment from the program comment box.
+                PgmUV.UV_Comment = txtPgmComment.Text
                 PgmUV.UV_Value = "0"
                 iValid = iValid Or &H1
                 txtLabel.ForeColor = Color.Blue
@@ -202,6 +201,7 @@ Public Class frmTripEnables
                     iTripEn = iTripEn Or 2
                 Else
                     iTripEn = iTripEn And &H1FD
+                    If chkRelPos.Checked Then chkRelPos_CheckedChanged(chkRelPos, System.EventArgs.Empty)
                 End If
             End If
         End With
@@ -262,6 +262,7 @@ Public Class frmTripEnables
                     iTripEn = iTripEn Or &H10
                 Else
                     iTripEn = iTripEn And &H1EF
+                    If chkPos.Checked Then chkPos_CheckedChanged(chkPos, System.EventArgs.Empty)
                 End If
             End If
         End With
