@@ -25,8 +25,8 @@ Public Class frmTripMainPwrLoss
         End If
 
         ' Bit 0 is the program label and bit 1 is the destination; Set requires both (3). Because
-        ' this runs after FillLabel, it replaces any flag changes made while the list fills.
-        iValid = 3
+        ' this runs after FillLabel, it keeps the destination flag set while the list fills.
+        iValid = iValid Or 1
     End Sub
 
     Private Sub txtLabel_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles txtLabel.GotFocus
@@ -52,7 +52,7 @@ Public Class frmTripMainPwrLoss
                 iChanged = iChanged And &HFE
             Else
                 PgmUV.UV_Name = txtLabel.Text
-                PgmUV.UV_Comment = ""
+                PgmUV.UV_Comment = txtPgmComment.Text
                 PgmUV.UV_Value = "0"
                 iValid = iValid Or 1
                 txtLabel.ForeColor = Color.Blue
