@@ -41,8 +41,8 @@ Public Class frmTripOnASStat
             txtLabel.Enabled = False
             txtPgmComment.Enabled = False
         End If
-        ' Both bits start set, so Set passes until a text change clears one.
-        iValid = 3
+        ' The label bit starts set for a blank label; the destination bit stays as its text check left it.
+        iValid = (iValid And &H2) Or &H1
         iAS_Flag = 0
     End Sub
 
@@ -70,7 +70,7 @@ Public Class frmTripOnASStat
             Else
                 'Name the User Variable
                 PgmUV.UV_Name = txtLabel.Text
-                PgmUV.UV_Comment = ""
+                PgmUV.UV_Comment = txtPgmComment.Text
                 PgmUV.UV_Value = "0"
                 iValid = iValid Or &H1
                 txtLabel.ForeColor = Color.Blue
