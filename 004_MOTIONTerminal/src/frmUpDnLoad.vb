@@ -539,7 +539,7 @@ LoadErr:
                                         ' 120. If that line is index 1, or no line starts with a
                                         ' digit, iEndLoc stays 0 and no "pg N" line is written,
                                         ' because the next loop starts at 1.
-                                        For iPgmLoc = 1 To strList.Length - 1
+                                        For iPgmLoc = 1 To strList.Length - 2
                                             strPLn = strList(iPgmLoc).TrimStart()
                                             Select Case Mid(strPLn, 1, 1)
                                                 Case "0" To "9"
@@ -569,9 +569,8 @@ LoadErr:
                                                     Case "0" To "9"
                                                         ' A numbered line keeps everything from its first
                                                         ' space on, so "120 A" becomes " A". A numbered line
-                                                        ' with no space passes start 0 to Mid, which raises
-                                                        ' an error and goes to DLError.
-                                                        strPLn = Mid(strPLn, InStr(strPLn, " "))
+                                                        ' with no space becomes empty.
+                                                        If InStr(strPLn, " ") > 0 Then strPLn = Mid(strPLn, InStr(strPLn, " ")) Else strPLn = ""
                                                     Case Else
                                                         strPLn = strPLn
                                                 End Select
@@ -602,7 +601,7 @@ LoadErr:
                                                 CTLe(iActvDoc).rtbEditor.SelectedText = strP_Start & Chr(10)
                                             End If
                                         End If
-                                        CTLe(iActvDoc).rtbEditor.SelectedText = Chr(10)
+                                        If iFNum = 0 Then CTLe(iActvDoc).rtbEditor.SelectedText = Chr(10)
                                     End If
                                 End If
                             End If
@@ -620,6 +619,8 @@ LoadErr:
                                 CTLe(iActvDoc).rtbEditor.SelectedText = Chr(10)
                                 CTLe(iActvDoc).rtbEditor.Modified = True
                             End If
+                        ElseIf iFNum > 0 Then
+                            FileClose(iFNum)
                         End If
                         ssMessage.Text = "Done"
                     Else
@@ -832,7 +833,7 @@ LoadErr:
                 Case 1 : strF = "Illegal Drive Name"
                 Case 2 : strF = "Drive Name Only 1 Character"
                 Case 4 : strF = "Illegal Starting Address"
-                Case 5 : strF = "Drive detected an error"
+                Case 5 : If bAbort = True Then strF = "Drive detected an error" Else strF = "Drive Name and/or Start Address Faults"
                 Case 6 : strF = "Terminal Port Closed"
                 Case Else : strF = "Drive Name and/or Start Address Faults"
             End Select
@@ -842,10 +843,13 @@ LoadErr:
         On Error GoTo 0
         Exit Sub
 ' OK records iFlt 6, which ends any running read loop, and resumes at the statement after the one
-' that failed. Cancel leaves the sub at once.
+' that failed. Cancel closes any open file, resets the cursor and input mode, and leaves the sub.
 DLError:    'Upload Error
         iResp = MDMsgBox(Err.Description, MsgBoxStyle.Critical Or MsgBoxStyle.OkCancel, "Error", False, "")
         If iResp = MsgBoxResult.Cancel Then
+            If iFNum > 0 Then FileClose(iFNum)
+            UseWaitCursor = False
+            NT(iActvCom).CTLt.iInputMode = 1
             Exit Sub
         Else
             iFlt = 6
