@@ -93,7 +93,7 @@ Public Class frmUpgrade
             For i_PostStartNbr = 1 To WindowCt
                 If Windows(i_PostStartNbr).Type = 2 Then
                     iWindowCt = iWindowCt + 1
-                    ReDim Window(iWindowCt)
+                    ReDim Preserve Window(iWindowCt)
                     Window(iWindowCt) = Windows(i_PostStartNbr)
                     cboTerminal.Items.Add(Window(iWindowCt).Name)
                 End If
@@ -533,10 +533,12 @@ Public Class frmUpgrade
         iDelay = 10000      '** Changing timer delay as 3second was not enough
         ' DateAndTime.Timer counts seconds since midnight, so this is a time of day 10 s ahead.
         sTimer_Start = DateAndTime.Timer + (iDelay / 1000)
+        Dim swWait As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
+        Dim bCryShown As Boolean = False
         bSendComm = False
 
         Send_To_Comm(strdata)
-        Do While DateAndTime.Timer < sTimer_Start
+        Do While swWait.ElapsedMilliseconds < iDelay
             Application.DoEvents()
             ' Mono never raises DataReceived: the waiting bytes are read here as it would.
             If spUpgrade.IsOpen AndAlso spUpgrade.BytesToRead > 0 Then spUpgrade_DataReceived(spUpgrade, Nothing)
@@ -551,7 +553,8 @@ Public Class frmUpgrade
                 End If
                 strMGdebug = strMGdebug & "bSendComm f(x)=  " & strComm & "  ; looking for= " & strWaitFor & vbCrLf
                 '*** Check for error with drive
-                If InStr(strComm, ":CRY", CompareMethod.Binary) <> 0 Then
+                If InStr(strComm, ":CRY", CompareMethod.Binary) <> 0 And Not bCryShown Then
+                    bCryShown = True
                     MsgBox("bSendCom returns=  " & strComm & "  ; looking for= " & strWaitFor, vbCritical, "Debug C*Y")
                 End If
             End If
@@ -656,6 +659,9 @@ Public Class frmUpgrade
         bDelayDone = False
         Application.DoEvents()
         Connect_Comm(False)
+        If btnUpgrade.Text <> "Connect" Then
+            NT(iComCt).CTLt.Connect_Comm(True)
+        End If
         Application.DoEvents()
         Me.Close()
 
@@ -722,7 +728,7 @@ Public Class frmUpgrade
                 End If
             End If
 
-            If ((ANSI_Win(iComCt).Device <> 6) Or (ANSI_Win(iComCt).Device <> 5)) And ANSI_Win(iComCt).TCPIPEnabled Then
+            If ((ANSI_Win(iComCt).Device <> 6) And (ANSI_Win(iComCt).Device <> 5)) And ANSI_Win(iComCt).TCPIPEnabled Then
                 '***  Default is TCPIP does not need to set the ComPort to 19200
                 '***  NOTE Do not want to use Com Setting of 19200 because
                 '***   a Rescue does a Capture of Drive Parameters to Laptop
@@ -843,6 +849,7 @@ Public Class frmUpgrade
         Try
             bUpgrade = False
             bError = False
+            bAbort = False
             bOnceOff = False
 
             btnCancel.Enabled = False
@@ -1030,10 +1037,14 @@ Public Class frmUpgrade
                             Exit Do
                         End If
                     Loop
+                    If bAbort And Not bUpgd_OK Then bError = True
                 End If
+            Else
+                bError = True
             End If
         Catch ex As Exception
             MDMsgBox(ex.Message, MsgBoxStyle.OkOnly, "Erase Error", False, "")
+            bError = True
         End Try
 
         ' Runs on every path, including after the Catch, so Cancel is re-enabled and the
@@ -1305,7 +1316,7 @@ Public Class frmUpgrade
                 Do While spUpgrade.IsOpen = True And spUpgrade.BytesToRead > 0
                     ' ReadExisting decodes with the code page set in Load.
                     strData = spUpgrade.ReadExisting()
-                    strComm = strComm & strData
+                    Me.BeginInvoke(New WriteRXDelegate(AddressOf Append_Comm), strData)
                     If spUpgrade.IsOpen = False Then
                         Exit Do
                     End If
@@ -1314,6 +1325,10 @@ Public Class frmUpgrade
         Catch ex As Exception
             '*** Exit Try Loop if Exception Error
         End Try
+    End Sub
+
+    Private Sub Append_Comm(ByVal strMsg As String)
+        strComm = strComm & strMsg
     End Sub
 
     '***********************************************
