@@ -38,8 +38,8 @@ Partial Public Class frmVELLENOTerminal
         Dim iStop As Integer
         Dim iResult As MsgBoxResult
 
-        ' This flag is raised before the unsaved-changes prompt and is lowered only when another
-        ' handler has already cancelled the close.
+        ' This flag is raised before the unsaved-changes prompt and is lowered when the close is
+        ' cancelled.
         bDisposing = True
 
         If Not e.Cancel Then
@@ -56,6 +56,7 @@ Partial Public Class frmVELLENOTerminal
 
                 If iResult = MsgBoxResult.Cancel Then
                     e.Cancel = True
+                    bDisposing = False
                     Exit Sub
                 ElseIf iResult = MsgBoxResult.Yes Then
                     iStart = 1
@@ -400,7 +401,7 @@ Partial Public Class frmVELLENOTerminal
         ReDim Preserve bGlobal(iDoc_Ct)
         ReDim Preserve bPgmming(iDoc_Ct)
         AddNewDocWin(iDoc_Ct, strNewFileName)
-        LoadProgram(Doc_Win(iDoc_Ct).WinPtr, Doc_Win(iDoc_Ct).Name)
+        LoadProgram(iDoc_Ct, Doc_Win(iDoc_Ct).Name)
 
         fiDoc = My.Computer.FileSystem.GetFileInfo(Doc_Win(iDoc_Ct).Name)
         ' The directory is remembered only when the name has an extension.
