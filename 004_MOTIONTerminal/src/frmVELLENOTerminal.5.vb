@@ -137,6 +137,7 @@ Partial Public Class frmVELLENOTerminal
         dlgPrintPreview.Height = Height
         dlgPrintPreview.Width = Width
         dlgPrintPreview.ShowDialog(Me)
+        dlgPrintPreview.Dispose()
     End Sub
 
 
@@ -235,9 +236,8 @@ Partial Public Class frmVELLENOTerminal
                     thisRow = 1 'and set row Count to 1
                 End If
 
-                ' Open pages of the last band are closed at the second-to-last grid row. With only
-                ' one row this branch never runs.
-                If row = grid.Rows.Count - 2 Then 'at last row
+                ' Open pages of the last band are closed at the last grid row.
+                If row = grid.Rows.Count - 1 Then 'at last row
                     'complete last rows
                     For lr As Integer = 0 To maxPagesWide - 1
                         ' Only pages that were not closed by a page break take the rows counted so
@@ -273,6 +273,7 @@ Partial Public Class frmVELLENOTerminal
             frmRamViewer.dgRamViewer.DrawToBitmap(picture, New Rectangle(0, 0, frmRamViewer.dgRamViewer.Width, frmRamViewer.dgRamViewer.Height))
 
             e.Graphics.DrawImage(picture, 0, 0)
+            picture.Dispose()
 
         ElseIf bPrintRVTxt Then 'text
             Dim grid As DataGridView = frmRamViewer.dgRamViewer
@@ -294,7 +295,7 @@ Partial Public Class frmVELLENOTerminal
                 'draw column headings
                 For col = pages(page).startCol To pages(page).startCol + pages(page).columns - 1
                     cellpos = New Rectangle(pixelX, pixelY, grid.Columns(col).Width, grid.ColumnHeadersHeight)
-                    e.Graphics.FillRectangle(New SolidBrush(SystemColors.ControlLight), cellpos)
+                    e.Graphics.FillRectangle(SystemBrushes.ControlLight, cellpos)
                     e.Graphics.DrawRectangle(Pens.Black, cellpos)
                     e.Graphics.DrawString(grid.Columns(col).HeaderCell.Value.ToString, grid.Font, _
                     Brushes.Black, cellpos, sf)
@@ -302,7 +303,7 @@ Partial Public Class frmVELLENOTerminal
                 Next 'col
                 pixelY += cellpos.Height
                 pixelX += grid.RowHeadersWidth
-                For row = pages(page).startRow To pages(page).startRow + pages(page).rows
+                For row = pages(page).startRow To pages(page).startRow + pages(page).rows - 1
                     pixelX = grid.RowHeadersWidth
                     For col = pages(page).startCol To pages(page).startCol + pages(page).columns - 1
 
