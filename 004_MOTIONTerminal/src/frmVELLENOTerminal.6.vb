@@ -496,7 +496,7 @@ FillFileHistoryErr:
       ' After the loop iIndex equals the item count, so this runs while iPos is below WindowCt.
       ' Entries already after the separator are taken to be Windows(1) to Windows(iPos) in order;
       ' with 2 listed and WindowCt 3, only Windows(3) is added.
-      Do While mnuWindow.DropDownItems.Count - iIndex + iPos < WindowCt
+      Do While iPos < WindowCt
          iPos = iPos + 1
          tsmiCurrent = New ToolStripMenuItem
          tsmiCurrent.Text = Windows(iPos).Name
