@@ -117,7 +117,10 @@ Partial Public Class frmVELLENOTerminal
         frmGlobalIOSettings.Dispose()
         frmGlobalMotionVars.Dispose()
         frmGlobalMAMIOSettings.Dispose()
-        frmGlobalMotionVars.Dispose()
+        frmGlobalMDIIOSettings.Dispose()
+        frmConfigIO.Dispose()
+        frmSet_MDI_MAI_Outputs.Dispose()
+        frmAttenOut.Dispose()
         frmGlobalUserVars.Dispose()
         frmHMT.Dispose()
         frmHold.Dispose()
@@ -412,12 +415,14 @@ Partial Public Class frmVELLENOTerminal
                             ' buttons as they were.
                             Case LMD.LMD_CX02C, LMD.LMD_DX01C, LMD.LMD_DX02C, LMD.LMD_EX02C, LMD.LMD_PX02C, LMD.LMD_WX02C      'Encoder LMD and Virtual Encoder LMD 
                                 btnEncoder.Enabled = True
+                                btnEncoder.Visible = True
                                 btnHMT.Visible = True
                                 btnVarHMT.Visible = True
                                 btnHybridTrip.Visible = True
                                 btnMAM_HMT.Visible = True
                             Case LMD.LMD_DX02D, LMD.LMD_PX02D, LMD.LMD_WX02D      'SSI Encoder
                                 btnEncoder.Enabled = True
+                                btnEncoder.Visible = True
                                 btnHMT.Visible = True
                                 btnVarHMT.Visible = True
                                 btnHybridTrip.Visible = True
@@ -444,6 +449,7 @@ Partial Public Class frmVELLENOTerminal
                     btnTripOnMainPwrLoss.Visible = True
                     btnConfigAnalog.Visible = False
                     btnEncoder.Enabled = True
+                    btnEncoder.Visible = True
                     btnHMT.Visible = False
                     btnVarHMT.Visible = False
                     btnHybridTrip.Visible = False
