@@ -91,9 +91,13 @@ Public Class frmVELLENO_Motors
   End Sub
 
   Private Sub lvMotors_ItemSelectionChanged(sender As Object, e As ListViewItemSelectionChangedEventArgs) Handles lvMotors.ItemSelectionChanged
-    ' The event also fires on deselection, so this holds the last row touched, not only a selected
-    ' one.
-    Me.iIndex = e.ItemIndex
+    ' The event also fires on deselection, so the index is cleared when the held row is
+    ' deselected.
+    If e.IsSelected Then
+      Me.iIndex = e.ItemIndex
+    ElseIf e.ItemIndex = Me.iIndex Then
+      Me.iIndex = -1
+    End If
     btnSet.Enabled = True
   End Sub
 
