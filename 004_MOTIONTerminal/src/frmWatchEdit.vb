@@ -10,8 +10,9 @@ Public Class frmWatchEdit
     End Sub
 
     Private Sub frmWatchEdit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If IsNumeric(StartUpModule.wWatchEdit.Value) Then
-            ' Numbers outside the Int32 range set in the designer make this assignment throw.
+        If IsNumeric(StartUpModule.wWatchEdit.Value) AndAlso CDbl(StartUpModule.wWatchEdit.Value) >= CDbl(nudVal.Minimum) AndAlso CDbl(StartUpModule.wWatchEdit.Value) <= CDbl(nudVal.Maximum) Then
+            ' Numbers outside the Int32 range set in the designer would make this assignment throw,
+            ' so they go to the text box instead.
             nudVal.Value = StartUpModule.wWatchEdit.Value
             nudVal.Visible = True
         Else
