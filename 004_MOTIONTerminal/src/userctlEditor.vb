@@ -193,6 +193,7 @@ Public Class userctlEditor
                             Else
                                 If .SelectionLength = 0 Then .SelectionLength = 1
                                 .SelectedText = ""
+                                e.Handled = True
                             End If
                         Case 8 'Backspace
                             ' Alt+Backspace undoes. The document counts as unmodified once nothing
@@ -550,7 +551,9 @@ Public Class userctlEditor
     Friend Sub Display_BP(ByVal iLine As Integer)
         With rtbEditor
             .SelectionStart = .GetFirstCharIndexFromLine(iLine)
-            .SelectionLength = .GetFirstCharIndexFromLine(iLine + 1) - .SelectionStart - 1
+            Dim iNext As Integer = .GetFirstCharIndexFromLine(iLine + 1)
+            If iNext < 0 Then iNext = .TextLength + 1
+            .SelectionLength = iNext - .SelectionStart - 1
 
             Select Case BP(iLine).State
                 Case BPSTATE.BP_ACTIVE
@@ -588,7 +591,9 @@ Public Class userctlEditor
                         If Not IsNothing(BP(i)) Then
                             If BP(i).State <> BPSTATE.BP_NOTDEFD Then
                                 .SelectionStart = .GetFirstCharIndexFromLine(i)
-                                .SelectionLength = .GetFirstCharIndexFromLine(i + 1) - .SelectionStart - 1
+                                Dim iNext As Integer = .GetFirstCharIndexFromLine(i + 1)
+                                If iNext < 0 Then iNext = .TextLength + 1
+                                .SelectionLength = iNext - .SelectionStart - 1
                                 MakeLoad_Cmd(Mid(.SelectedText, 1, .SelectedText.Length), "", False, False)
                                 BP(i).State = BPSTATE.BP_NOTDEFD
                             End If
@@ -755,8 +760,10 @@ Public Class userctlEditor
                 frmVELLENOTerminal.ApplyNewDocSettings(DOCView, 0)
             ElseIf (iApplyTo And 2) = 2 Then
                 Select Case Doc_Win(iDocNum).Device - 1
-                    Case 0, 2
+                    Case 0
                         Set_View(LMDView, DOCView)
+                    Case 2
+                        Set_View(MAMsView, DOCView)
                     Case 1
                         Set_View(LMDView, DOCView)
                     Case 3
@@ -975,7 +982,7 @@ Found_It:
         For j = 1 To ECs.Length - 1
             If ECs(j).Name = strErr Or ECs(j).Code = strEC Then
                 ec = ECs(j)
-                For i = 1 To DVFs.Length   'Set Err Code' PCode_VAR value
+                For i = 1 To DVFs.Length - 1   'Set Err Code' PCode_VAR value
                     If DVFs(i).CODE.ToLower = "er" Then DVFs(i).VAL = ec.Code
                     If DVFs(i).CODE.ToLower = "ef" Then
                         ' A code of "0" clears the error flag; any other code sets it to "1".
@@ -985,8 +992,8 @@ Found_It:
                             DVFs(i).VAL = "1"
                         End If
                     End If
-                    Return ec
                 Next
+                Return ec
             End If
         Next
         Return ec
