@@ -371,10 +371,10 @@ Public Class userctlTerminal
                 ElseIf CommSettings.FuncGrpCt < .FuncGrpCt Then 'window deletes groups
                     response = MDMsgBox("You are about to lose Function Keys Data." & vbNewLine &
                         "Continue?", MsgBoxStyle.OkCancel, "Function Keys", False, "")
-                    ' After a confirmed shrink iFgLen is 0, so every remaining group is cleared,
-                    ' not only the removed ones. On Cancel the count stays, but the other settings
+                    ' After a confirmed shrink iFgLen is the new count, so the remaining groups
+                    ' keep their keys. On Cancel the count stays, but the other settings
                     ' still apply.
-                    iFgLen = 0
+                    iFgLen = CommSettings.FuncGrpCt
                 End If
                 If response = MsgBoxResult.Ok Then
                     .FuncGrpCt = CommSettings.FuncGrpCt
@@ -546,7 +546,7 @@ Public Class userctlTerminal
             If ANSI_Win(iTComCt).Connected Then
                 Write_TX("•")
                 If ANSI_Win(iTComCt).TCPIPEnabled Then 'if Ethernet port'
-                    ReDim bytData(0)
+                    If Not bProcessing Then ReDim bytData(0)
                     iByte(0) = Asc(e.KeyChar)
                     If Not (WinSock.Send(iByte)) Then
                         Connect_Comm(False)
@@ -1723,7 +1723,7 @@ Public Class userctlTerminal
                                                             ' bInt stays set for the rest of this key's run, so
                                                             ' every later ^v output in the run is a whole number
                                                             ' too.
-                                                            bInt = True : iOp = 0
+                                                            bInt = True : iOp = 0 : iLoop += 1
                                                         Case Else
                                                             iOp = 0
 
@@ -1929,7 +1929,7 @@ Public Class userctlTerminal
                 End Select
                 ' Clears the repeat state for the next press. bDelayDone = True also ends any
                 ' Delay_MSec wait still looping.
-                For iLoop = 0 To UBound(.RepeatCt) - 1
+                For iLoop = 0 To UBound(.RepeatCt)
                     .RepeatCt(iLoop) = 0
                     lRptCT(iLoop) = 0
                 Next
