@@ -13,8 +13,8 @@ Partial Public Class frmMain
     ''' Writes every field whose colour is Blue (changed) to the drive, one command at a time, and
     ''' recolours it with the VerifyWrite result. A new value is copied into the stored value only
     ''' when the result is Black, so a rejected field keeps its old value and stays marked. Any
-    ''' exception ends the remaining writes without a message, but the bar below is still set to 100
-    ''' and green.
+    ''' exception ends the remaining writes, the status label shows its message, and the bar below
+    ''' is set to 100 and red.
     ''' </summary>
     Public Sub WriteSettings()
         Dim blnVerified As Boolean = True
@@ -561,9 +561,11 @@ Partial Public Class frmMain
             Me.tooltip1.SetToolTip(txtER, strErrCodearray(CInt(Val(txtER.Text))))
 
         Catch ex As Exception
+            ssbProgBar.ForeColor = Color.Red
+            lblDLstatus.Text = "Status: Write failed - " & ex.Message
         End Try
         ssbProgBar.Value = 100
-        ssbProgBar.ForeColor = Color.Green
+        If ssbProgBar.ForeColor <> Color.Red Then ssbProgBar.ForeColor = Color.Green
         ' With blnRecallOnSet off, the bar is hidden by the usage timer after 3000 ms. Otherwise
         ' it stays visible.
         If Not blnRecallOnSet Then
