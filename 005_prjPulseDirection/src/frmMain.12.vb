@@ -162,7 +162,7 @@ Partial Public Class frmMain
                     txtDN.ForeColor = Color.Red
                 End If
             End If
-            If strDNnew = strDN Then txtDN.ForeColor = Color.Black
+            If strDNnew = strDN AndAlso txtDN.ForeColor <> Color.Red Then txtDN.ForeColor = Color.Black
         End If
     End Sub
 
