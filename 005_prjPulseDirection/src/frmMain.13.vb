@@ -124,7 +124,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub txtENClineFT_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtENClineFT.KeyPress, txtENClineFT.TextChanged
-        If IsNumeric(txtENClineFT.Text) Then
+        If IsNumeric(txtENClineFT.Text) AndAlso CDbl(txtENClineFT.Text) >= Short.MinValue AndAlso CDbl(txtENClineFT.Text) <= Short.MaxValue Then
             fraENCft.ForeColor = Color.Blue
             ' CInt rounds a decimal entry. For example, 1000.6 becomes 1001.
             iELnew = CInt(txtENClineFT.Text)
@@ -374,12 +374,13 @@ Partial Public Class frmMain
                     msDelay(2000)               'wait for reset.
                     Garbage = serRead()         'clean out buffer
                     msDelay(50)
-                    serWrite("PR ER" & vbCr)   'Prevents error when pressing restore while running.
+                    serWrite("PR ER" & Chr(iMsgTerm))   'Prevents error when pressing restore while running.
                     msDelay(150)
                     ' An ER of 72 here means the drive was in motion. Only when it is not 72 is
                     ' the port found again, because the defaults change the stored values.
                     If Me.SendToScript(serRead(), "PR ER", False, False) = "72" Then
                         MsgBox("Stop motion before setting factory defaults.", MsgBoxStyle.Exclamation, "Restore Defaults While in Motion Error")
+                        cmdRecall.Enabled = True
                     Else : cmdFindCom_Click(0, e)       'Need to check and reinitialize because
                     End If                              ' the values will be different
                     ' This runs whether or not the reset went through, so only one level of undo
