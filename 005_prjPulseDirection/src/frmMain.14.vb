@@ -276,8 +276,8 @@ Partial Public Class frmMain
             ofdOpenApp.Filter = "Drive Files(" & strFileExtensionMatch & ")|" & strFileExtensionMatch
             ofdOpenApp.InitialDirectory = UserDir
             If ofdOpenApp.ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' The extension must match ".MAM", the last four characters of the filter pattern.
-                If Path.GetExtension(ofdOpenApp.FileName) <> Microsoft.VisualBasic.Right(strFileExtensionMatch, 4) Then
+                ' The extension must match ".MAM" in any case, the last four characters of the filter pattern.
+                If Not String.Equals(Path.GetExtension(ofdOpenApp.FileName), Microsoft.VisualBasic.Right(strFileExtensionMatch, 4), StringComparison.OrdinalIgnoreCase) Then
                     MsgBox("You can't open files other than " & strFileExtensionMatch & _
                            " files for this application.", MsgBoxStyle.Critical, "Error")
                     Exit Sub
@@ -346,7 +346,7 @@ Partial Public Class frmMain
             sfdSaveFile.InitialDirectory = UserDir
             Select Case sfdSaveFile.ShowDialog
                 Case Windows.Forms.DialogResult.OK
-                    If Path.GetExtension(sfdSaveFile.FileName) <> Microsoft.VisualBasic.Right(strFileExtensionMatch, 4) Then
+                    If Not String.Equals(Path.GetExtension(sfdSaveFile.FileName), Microsoft.VisualBasic.Right(strFileExtensionMatch, 4), StringComparison.OrdinalIgnoreCase) Then
                         MsgBox("You can't save files other than " & strFileExtensionMatch & _
                                " files for this application.", MsgBoxStyle.Critical, "Error")
                         Exit Sub
@@ -545,13 +545,14 @@ Partial Public Class frmMain
                 intJunkInteger = 50
                 msDelay(intJunkInteger)
 
-                ' This query always ends with CR, whatever iMsgTerm is set to.
-                serWrite("PR ER" & vbCr)
+                ' This query ends with the current message terminator.
+                serWrite("PR ER" & Chr(iMsgTerm))
                 intJunkInteger = 150
                 msDelay(intJunkInteger)
-                ' On "72" the handler returns without reading back, and cmdRecall stays disabled.
+                ' On "72" the handler returns without reading back, and cmdRecall is enabled again.
                 If SendToScript(serRead, "PR ER", False, False) = "72" Then
                     MsgBox("Stop motion before setting factory default.", MsgBoxStyle.Exclamation, "Restore Defaults While in Motion Error")
+                    cmdRecall.Enabled = True
                     Exit Sub
                 End If
 
@@ -560,6 +561,7 @@ Partial Public Class frmMain
 
         Catch ex As Exception
             MsgBox(ex.ToString)
+            cmdRecall.Enabled = True
         End Try
     End Sub
 
