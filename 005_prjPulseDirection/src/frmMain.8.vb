@@ -241,6 +241,8 @@ SendToScript_Error:
         SerialPort1.Write(strWmsg)
       End If
     Catch ex As Exception
+      strCkSumVal = ""
+      MsgBox(ex.ToString())
     End Try
   End Sub
 
