@@ -30,6 +30,8 @@ Public Class wCK_Byte
                 Application.DoEvents()
                 SetE = SetE & Chr(bVal(i))
                 i += 1
+            Else
+                Exit Do
             End If
         Loop
     End Function
@@ -129,7 +131,8 @@ Public Class ConfigMnemonics
         dsxVARS = New DataSet("ConfigMnemonics")
         If IO.File.Exists(strXMLfilePassed) Then
             dsxVARS.ReadXml(strXMLfilePassed)
-        Else
+        End If
+        If dsxVARS.Tables("MnemonicValues") Is Nothing Then
             Dim dtVARS As New DataTable("MnemonicValues")
             With dtVARS
                 .Columns.Add("MnemonicName", Type.GetType("System.String"))
