@@ -650,7 +650,7 @@ Module modAccuStep
 
     ''' <summary>
     ''' Returns MAXPOWER characters, most significant bit first, taken from the low MAXPOWER bits of
-    ''' iDecm. Values above 2^MAXPOWER (256 with MAXPOWER at 8) show a message box and return
+    ''' iDecm. Values of 2^MAXPOWER (256 with MAXPOWER at 8) or more show a message box and return
     ''' "11111111". iDecm is not changed, although it is ByRef.
     ''' </summary>
     Public Function Dec2Bin(ByRef iDecm As Short) As String
@@ -666,8 +666,8 @@ Module modAccuStep
 
         iDec = iDecm
 
-        If iDec > Math.Pow(2, MAXPOWER) Then
-            MsgBox("Error in [Dec2Bin] method. Number must be no larger than " & Str(Math.Pow(2, MAXPOWER)))
+        If iDec >= Math.Pow(2, MAXPOWER) Then
+            MsgBox("Error in [Dec2Bin] method. Number must be smaller than " & Str(Math.Pow(2, MAXPOWER)))
             Return "11111111"
         End If
 
