@@ -55,12 +55,13 @@ Partial Public Class frmMain
 
         Const l_UGcommand As String = "UG"
         Dim l_DataBlock As String = "DA"
+        Dim fileNum As Short
         Try
             l_LocEPxfer = l_LocalEP
 
             frmTFTP.txtMessage.Text = "Ethernet application firmware update in progress! Do not close or remove power!"
             Application.DoEvents()
-            Dim fileNum As Short = FreeFile()
+            fileNum = FreeFile()
             Dim numOfLines As Long = 0
             Dim oldLineAddr As UInt32 = 0
             FileOpen(fileNum, strDownloadFile, OpenMode.Binary, , , )
@@ -134,7 +135,7 @@ Partial Public Class frmMain
                 ' This is the address the next record must start at to be contiguous; for example,
                 ' 0x1000 plus 16 bytes gives 0x1010.
                 oldLineAddr = l_AddrDec + l_ByteCount
-                If l_UGRec = True Then
+                If l_UGRec = False Then
                     Index = ((l_LineCheckSum + 2) * 2) - 1
                     l_DataLineCheckSum = CDec("&H" & Mid(l_strDataLine, Index, 2))
 
@@ -322,6 +323,7 @@ ProcessComplete:
                     vbCrLf & vbCrLf & Format((100 * (lngNumOfBytes / numBytes)), "0.0").ToString & "% Complete" & vbNewLine & _
                     "Error: " & l_ClearData & vbNewLine
             Else
+                DownloadCompENETFirmware = 0
                 frmTFTP.txtMessage.Text = "Transfer complete.  Click 'Close' to hide server form." & vbCrLf & _
                     vbCrLf & vbCrLf & Format((100 * (lngNumOfBytes / numBytes)), "0.0").ToString & " % Complete" & vbNewLine
                 frmTFTP.sspbFlood.Value = 100
@@ -333,6 +335,7 @@ ProcessComplete:
 
             msDelay(250)
         Catch ex As Exception
+            If fileNum <> 0 Then FileClose(fileNum)
             MsgBox(ex.ToString)
         End Try
         ' This sits after the Try block so the flag is cleared on both success and exception.
@@ -360,12 +363,13 @@ ProcessComplete:
         Dim delta As Double = 0.0
 
         Const l_UGcommand As String = "UG"
+        Dim fileNum As Short
         Try
             l_LocEPxfer = l_LocalEP
 
             frmTFTP.txtMessage.Text = "Ethernet application firmware update in progress! Do not close or remove power!"
             Application.DoEvents()
-            Dim fileNum As Short = FreeFile()
+            fileNum = FreeFile()
             Dim numOfLines As Long = 0
             FileOpen(fileNum, strDownloadFile, OpenMode.Binary, , , )
             ' get the length of file in bytes
@@ -435,6 +439,7 @@ ProcessComplete:
                 DownloadENETFirmwareBlock = -1
                 MsgBox(l_ClearData, CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle), "Error")
             Else
+                DownloadENETFirmwareBlock = 0
                 ' The completion line is placed in front of the existing progress text, not in
                 ' place of it.
                 frmTFTP.txtMessage.Text = "Transfer complete.  Click 'Close' to hide server form." & vbCrLf & frmTFTP.txtMessage.Text
@@ -447,6 +452,7 @@ ProcessComplete:
 
             msDelay(250)
         Catch ex As Exception
+            If fileNum <> 0 Then FileClose(fileNum)
             MsgBox(ex.ToString)
         End Try
         blnUpgInProg = False
