@@ -25,6 +25,7 @@ Partial Module Module1
             Result = CAN_Rx_Sdo(glbNodeId, RxMsg)
             System.Windows.Forms.Application.DoEvents()
             Timeout = DateAndTime.Timer * 1000 - LocalMSecCount
+            If Timeout < 0 Then Timeout = Timeout + 86400000
         Loop Until (Result = 0 Or (Timeout >= 1311))
         Dim RxIndex As Object = RxMsg.DATA(2) * 256 + RxMsg.DATA(1)
         Dim RxSubindex As Object = RxMsg.DATA(3)
@@ -82,6 +83,7 @@ Partial Module Module1
         loopCNT = 0
         Do
             timeout = DateAndTime.Timer * 1000 - LocalMSecCount
+            If timeout < 0 Then timeout = timeout + 86400000
             Result = CAN_Rx_Sdo(glbNodeId, RxMsg)  'Check for message Response
             ' DoEvents runs only after 311 ms, so quick replies are not slowed by UI work.
             If (timeout >= 311) Then
@@ -139,6 +141,7 @@ Partial Module Module1
             loopCNT = 0
             Do
                 timeout = DateAndTime.Timer * 1000 - LocalMSecCount
+                If timeout < 0 Then timeout = timeout + 86400000
                 Result = CAN_Rx_Sdo(glbNodeId, RxMsg)  'Check for message Response
                 If (timeout >= 311) Then
                     System.Windows.Forms.Application.DoEvents()
