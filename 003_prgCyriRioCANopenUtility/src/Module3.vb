@@ -408,7 +408,7 @@ Module Module3
         t2 = DateAndTime.Timer * 1000
         ' Empties the receive buffer for 100 ms before sending. Frames with IDs 0x580..0x67F go to
         ' the SDO queue and the rest to the misc queue.
-        Do While DateAndTime.Timer * 1000 - t2 < 100
+        Do While DateAndTime.Timer * 1000 - t2 < 100 And DateAndTime.Timer * 1000 >= t2
             i = CANLight.Read(rMsg)
             If i = 0 Then
                 If &H580 <= rMsg.ID And rMsg.ID < &H680 Then
@@ -428,7 +428,7 @@ Module Module3
         i = 0
         t2 = DateAndTime.Timer * 1000
         ' Logs every frame received in the 311 ms after sending.
-        Do While DateAndTime.Timer * 1000 - t2 < 311
+        Do While DateAndTime.Timer * 1000 - t2 < 311 And DateAndTime.Timer * 1000 >= t2
             i = CANLight.Read(rMsg)
             If i = 0 Then
                 Script_Check_And_Display(1, "<< ", rMsg, DateAndTime.Timer)
