@@ -102,6 +102,16 @@ Public Class EthernetConfigTests
         Assert.True(WaitFor(Function() Main.rtxtComWin.Text = "X=5" & vbLf & ">PR X" & vbLf & "5" & vbLf & ">"), Main.rtxtComWin.Text)
     End Sub
 
+    ' E13: a key with no one-byte code (the euro sign) typed in the Port tab's line is left out,
+    ' and the rest of the line is still sent and answered.
+    <Fact>
+    Public Sub PortTabTerminalLeavesOutAKeyBeyondOneByte()
+        Connect("503", modEthernet.TABSEM_IDX)
+        TypeLine("Z=" & ChrW(&H20AC) & "3")
+        TypeLine("PR Z")
+        Assert.True(WaitFor(Function() Main.rtxtComWin.Text.EndsWith(vbLf & "3" & vbLf & ">")), Main.rtxtComWin.Text)
+    End Sub
+
     ' E13: a Backspace typed in the Port tab's line drops the character before it, so a corrected
     ' command is answered.
     <Fact>
