@@ -390,6 +390,22 @@ Public Class EthernetConfigTests
         TypeLine("EM=0")
     End Sub
 
+    ' E16: the remap turns the microstep resolution to 256 for the motion and sets the drive's own
+    ' (MS) back afterwards.
+    <Fact>
+    Public Sub EncoderRemapRestoresTheMicrosteps()
+        Connect("503", modEthernet.TABSEM_IDX)
+        TypeLine("EM=2")
+        TypeLine("MS=64")
+        Dim boxes As List(Of String) = Answering(AddressOf Main.mnuLMDremap.PerformClick, "OK")
+        Assert.Equal("Encoder Remap Utility: Successfully remapped!", boxes.Last())
+        Main.cmdClearText.PerformClick()
+        TypeLine("PR MS")
+        Assert.True(WaitFor(Function() Main.rtxtComWin.Text = "64" & vbLf), Main.rtxtComWin.Text)
+        TypeLine("MS=256")
+        TypeLine("EM=0")
+    End Sub
+
     ' E16: an encoder that shows only some of its four states (the controller's ENCODER=9) fails the remap.
     <Fact>
     Public Sub EncoderRemapReportsAFailingEncoder()
