@@ -296,6 +296,29 @@ Public Class EthernetToolsTests
         Disconnect()
     End Sub
 
+    ' E17: an upgrade file with a damaged line (a data byte changed, its checksum not) is refused
+    ' at that line, and the unit keeps its version.
+    <Fact>
+    Public Sub UpgradeRefusesAFileWithADamagedLine()
+        Connect()
+        Assert.True(WaitFor(Function() Main.txtAppVer.Text = "2.4.0.4"))
+        Dim file As String = Firmware("bad.srec", "1.5.0.0")
+        Dim lines As String() = IO.File.ReadAllLines(file)
+        lines(3) = lines(3).Substring(0, 10) & "39" & lines(3).Substring(12) ' "R1.5.0.0" becomes "R9.5.0.0"
+        IO.File.WriteAllText(file, String.Join(vbCrLf, lines) & vbCrLf)
+        Answering({"OK", "Open"}, AddressOf Main.mnuUpgrade.PerformClick, file, "3653900")
+        Dim frmTFTP As frmTFTP = Ethernet_Interface.My.MyProject.Forms.frmTFTP
+        Assert.StartsWith("Transfer NOT complete.", frmTFTP.txtMessage.Text)
+        Assert.Contains("Error", Dialogs)
+        frmTFTP.Close()
+
+        WaitFor(Function() False, 1) ' the closed socket's pending receive reports first
+        Main.txtAppVer.Text = ""
+        ReadVersion(AddressOf Connect)
+        Assert.Equal("2.4.0.4", Main.txtAppVer.Text)
+        Disconnect()
+    End Sub
+
     ' E17: Dev testing > Rx Upgrade unlocks the unit and sends the file as S-record blocks; to a
     ' unit whose version reply marks block firmware (as that image's does), as the file's own bytes.
     <Fact>
