@@ -46,6 +46,18 @@ Public Class CANopenToolsTests
         f.btnCancel.PerformClick()
     End Sub
 
+    <Fact>
+    Public Sub N11_RemapAcceptsAnEncoderPartNumberWithoutTheDeviceTypeBit()
+        Open()
+        Node(&H5003, 1).Text = "LMDCE421"
+        Node(&H5001, 1).Value = 1
+        Simple.RemapToolStripMenuItem.PerformClick()
+        Dim f As Form2_Remap = Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form2_Remap
+        f.btnReMap.PerformClick()
+        Assert.StartsWith("MOTION WILL NOW OCCUR!", f.lblMessage.Text)
+        f.btnCancel.PerformClick()
+    End Sub
+
     ''' <summary>
     ''' Shows the advanced screen, clicks its button if one is given, and runs its monitor (the
     ''' poller stays in its loop while Form1 shows and monitors) until the condition holds or 20 s
