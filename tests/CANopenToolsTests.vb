@@ -140,6 +140,25 @@ Public Class CANopenToolsTests
     End Sub
 
     <Fact>
+    Public Sub N15_AutoSyncTimingReadsAThreeByteEncoderCount()
+        Open()
+        Adv.CheckMonitorSdo.Checked = False
+        Node(&H5231, 0).Size = 3
+        Global.prgCyriRioCANopenUtility.My.MyProject.Forms.frmMDImain.AutoSyncToolStripMenuItem.PerformClick()
+        Dim f As Form15 = Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form15
+        f.MdiParent = Nothing
+        f.Show()
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub() If f.CmdContinue.Tag = "wait" Then f.CmdContinue.PerformClick()
+        t.Start()
+        f.Cmd2EncoderAutoSyncTiming.PerformClick()
+        t.Dispose()
+        f.Hide()
+        f.MdiParent = Global.prgCyriRioCANopenUtility.My.MyProject.Forms.frmMDImain
+        Assert.Contains("2  Pass: Expect =-400, Actual =-400", f.RichTextBox1.Text)
+    End Sub
+
+    <Fact>
     Public Sub N12_FirmwareFileIsSentKeptAndReportsItsVersion_BadRecordRefused()
         Open()
         Simple.Button2.PerformClick()
