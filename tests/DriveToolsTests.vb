@@ -380,4 +380,26 @@ Public Class DriveToolsTests
         Assert.Contains("About VELLENO Terminal", seen)
         Assert.Equal("Assembly Version: 5.0.0.0", version)
     End Sub
+
+    ' T13: Accept after Find Comm Settings found the upgrade mode sets the terminal to the 19200
+    ' baud the drive answered at.
+    <Fact>
+    Public Sub FindCommSettingsAcceptsTheUpgradeModesBaud()
+        MainWindow()
+        Dim strOld As String = MT.ANSI_Win(1).Settings
+        Dim strSet As String = ""
+        Terminal().Send_To_Comm("ug 2956102" & vbCr, True)
+        Try
+            Dim d As MT.frmFindCommSetting = MT.My.MyProject.Forms.frmFindCommSetting
+            d.Show()
+            d.btnFind.PerformClick()
+            d.btnAccept.PerformClick()
+            strSet = MT.ANSI_Win(1).Settings
+        Finally
+            MT.ANSI_Win(1).Settings = strOld
+            MT.NT(1).CTLt.vellenoComm.Settings = strOld
+            Terminal().Send_To_Comm("S70500000000FA" & vbCr, True)
+        End Try
+        Assert.Equal("19200,N,8,1", strSet)
+    End Sub
 End Class
