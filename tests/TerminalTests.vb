@@ -362,4 +362,30 @@ Public Class TerminalTests
             End Try
         End Using
     End Sub
+
+    ' T2: Cancel at the function key warning of a closing terminal window keeps the window open
+    ' and working: the timers that put out its receive and send lights still run.
+    <Fact>
+    Public Sub TerminalCloseCancelledKeepsItsLightsRunning()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim bEn As Boolean = MT.ANSI_Win(1).FKey_En, iGrpCt As Integer = MT.ANSI_Win(1).FuncGrpCt
+        MT.ANSI_Win(1).FKey_En = True
+        If iGrpCt < 1 Then MT.ANSI_Win(1).FuncGrpCt = 1
+        Dim answer As New Timer With {.Interval = 200}
+        AddHandler answer.Tick, Sub()
+                                    For Each b As MT.frmMDMsgBox In Application.OpenForms.OfType(Of MT.frmMDMsgBox).Where(Function(x) x.Visible).ToList()
+                                        CType(b.CancelButton, Button).PerformClick()
+                                    Next
+                                End Sub
+        answer.Start()
+        Try
+            MT.NT(1).Close()
+        Finally
+            answer.Dispose()
+            MT.ANSI_Win(1).FKey_En = bEn
+            MT.ANSI_Win(1).FuncGrpCt = iGrpCt
+        End Try
+        Assert.False(MT.NT(1).IsDisposed)
+        Assert.True(t.Timer4.Enabled And t.Timer5.Enabled)
+    End Sub
 End Class
