@@ -285,4 +285,21 @@ Public Class EditorTests
         Assert.Equal("""ZZ"" not found", fd.lblStatus.Text)
         fd.btnCancel.PerformClick()
     End Sub
+
+    ' New program: with its name box emptied the dialog offers no OK, so no program without a name
+    ' can be made.
+    <Fact>
+    Public Sub NewProgramDialogOffersNoOkForAnEmptyName()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Editor()
+        Dim bOK As Boolean = True
+        Answering("Cancel", Sub() MouseUpOn(f.mnuNew), fill:=Sub(d)
+                                                                 Dim n As MT.frmNewDocument = TryCast(d, MT.frmNewDocument)
+                                                                 If n Is Nothing Then Return
+                                                                 n.txtFileName.Text = ""
+                                                                 bOK = n.btnOK.Enabled
+                                                             End Sub)
+        Assert.False(bOK)
+        Assert.Equal(2, f.MdiChildren.Length)
+    End Sub
 End Class
