@@ -249,6 +249,13 @@ Public Class PulseDirectionTests
         End Try
     End Sub
 
+    ' P10: an encoder line count typed too large for the drive's number shows red instead of ending the program.
+    <Fact>
+    Public Sub EncoderLineCountTooLargeShowsRed()
+        Main.txtENClineFT.Text = "40000"
+        Assert.Equal(Color.Red, Main.fraENCft.ForeColor)
+    End Sub
+
     ' P11: the heartbeat shows the drive's link; the parameter scan recalls on each beat.
     <Fact>
     Public Sub HeartBeatAndParameterScan()
