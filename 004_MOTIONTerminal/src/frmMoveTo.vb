@@ -44,6 +44,17 @@ Public Class frmMoveTo
     ''' </summary>
     Private iChanged As Integer = 0
 
+    ''' <summary>
+    ''' Converts numeric text to a Long as CLng does, giving 0 when it is beyond the Long range.
+    ''' </summary>
+    Private Function lTextToLong(ByVal strText As String) As Long
+        Try
+            Return CLng(strText)
+        Catch ex As OverflowException
+            Return 0
+        End Try
+    End Function
+
     Private Sub EnableControls(ByVal bEnable As Boolean)
         nudRunCurrent.Enabled = bEnable
         nudHoldCurrent.Enabled = bEnable
@@ -207,9 +218,9 @@ Public Class frmMoveTo
     Private Sub txtAccel_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtAccel.TextChanged
         With txtAccel
             If IsNumeric(.Text) Then
-                ' CLng rounds, so "0.4" becomes 0 and is rejected. A rejected value also clears
-                ' its changed bit, so it is never sent.
-                If CLng(.Text) > 0 Then
+                ' CLng rounds, so "0.4" becomes 0 and is rejected, as is a number beyond the Long
+                ' range. A rejected value also clears its changed bit, so it is never sent.
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or 16
                     LocalAccel.MO_Value = CLng(.Text)
                     If LocalAccel.MO_Value <> GlobalAccel.MO_Value Then
@@ -257,7 +268,7 @@ Public Class frmMoveTo
     Private Sub txtDecel_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDecel.TextChanged
         With txtDecel
             If IsNumeric(.Text) Then
-                If CLng(.Text) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or 32
                     LocalDecel.MO_Value = CLng(.Text)
                     If LocalDecel.MO_Value <> GlobalDecel.MO_Value Then
@@ -305,7 +316,7 @@ Public Class frmMoveTo
     Private Sub txtVI_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtVI.TextChanged
         With txtVI
             If IsNumeric(.Text) Then
-                If CLng(.Text) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or 64
                     LocalVI.MO_Value = CLng(.Text)
                     If LocalVI.MO_Value <> GlobalVI.MO_Value Then
@@ -331,7 +342,7 @@ Public Class frmMoveTo
     Private Sub txtVM_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtVM.TextChanged
         With txtVM
             If IsNumeric(.Text) Then
-                If CLng(.Text) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or 128
                     LocalVM.MO_Value = CLng(.Text)
                     If LocalVM.MO_Value <> GlobalVM.MO_Value Then
@@ -356,9 +367,10 @@ Public Class frmMoveTo
 
     Private Sub txtPos_Dist_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtPos_Dist.TextChanged
         With txtPos_Dist
-            ' Any numeric text passes, including zero and negative values. The text is sent
-            ' exactly as typed.
-            If IsNumeric(.Text) Then
+            ' Any numeric text passes, including zero and negative values, and so does a name
+            ' listed in the variable choices. The text is sent exactly as typed.
+            If IsNumeric(.Text) OrElse tscboVariable.FindStringExact(.Text) >= 0 _
+              OrElse tscboUserVar.FindStringExact(.Text) >= 0 Then
                 iValid = iValid Or 4096
                 .ForeColor = Color.Blue
             Else
@@ -482,9 +494,8 @@ Public Class frmMoveTo
                     ' Stored as typed. LostFocus upper-cases the box, which runs this handler
                     ' again, so the stored name ends up upper case.
                     PgmUV.UV_Name = .Text
-                    ' Resets the program comment. It is refilled only when txtPgmComment's text
-                    ' changes again.
-                    PgmUV.UV_Comment = ""
+                    ' Takes the program comment from its box, so it goes with the Lb command.
+                    PgmUV.UV_Comment = txtPgmComment.Text
                     PgmUV.UV_Value = "0"
                     iValid = iValid Or 1
                     .ForeColor = Color.Blue
