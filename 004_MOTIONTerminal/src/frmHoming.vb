@@ -38,6 +38,17 @@ Public Class frmHoming
     ''' </summary>
     Dim iChanged As Integer = 0
 
+    ''' <summary>
+    ''' Converts numeric text to a Long as CLng does, giving 0 when it is beyond the Long range.
+    ''' </summary>
+    Private Function lTextToLong(ByVal strText As String) As Long
+        Try
+            Return CLng(strText)
+        Catch ex As OverflowException
+            Return 0
+        End Try
+    End Function
+
     Private Sub EnableControls(ByVal bEnable As Boolean)
 
         nudRunCurrent.Enabled = bEnable
@@ -216,7 +227,7 @@ Public Class frmHoming
 
                 ' Same rule is repeated for decel, start velocity and end velocity under bits 32,
                 ' 64 and 128.
-                If CLng(.Text) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or 16
                     LocalAccel.MO_Value = .Text
 
@@ -275,7 +286,7 @@ Public Class frmHoming
     Private Sub txtDecel_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtDecel.TextChanged
         With txtDecel
             If IsNumeric(.Text) Then
-                If CLng(.Text) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or 32
                     LocalDecel.MO_Value = .Text
                     If LocalDecel.MO_Value <> GlobalDecel.MO_Value Then
@@ -323,7 +334,7 @@ Public Class frmHoming
     Private Sub txtVI_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtVI.TextChanged
         With txtVI
             If IsNumeric(.Text) Then
-                If CLng(.Text) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or 64
                     LocalVI.MO_Value = .Text
                     If LocalVI.MO_Value <> GlobalVI.MO_Value Then
@@ -349,7 +360,7 @@ Public Class frmHoming
 
         With txtVM
             If IsNumeric(.Text) Then
-                If CLng(.Text) > 0 Then
+                If lTextToLong(.Text) > 0 Then
                     iValid = iValid Or 128
                     LocalVM.MO_Value = .Text
                     If LocalVM.MO_Value <> GlobalVM.MO_Value Then
@@ -518,7 +529,7 @@ Public Class frmHoming
                 ' The name is kept as typed. LostFocus upper-cases the text, which raises this
                 ' handler again and stores the upper-case form.
                 PgmUV.UV_Name = txtLabel.Text
-                PgmUV.UV_Comment = ""
+                PgmUV.UV_Comment = txtPgmComment.Text
                 PgmUV.UV_Value = "0"
                 iValid = iValid Or 1
                 txtLabel.ForeColor = Color.Blue
