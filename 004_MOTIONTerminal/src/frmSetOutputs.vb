@@ -214,9 +214,8 @@ Public Class frmSetOutputs
             Else
                 ' Valid entry, make jump command
                 PgmUV.UV_Name = txtLabel.Text
-                ' Resets the program comment on every label edit. txtPgmComment refills it only on
-                ' its own next change.
-                PgmUV.UV_Comment = ""
+                ' Every label edit takes the program comment from its box.
+                PgmUV.UV_Comment = txtPgmComment.Text
                 PgmUV.UV_Value = "0"
                 iValid = iValid Or &H1
                 txtLabel.ForeColor = Color.Blue
