@@ -388,4 +388,20 @@ Public Class TerminalTests
         Assert.False(MT.NT(1).IsDisposed)
         Assert.True(t.Timer4.Enabled And t.Timer5.Enabled)
     End Sub
+
+    ' T5: ^vi puts the key's variable in as a whole number; the i itself is not sent.
+    <Fact>
+    Public Sub FunctionKeyWithAWholeNumberVariableSendsOnlyTheNumber()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        MT.ANSI_Win(1).FuncGrp = 1
+        Dim before As String = MT.ANSI_Win(1).FuncKey(0).Data
+        Try
+            MT.ANSI_Win(1).FuncKey(0).Data = "^v=5X=^vi^M"
+            Raise(t.tsbF1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            Type(t, "PR X" & vbCr)
+            Assert.True(WaitFor(Function() Shown(t).Contains("PR X" & vbLf & "5" & vbLf)), Shown(t))
+        Finally
+            MT.ANSI_Win(1).FuncKey(0).Data = before
+        End Try
+    End Sub
 End Class
