@@ -171,4 +171,16 @@ Public Class SimulatorTests
         Assert.False(f.mnuSimulator.Checked)
         Assert.False(ed.tsDebugger.Visible)
     End Sub
+
+    ' A breakpoint toggled on the editor's last line (the empty one after the program) is shown
+    ' there, and the run still goes through the program to its end.
+    <Fact>
+    Public Sub BreakpointOnTheLastLineLeavesTheRunToTheEnd()
+        Dim ed As MT.userctlEditor = Debugger(1, "Q8 = 1", "PR Q8")
+        CaretOn(ed, ed.rtbEditor.Lines.Length)
+        ed.tsbtnBP.PerformClick()
+        ed.tsbtnRun.PerformClick()
+        Assert.True(WaitFor(Function() ed.bPgmStopped, 10), Result())
+        Assert.Contains("2: PR Q8 1", Result())
+    End Sub
 End Class
