@@ -301,4 +301,17 @@ Public Class AssistantTests
             Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
         End Try
     End Sub
+
+    ' Set Variable: after Increment, the box cleared and given a value makes an assignment again.
+    <Fact>
+    Public Sub SetVariableClearedAfterIncrementAssignsTheValue()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
+        Answering(Of MT.frmMath)(f.btnSetVar, Sub(d)
+                                                 d.cboSet.Text = "O1"
+                                                 d.IncrementToolStripMenuItem.PerformClick()
+                                                 d.txtEqualTo.Text = ""
+                                                 d.txtEqualTo.Text = "1"
+                                             End Sub, "btnSet")
+        Assert.Equal({"O1 = 1"}, Lines())
+    End Sub
 End Class
