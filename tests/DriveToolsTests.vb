@@ -402,4 +402,20 @@ Public Class DriveToolsTests
         End Try
         Assert.Equal("19200,N,8,1", strSet)
     End Sub
+
+    ' T10: a number pasted into a box that is above its largest value gives that largest value.
+    <Fact>
+    Public Sub MotionAnalyzerPasteAboveTheLimitGivesTheLimit()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        f.mnuMotionAnalyzer.PerformClick()
+        Dim ma As MT.frmMotionAnalyzer = MT.My.MyProject.Forms.frmMotionAnalyzer
+        Try
+            Raise(ma.nudVM, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0))
+            Clipboard.SetText("999999999999")
+            ma.mnuPaste.PerformClick()
+            Assert.Equal(ma.nudVM.Maximum, ma.nudVM.Value)
+        Finally
+            f.mnuMotionAnalyzer.PerformClick()
+        End Try
+    End Sub
 End Class
