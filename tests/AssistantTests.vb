@@ -314,4 +314,22 @@ Public Class AssistantTests
                                              End Sub, "btnSet")
         Assert.Equal({"O1 = 1"}, Lines())
     End Sub
+
+    ' On an MDI drive, an I/O line set to "Vchg" (velocity changing) gets that type code, 20.
+    <Fact>
+    Public Sub OnAnMdiDriveAnIoLineSetToVelocityChangingGetsItsCode()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant(MT.DEVICETYPE.DVC_MDI)
+        Dim old As Integer = MT.GlobalIO1.IO_Type
+        Try
+            Answering(Of MT.frmConfigIO)(f.btnConfigInputs, Sub(d)
+                                                                d.cboIO.Text = "IO 1"
+                                                                d.cboType.Text = "Vchg"
+                                                            End Sub, "btnSet")
+            Assert.Single(Lines())
+            Assert.StartsWith("S1 = 20, ", Lines()(0))
+        Finally
+            MT.GlobalIO1.IO_Type = old
+            EditorAssistant()
+        End Try
+    End Sub
 End Class
