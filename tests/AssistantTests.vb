@@ -332,4 +332,20 @@ Public Class AssistantTests
             EditorAssistant()
         End Try
     End Sub
+
+    ' A value typed without Enter and a row then ticked that it already holds: the bit is kept
+    ' once, not added again.
+    <Fact>
+    Public Sub AttentionOutputTickedAfterTypingKeepsTheTypedBitsOnce()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
+        Try
+            Answering(Of MT.frmAttenOut)(f.btnAttenOut, Sub(d)
+                                                            d.txtAttenOut.Text = "5"
+                                                            d.cklbAttenOut.SetItemChecked(0, True)
+                                                        End Sub, "btnSet")
+            Assert.Equal({"AO = 5"}, Lines())
+        Finally
+            MT.GlobalAttenOut = 0
+        End Try
+    End Sub
 End Class
