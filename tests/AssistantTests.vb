@@ -348,4 +348,14 @@ Public Class AssistantTests
             MT.GlobalAttenOut = 0
         End Try
     End Sub
+
+    ' A time trip with no subroutine label is refused with the siblings' box, and Cancel leaves
+    ' the program as it was.
+    <Fact>
+    Public Sub TimeTripWithoutItsLabelIsRefused()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
+        Answering(Of MT.frmTimeTrip)(f.btnTripOnTime, Sub(d) d.txtTime.Text = "500", "btnSet", "btnCancel")
+        Assert.Equal({"One or more Values are Invalid!"}, Boxes)
+        Assert.Empty(Lines())
+    End Sub
 End Class
