@@ -358,4 +358,21 @@ Public Class AssistantTests
         Assert.Equal({"One or more Values are Invalid!"}, Boxes)
         Assert.Empty(Lines())
     End Sub
+
+    ' RESET kept on input 1 by an earlier Set shows as RESET when the I/O settings open again,
+    ' and Set keeps it.
+    <Fact>
+    Public Sub IoSettingsReopenWithResetOnInputOne()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
+        Dim old As Integer = MT.GlobalI1.IO_Type, shown As String = ""
+        MT.GlobalI1.IO_Type = 12
+        Try
+            Answering(Of MT.frmGlobalIOSettings)(f.btnGlobal_IO, Sub(d) shown = d.cboTypeI1.Text, "btnSet")
+            Assert.Equal("RESET", shown)
+            Assert.Equal(12, MT.GlobalI1.IO_Type)
+            Assert.Empty(Boxes)
+        Finally
+            MT.GlobalI1.IO_Type = old
+        End Try
+    End Sub
 End Class
