@@ -375,4 +375,18 @@ Public Class AssistantTests
             MT.GlobalI1.IO_Type = old
         End Try
     End Sub
+
+    ' A variable picked in the slew dialog's choices (Enter) is taken as the slew velocity.
+    <Fact>
+    Public Sub SlewAtAVariablePickedFromTheChoices()
+        Dim f As MT.frmVELLENOTerminal = EditorAssistant()
+        Dim name As String = ""
+        Answering(Of MT.frmSlewAt)(f.btnSlew, Sub(d)
+                                                  d.tscboVariable.SelectedIndex = 0
+                                                  name = d.tscboVariable.Text
+                                                  Raise(d.tscboVariable, "OnKeyUp", New KeyEventArgs(Keys.Enter))
+                                              End Sub, "btnSet", "btnCancel")
+        Assert.Empty(Boxes)
+        Assert.Equal("SL " & name.ToUpper(), Lines().Last())
+    End Sub
 End Class
