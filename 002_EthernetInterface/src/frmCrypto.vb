@@ -162,8 +162,8 @@ Public Class frmCrypto
             AES.Key = g_arySharedKy   'updated upon key exchange
             AES.IV = g_aryGUIaesIV
             AES.Mode = CipherMode.CBC
-            Dim DESDecrypter As ICryptoTransform = AES.CreateDecryptor()
-            decrypted = DESDecrypter.TransformFinalBlock(input, 0, input.Length)
+            Dim AESDecrypter As ICryptoTransform = AES.CreateDecryptor()
+            decrypted = AESDecrypter.TransformFinalBlock(input, 0, input.Length)
             Return decrypted
 
         Catch ex As Exception
@@ -191,8 +191,8 @@ Public Class frmCrypto
             AES.Key = key
             AES.IV = g_aryGUIaesIV
             AES.Mode = CipherMode.CBC
-            Dim DESDecrypter As ICryptoTransform = AES.CreateDecryptor()
-            decrypted = DESDecrypter.TransformFinalBlock(input, 0, input.Length)
+            Dim AESDecrypter As ICryptoTransform = AES.CreateDecryptor()
+            decrypted = AESDecrypter.TransformFinalBlock(input, 0, input.Length)
             Return decrypted
 
         Catch ex As Exception
@@ -223,10 +223,10 @@ Public Class frmCrypto
             AES.Key = key
             AES.IV = g_aryGUIaesIV
             AES.Mode = CipherMode.CBC
-            Dim DESDecrypter As ICryptoTransform = AES.CreateDecryptor()
+            Dim AESDecrypter As ICryptoTransform = AES.CreateDecryptor()
             Dim Buffer As Byte() = Convert.FromBase64String(input)
 
-            result = System.Text.Encoding.ASCII.GetString(DESDecrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
+            result = System.Text.Encoding.ASCII.GetString(AESDecrypter.TransformFinalBlock(Buffer, 0, Buffer.Length))
 
         Catch ex As Exception
             MsgBox(ex.ToString)
