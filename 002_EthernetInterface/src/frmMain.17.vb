@@ -60,7 +60,7 @@ Partial Public Class frmMain
             bytTmpData(3) = CByte(Asc(Mid(strTmpData, 4, 1)))
             bytTmpData(4) = CByte(Asc(Mid(strTmpData, 5, 1)))
             bytTmpData(5) = 13
-            Dim strMS As String, strEncoder As String, strMsgType As String
+            Dim strRunCurrent As String, strEncoder As String, strMicrosteps As String
             Dim strFaultTolerance As String, strRegisterA As String, strRegisterD As String
             Dim strVI As String, strVM As String, strAS As String, strEE As String
             '
@@ -110,9 +110,8 @@ Partial Public Class frmMain
             strReMapStr = ""
             send_socket(bytTmpData, 1, False)
             msDelay(500)
-            ' The RC reply is saved in strMS and restored below as "RC=" & strMS. The names
-            ' differ, but that pairing must be kept.
-            strMS = strReMapStr
+            ' The RC reply is saved in strRunCurrent and restored below as "RC=" & strRunCurrent.
+            strRunCurrent = strReMapStr
             '
             strTmpData = "PR DE"
             bytTmpData(0) = CByte(Asc(Mid(strTmpData, 1, 1)))
@@ -184,7 +183,7 @@ Partial Public Class frmMain
             strReMapStr = ""
             send_socket(bytTmpData, 1, False)
             msDelay(500)
-            strMsgType = strReMapStr
+            strMicrosteps = strReMapStr
             '
             strTmpData = "PR EE"
             bytTmpData(0) = CByte(Asc(Mid(strTmpData, 1, 1)))
@@ -349,13 +348,13 @@ Partial Public Class frmMain
             ' --- RESTORE NON-VOLATILE CHANGED VALUES BACK TO THEIR VALUES
             Dim K As Integer, L As Integer
             ' ** restore the microstep resolution
-            strTmpData = "MS=" & strMsgType
+            strTmpData = "MS=" & strMicrosteps
             L = Len(strTmpData) : ReDim bytTmpData(1 + L) : Array.Clear(bytTmpData, bytTmpData.GetLowerBound(0), bytTmpData.Length)
             K = ByteAssemb(strTmpData, L, bytTmpData)
             strReMapStr = ""
             send_socket(bytTmpData, 1, False)
             msDelay(500)
-            strTmpData = "RC=" & strMS
+            strTmpData = "RC=" & strRunCurrent
             ' ReDim(1 + L) gives L + 2 elements, the same size the fixed buffers above use for a
             ' text of that length. Example: "PR PN" has L = 5, which gives seven elements, like
             ' bytTmpData(6).
