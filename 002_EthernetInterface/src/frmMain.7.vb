@@ -35,7 +35,7 @@ Partial Public Class frmMain
         Dim strTempSRec As UInt32
 
         ' "n" means no error. Any other value is the error text shown after the loop.
-        Dim strPassword As String = "n"
+        Dim strErrMsg As String = "n"
 
         Dim i As Integer
         Dim TimeElapsed As Double = 0 'Timer initiator
@@ -121,7 +121,7 @@ Partial Public Class frmMain
                 ' download with an error. This includes a blank line.
                 If (Strings.Left(l_asci_record, 1) <> "S" And Strings.Left(l_asci_record, 1) <> "s") Or Len(l_asci_record) < 8 Then
                     'Each line of data that is an SREC record begins with S.
-                    strPassword = "File is not SRec type!"
+                    strErrMsg = "File is not SRec type!"
                     Exit Do
                 Else
                     l_record_type = CStr(Mid(l_asci_record, 2, 1))  'Read record type.
@@ -139,7 +139,7 @@ Partial Public Class frmMain
                         Case 5
                             'Do nothing.
                         Case Else                                   'Not a valid S-Record.
-                            strPassword = "File is not a valid SRec type!"
+                            strErrMsg = "File is not a valid SRec type!"
                             Exit Do
                     End Select
 
@@ -182,7 +182,7 @@ Partial Public Class frmMain
                         intChecksum = Not intChecksum
                         l_hex_char = Hex(intChecksum And &HFF)
                         If l_line_checksum <> CType("&H" & l_hex_char, Decimal) Then
-                            strPassword = "Line checksum error at line: " & l_bytes_downloaded.ToString & ". 0x" & l_hex_char & " vs. " & Hex(l_line_checksum)
+                            strErrMsg = "Line checksum error at line: " & l_bytes_downloaded.ToString & ". 0x" & l_hex_char & " vs. " & Hex(l_line_checksum)
                             Exit Do
                         End If
                     End If
@@ -200,7 +200,7 @@ Partial Public Class frmMain
                             If Strings.Left(Strings.Right(l_asci_record, 18), 16) = "4B36352E73726563" Then  'Continue for K65 files.
                             Else
                                 'Fail for non supported hardware.
-                                strPassword = "Incompatible upgrade file for this device.."
+                                strErrMsg = "Incompatible upgrade file for this device.."
                                 Exit Do
                             End If
 
@@ -223,7 +223,7 @@ Partial Public Class frmMain
 
                         ' send_socket returning 0 is treated as a failed send.
                         If intReply = 0 Then
-                            strPassword = "Communication Error."
+                            strErrMsg = "Communication Error."
                             Exit Do
                         End If
                     End If
@@ -248,7 +248,7 @@ Partial Public Class frmMain
                             ' ConvertAddress returning "FFFFFFFF" is treated as an addressing
                             ' failure.
                             If l_read_address_hex = "FFFFFFFF" Then
-                                strPassword = "Addressing error."
+                                strErrMsg = "Addressing error."
                                 Exit Do
                             End If
 
@@ -287,7 +287,7 @@ Partial Public Class frmMain
 
                             blnSRecConnected = True 'We've made communcation with the target.
                             If intReply = 0 Then
-                                strPassword = "Communication Error."
+                                strErrMsg = "Communication Error."
                                 Exit Do
                             End If
 
@@ -318,7 +318,7 @@ Partial Public Class frmMain
                             ' In the final flush, "00" from ConvertAddress is treated as a
                             ' failure.
                             If l_read_address_hex = "00" Then
-                                strPassword = "Communication Error."
+                                strErrMsg = "Communication Error."
                                 Exit Do
                             End If
 
@@ -350,7 +350,7 @@ Partial Public Class frmMain
                             intReply = send_socket(ByteReply, 1, True)
                             blnSRecConnected = True            'We've made communcation with the target.
                             If intReply = 0 Then
-                                strPassword = "Communication Error."
+                                strErrMsg = "Communication Error."
                                 Exit Do
                             End If
 
@@ -373,7 +373,7 @@ Partial Public Class frmMain
                         ' No acknowledgment is awaited after the end record.
                         blnSRecConnected = False
                         If intReply = 0 Then
-                            strPassword = "Communication Error."
+                            strErrMsg = "Communication Error."
                             Exit Do
                         End If
 
@@ -399,7 +399,7 @@ Partial Public Class frmMain
                     End While
 
                     If blnUpgACK = False Then
-                        strPassword = "ACK Error."
+                        strErrMsg = "ACK Error."
                         Exit Do
                     End If
                     ' Reset so every packet waits for its own acknowledgment.
@@ -411,12 +411,12 @@ Partial Public Class frmMain
             ReDim ByteBuffer(1)
 
             ' Every Exit Do above has first replaced "n" with an error message.
-            If Not strPassword = "n" Then
+            If Not strErrMsg = "n" Then
                 intReturn = -1
-                MsgBox(strPassword, MsgBoxStyle.Critical, "Error")
+                MsgBox(strErrMsg, MsgBoxStyle.Critical, "Error")
                 frmTFTP.txtMessage.Text = "Transfer NOT complete.  Click 'Close' to hide server form." & vbNewLine & _
                     vbNewLine & vbNewLine & Format(100 * (lngNumOfBytes / dblNumOfBytes), "0.0").ToString & "% Complete" & vbNewLine & _
-                    "Error: " & strPassword & vbNewLine
+                    "Error: " & strErrMsg & vbNewLine
             Else
                 intReturn = 0
                 frmTFTP.txtMessage.Text = "Transfer complete.  Click 'Close' to hide server form." & vbNewLine & _
