@@ -15,7 +15,7 @@ Partial Public Class frmMain
         '             the network interface device list or an RPC will occur!!
         '
         '--------------------------------------------------------------------------------
-        Dim strTemp As Int16
+        Dim iOldIdx As Int16
         Dim oneAdapter As System.Net.NetworkInformation.NetworkInterface
         Dim networkAdapters() As System.Net.NetworkInformation.NetworkInterface
         Dim unicastIPInfoCollection As System.Net.NetworkInformation.UnicastIPAddressInformation
@@ -36,10 +36,10 @@ Partial Public Class frmMain
                 Exit Sub
             End If
             '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
-            strTemp = cboNICs.SelectedIndex
+            iOldIdx = cboNICs.SelectedIndex
             ' The old selection is restored by position, not by address; if adapters come and go,
             ' the same index can name a different address.
-            If strTemp < 0 Then strTemp = 0
+            If iOldIdx < 0 Then iOldIdx = 0
 
             cboNICs.Items.Clear()
             '++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
@@ -85,12 +85,12 @@ Partial Public Class frmMain
                 Next
             Next
 
-            If strTemp >= cboNICs.Items.Count Then strTemp = cboNICs.Items.Count - 1
-            cboNICs.SelectedIndex = strTemp
+            If iOldIdx >= cboNICs.Items.Count Then iOldIdx = cboNICs.Items.Count - 1
+            cboNICs.SelectedIndex = iOldIdx
 
         Catch ex As Exception
             MsgBox(ex.ToString)
-            If strTemp < cboNICs.Items.Count Then cboNICs.SelectedIndex = strTemp
+            If iOldIdx < cboNICs.Items.Count Then cboNICs.SelectedIndex = iOldIdx
         End Try
 
     End Sub
