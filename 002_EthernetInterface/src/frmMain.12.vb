@@ -295,7 +295,7 @@ Partial Public Class frmMain
     Private Sub radProtoUDP_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radProtoUDP.CheckedChanged
         ' UDP is refused on the Modbus tabs and refused while a TCP connection is open. The open
         ' connection is recognised by the button text "Disconnect".
-        If radProtoUDP.Checked = True And (tabMain.SelectedIndex = 0 Or tabMain.SelectedIndex = 2) Then
+        If radProtoUDP.Checked = True And (tabMain.SelectedIndex = TABMANUAL_IDX Or tabMain.SelectedIndex = TABMODBUS_IDX) Then
             MsgBox("MODBUS/TCP, port 502, requires stream socket communication, (TCP protocol).", MsgBoxStyle.Critical, "Protocol Conflict")
             radProtoTCP.Checked = True
         Else

@@ -173,7 +173,7 @@ Partial Public Class frmMain
     ''' </summary>
     Public Sub SaveUsrDataTypMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles SaveUsrDataTypMenuItem.Click
 
-        If Not tabMain.SelectedIndex = 4 Then
+        If Not tabMain.SelectedIndex = TABEIP_IDX Then
             MsgBox("EtherNet\IP tab must be selected!", MsgBoxStyle.Critical, "Select EIP Tab")
             Exit Sub
         End If
@@ -329,7 +329,7 @@ Partial Public Class frmMain
             ' the selected key before the unlock string is sent to the drive.
 
             'First make sure 'Congig' tab is selected!
-            If tabMain.SelectedIndex <> 3 Then
+            If tabMain.SelectedIndex <> TABCFG_IDX Then
                 MsgBox("'Config' tab must be selected.", MsgBoxStyle.Critical, "Error")
                 Exit Sub
             End If

@@ -253,7 +253,7 @@ Partial Public Class frmMain
 
         Try
             '--- If tab not selected, then just do exit this sub.
-            If tabMain.SelectedIndex <> 5 Then Exit Sub
+            If tabMain.SelectedIndex <> TABPNIO_IDX Then Exit Sub
 
             '--- Clear the selection box and open field for editing.
             cboPNmnem.Items.Clear()

@@ -258,7 +258,7 @@ Partial Public Class frmMain
         Try
             ' The list is rebuilt only while the tab at index 5 is selected, so moving that tab
             ' breaks this handler.
-            If tabMain.SelectedIndex <> 5 Then Exit Sub
+            If tabMain.SelectedIndex <> TABPNIO_IDX Then Exit Sub
             cboPNmnem2.Items.Clear()
             cmdAddMnem2.Enabled = False
             For Each cCntrl As Control In tabIOins.Controls

@@ -46,7 +46,7 @@ Partial Public Class frmMain
 
         Try
             Me.UseWaitCursor = True ' Set the wait cursor over the window
-            tabMain.SelectedIndex = 1 ' Go to the terminal tab to show exchange.
+            tabMain.SelectedIndex = TABSEM_IDX ' Go to the terminal tab to show exchange.
             '
             ' ** capture start parameters for the microstep resolution, encoder
             ' ** enable off and fault tolerance off

@@ -57,7 +57,7 @@ Partial Public Class frmMain
 
             ' Tabs 0, 2 and 7 treat the reply as a Modbus/TCP frame. Bytes 0 to 6 are the header
             ' and byte 7 is the function code, so at least 8 bytes are needed.
-            If tabMain.SelectedIndex <> 1 And tabMain.SelectedIndex <> 3 And tabMain.SelectedIndex <> 4 And tabMain.SelectedIndex <> 5 And tabMain.SelectedIndex <> 6 Then
+            If tabMain.SelectedIndex <> TABSEM_IDX And tabMain.SelectedIndex <> TABCFG_IDX And tabMain.SelectedIndex <> TABEIP_IDX And tabMain.SelectedIndex <> TABPNIO_IDX And tabMain.SelectedIndex <> TABHARDW_IDX Then
                 txtRcvFnc.Text = "0x" & Hex(ucTmpBytes(7))
 
                 ' Each byte is printed by Hex without padding, so the two bytes of a field run
@@ -97,7 +97,7 @@ Partial Public Class frmMain
                 If chkERpause.Checked = True Then
                     If ucTmpBytes(7) >= &H80 Then Application.DoEvents()
                 End If
-            ElseIf tabMain.SelectedIndex = 1 Then
+            ElseIf tabMain.SelectedIndex = TABSEM_IDX Then
                 ' The loop bound is one past the last byte. The length check exits before that
                 ' index is read.
                 For x = 0 To iRvcLen
@@ -119,7 +119,7 @@ Partial Public Class frmMain
                         Exit For
                     End If
                 Next x
-            ElseIf tabMain.SelectedIndex = 6 Then
+            ElseIf tabMain.SelectedIndex = TABHARDW_IDX Then
                 ' blnHWerChk picks between parsing a read reply and parsing a write reply.
                 If blnHWerChk = False Then
                     ' A carriage return ends the line, as Windows' rich text box shows it.
@@ -128,7 +128,7 @@ Partial Public Class frmMain
                 If blnHWerChk = True Then
                     Parse_hw_set(ucTmpBytes, iRvcLen)
                 End If
-            ElseIf tabMain.SelectedIndex = 3 Then
+            ElseIf tabMain.SelectedIndex = TABCFG_IDX Then
                 If ucTmpBytes(0) = 64 Then
                     If ucTmpBytes(1) = 86 And ucTmpBytes(2) = 69 And ucTmpBytes(3) = 82 Then
                         fraTftpd.Visible = True
@@ -607,7 +607,7 @@ Partial Public Class frmMain
                 Else
                 End If
 
-            ElseIf tabMain.SelectedIndex = 4 Then
+            ElseIf tabMain.SelectedIndex = TABEIP_IDX Then
                 ' The assembly reply holds one two-character code every 4 bytes. Slot k sits at
                 ' bytes 3 + 4k and 4 + 4k. For example, ins112_0 is slot 8 at bytes 35 and 36, and
                 ' ins112_8 is slot 16 at bytes 67 and 68. Slots 3, 4 and 15 are not shown. The
@@ -714,7 +714,7 @@ Partial Public Class frmMain
                         End If
                     End If
                 End If
-            ElseIf tabMain.SelectedIndex = 5 Then
+            ElseIf tabMain.SelectedIndex = TABPNIO_IDX Then
                 ' Tab 5 maps label captions from a reply whose bytes 0 and 1 are 131 and 59. A
                 ' label takes part only if its Tag starts with a lowercase "l" followed by a
                 ' number n. The listed output labels are skipped and keep their text.
@@ -833,10 +833,10 @@ Partial Public Class frmMain
                 End If
             End If
 
-            If tabMain.SelectedIndex = 7 Or tabMain.SelectedIndex = 2 Then
+            If tabMain.SelectedIndex = TABTEST_IDX Or tabMain.SelectedIndex = TABMODBUS_IDX Then
                 ' ucRespData must be at least as long as the reply, or Array.Copy throws.
                 Array.Copy(ucTmpBytes, ucRespData, ucTmpBytes.Length)
-                If tabMain.SelectedIndex = 2 Then
+                If tabMain.SelectedIndex = TABMODBUS_IDX Then
                     ReceiveMODBUS(strCaller)
                     ' strCaller is cleared once ReceiveMODBUS has used it, so a later reply is not
                     ' tied to the same caller.

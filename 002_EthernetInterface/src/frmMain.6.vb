@@ -24,7 +24,7 @@ Partial Public Class frmMain
                 txtConnectBox.Text = LocalIP & " Is connected to: " & RemoteIP & ":" & RemotePort
                 blnFreshConn = True
                 cmdSetAsyObj.Enabled = False
-                tabMain.SelectedIndex = 3
+                tabMain.SelectedIndex = TABCFG_IDX
                 cmdReadAppVer_Click(cmdReadAppVer, Nothing)
             Else
                 cmdConnect.Text = "Connect"

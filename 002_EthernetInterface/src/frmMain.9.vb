@@ -433,7 +433,7 @@ Partial Public Class frmMain
 
 
         Try
-            If tabMain.SelectedIndex <> 1 Then
+            If tabMain.SelectedIndex <> TABSEM_IDX Then
                 MsgBox("Selected tab must be 'VELLENO Port', with unit in upgrade mode and connected to port 503 via TCP.", MsgBoxStyle.Critical, "Error")
                 Exit Sub
             End If
