@@ -427,10 +427,7 @@ Partial Public Class frmMain
 
             End If
 
-            ' FileClose takes an array of file numbers.
-            Dim intA(0) As Integer
-            intA(0) = l_file_counter
-            FileClose(intA)
+            FileClose(l_file_counter)
 
             'Allow time for user to read diagnostic.
             msDelay(250)

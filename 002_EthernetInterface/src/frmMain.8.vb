@@ -329,9 +329,7 @@ ProcessComplete:
                 frmTFTP.sspbFlood.Value = 100
                 frmTFTP.sspbFlood.ToolTipText = "100% Complete"
             End If
-            Dim fnfo(0) As Integer
-            fnfo(0) = fileNum
-            FileClose(fnfo)
+            FileClose(fileNum)
 
             msDelay(250)
         Catch ex As Exception
@@ -446,9 +444,7 @@ ProcessComplete:
                 frmTFTP.sspbFlood.Value = 100
                 frmTFTP.sspbFlood.ToolTipText = "100% Complete"
             End If
-            Dim fnfo(0) As Integer
-            fnfo(0) = fileNum
-            FileClose(fnfo)
+            FileClose(fileNum)
 
             msDelay(250)
         Catch ex As Exception
@@ -501,10 +497,7 @@ ProcessComplete:
                 numLines = numLines + 1
                 l_StrDataLine = LineInput(l_FileNum)
             Loop
-            Dim rxListenOpen As Integer()
-            ReDim rxListenOpen(0)
-            rxListenOpen(0) = l_FileNum
-            FileClose(rxListenOpen)
+            FileClose(l_FileNum)
             msDelay(250)
 
             ' Reopening the file starts reading again from the first line.
@@ -556,10 +549,7 @@ ProcessComplete:
                     packetSent = False
                 End If
             Loop
-            Dim rxListen As Integer()
-            ReDim rxListen(0)
-            rxListen(0) = l_FileNum
-            FileClose(rxListen)
+            FileClose(l_FileNum)
         Catch ex As Exception
             MsgBox(ex.ToString)
             msDelay(500)
