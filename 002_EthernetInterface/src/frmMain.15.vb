@@ -72,7 +72,7 @@ Partial Public Class frmMain
                         '----------------------------------------------------------
                         addys(j) = unicastIPInfoCollection.Address
                         cboNICs.Items.Add(addys(j))
-                        strSubnets(j) = unicastIPInfoCollection.IPv4Mask.ToString.ToString()
+                        strSubnets(j) = unicastIPInfoCollection.IPv4Mask.ToString()
                         subnet = unicastIPInfoCollection.IPv4Mask.GetAddressBytes
                         ucNicMask(j, 0) = subnet(0)
                         ucNicMask(j, 1) = subnet(1)

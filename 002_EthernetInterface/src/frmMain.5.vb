@@ -47,7 +47,7 @@ Partial Public Class frmMain
                 For x = 0 To iRvcLen - 1
                     ' Each byte is written as two hex digits followed by a colon. For example, 10
                     ' becomes "0A:".
-                    frmTraffic.txtRx.Text = frmTraffic.txtRx.Text & Hex(ucTmpBytes(x)).ToString.PadLeft(2, "0") & ":"
+                    frmTraffic.txtRx.Text = frmTraffic.txtRx.Text & Hex(ucTmpBytes(x)).PadLeft(2, "0") & ":"
                 Next x
                 frmTraffic.txtRx.Text = frmTraffic.txtRx.Text & vbNewLine & vbNewLine
             End If

@@ -147,7 +147,7 @@ Partial Public Class frmMain
                     tmpCs = tmpCs And &HFF
                     tmpCs = Not tmpCs
 
-                    l_CheckSumStr = CStr(Hex(tmpCs And &HFF))
+                    l_CheckSumStr = Hex(tmpCs And &HFF)
                     If l_DataLineCheckSum <> CDec("&H" & l_CheckSumStr) Then
                         l_ClearData = "Line checksum error at line: " & numOfLines.ToString & ". 0x" & l_CheckSumStr & " vs. " & Hex(l_DataLineCheckSum)
                         GoTo ProcessComplete
