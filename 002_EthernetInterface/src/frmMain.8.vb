@@ -34,13 +34,13 @@ Partial Public Class frmMain
         Dim l_DecBuildAddr As UInt32 = 0
         Dim l_strDataLine As String
         Dim l_LineNumber As Long
-        Dim l_SendDelay As String = ""
+        Dim l_strBlock As String = ""
         Dim l_strSendData As String = ""
         Dim l_bytArray(0) As Byte
         Dim l_bytBuffer(1) As Byte
         Dim l_bytDataCheckSum As Byte()
         Dim l_DataLineCheckSum As UInt16
-        Dim l_LineCheckSum As UInt16
+        Dim l_LineLength As UInt16
         Dim l_ByteCount As UInt16
         Dim l_CheckSumStr As String
         Dim l_BufferMax As Integer = 384
@@ -123,10 +123,10 @@ Partial Public Class frmMain
                 l_AddrDec = CDec("&H" & Mid(l_strDataLine, 5, AddrBytes * 2))
                 ' This holds the record's count field from characters 3-4, which covers the
                 ' address, data and checksum bytes.
-                l_LineCheckSum = CDec("&H" & Mid(l_strDataLine, 3, 2))
+                l_LineLength = CDec("&H" & Mid(l_strDataLine, 3, 2))
                 ' Data length is the count minus the address bytes and the one checksum byte; for
                 ' example, S1 with count 0x13 gives 19 - 3 = 16 data bytes.
-                l_ByteCount = l_LineCheckSum - (AddrBytes + 1)
+                l_ByteCount = l_LineLength - (AddrBytes + 1)
                 ' A record that does not start where the previous one ended marks an address gap,
                 ' and the buffered data is flushed before this record's data is kept.
                 If oldLineAddr <> l_AddrDec And l_AddrDec <> Nothing Then
@@ -136,7 +136,7 @@ Partial Public Class frmMain
                 ' 0x1000 plus 16 bytes gives 0x1010.
                 oldLineAddr = l_AddrDec + l_ByteCount
                 If l_UGRec = False Then
-                    Index = ((l_LineCheckSum + 2) * 2) - 1
+                    Index = ((l_LineLength + 2) * 2) - 1
                     l_DataLineCheckSum = CDec("&H" & Mid(l_strDataLine, Index, 2))
 
                     tmpCs = 0
@@ -172,13 +172,13 @@ Partial Public Class frmMain
                     Case 1, 2, 3                      ' only save the "S1" thru "S3 records
                         ' Contiguous records are merged into one hex string until adding more
                         ' would pass 384 characters (192 bytes) or an address gap appears.
-                        If (Len(l_SendDelay) + (l_ByteCount * 2)) <= l_BufferMax And l_Accumulate = False Then
+                        If (Len(l_strBlock) + (l_ByteCount * 2)) <= l_BufferMax And l_Accumulate = False Then
                             For i = ((2 * AddrBytes) + 5) To (l_ByteCount * 2) + ((2 * AddrBytes) + 3) Step 2
-                                l_SendDelay = l_SendDelay & Strings.Right("00" & Hex(ConvertASCII2BIN(l_strDataLine, i, 1)), 2)
+                                l_strBlock = l_strBlock & Strings.Right("00" & Hex(ConvertASCII2BIN(l_strDataLine, i, 1)), 2)
                             Next
                         Else
                             ' The buffer holds two hex characters per byte.
-                            l_DecBuildAddr = Len(l_SendDelay) / 2
+                            l_DecBuildAddr = Len(l_strBlock) / 2
                             l_strAddress = ConvertAddress(l_Addr, AddrBytes)
                             ' l_Addr moves past the flushed bytes, so a block that continues
                             ' without a gap gets the right start address.
@@ -192,12 +192,12 @@ Partial Public Class frmMain
                             End If
                             ' The packet body is "DA", then the block's start address, then its
                             ' data, in hex.
-                            l_SendDelay = l_DataBlock & l_strAddress & l_SendDelay
+                            l_strBlock = l_DataBlock & l_strAddress & l_strBlock
 
-                            Index = Len(l_SendDelay) - 3
+                            Index = Len(l_strBlock) - 3
                             tmpCs = 0
                             For i = 3 To Index - 1 Step 2
-                                tmpCs = tmpCs + CDec("&H" & Mid(l_SendDelay, i, 2))
+                                tmpCs = tmpCs + CDec("&H" & Mid(l_strBlock, i, 2))
                                 Application.DoEvents()
                             Next
                             ' This is the ones' complement of the low byte of the sum; for
@@ -208,9 +208,9 @@ Partial Public Class frmMain
                             ' Hex drops leading zeros, so padding keeps the checksum two
                             ' characters wide; for example, 0x0A becomes "0A".
                             l_CheckSumStr = Strings.Right("00" & Hex(tmpCs And &HFF), 2)
-                            l_SendDelay = l_SendDelay & l_CheckSumStr
+                            l_strBlock = l_strBlock & l_CheckSumStr
 
-                            l_strSendData = l_UGcommand & l_SendDelay
+                            l_strSendData = l_UGcommand & l_strBlock
                             l_bytDataCheckSum = System.Text.Encoding.UTF8.GetBytes(l_strSendData)
 
                             l_bytBuffer(0) = &HB5
@@ -231,13 +231,13 @@ Partial Public Class frmMain
                             End If
                             ' This record's data was not appended in the flush branch, so it seeds
                             ' the new buffer and is not lost.
-                            l_SendDelay = Mid(l_strDataLine, ((2 * AddrBytes) + 5), (l_ByteCount * 2))
+                            l_strBlock = Mid(l_strDataLine, ((2 * AddrBytes) + 5), (l_ByteCount * 2))
                         End If
                     Case 7, 8, 9                ' endofdata
                         ' Data still buffered when the end record arrives is flushed as a final
                         ' block before the end record is forwarded.
-                        If l_SendDelay <> "" Then
-                            l_DecBuildAddr = Len(l_SendDelay) / 2
+                        If l_strBlock <> "" Then
+                            l_DecBuildAddr = Len(l_strBlock) / 2
                             l_strAddress = ConvertAddress(l_Addr, AddrBytes)
                             l_Addr = l_Addr + (l_DecBuildAddr)
 
@@ -247,11 +247,11 @@ Partial Public Class frmMain
                                 GoTo ProcessComplete
                             End If
 
-                            l_SendDelay = l_DataBlock & l_strAddress & l_SendDelay
-                            Index = Len(l_SendDelay) - 3
+                            l_strBlock = l_DataBlock & l_strAddress & l_strBlock
+                            Index = Len(l_strBlock) - 3
                             tmpCs = 0
                             For i = 3 To Index - 1 Step 2
-                                tmpCs = tmpCs + CDec("&H" & Mid(l_SendDelay, i, 2))
+                                tmpCs = tmpCs + CDec("&H" & Mid(l_strBlock, i, 2))
                                 Application.DoEvents()
                             Next
 
@@ -259,9 +259,9 @@ Partial Public Class frmMain
                             tmpCs = Not tmpCs
 
                             l_CheckSumStr = Strings.Right("00" & Hex(tmpCs And &HFF), 2)
-                            l_SendDelay = l_SendDelay & l_CheckSumStr
+                            l_strBlock = l_strBlock & l_CheckSumStr
 
-                            l_strSendData = l_UGcommand & l_SendDelay
+                            l_strSendData = l_UGcommand & l_strBlock
                             l_bytDataCheckSum = System.Text.Encoding.UTF8.GetBytes(l_strSendData)
 
                             l_bytBuffer(0) = &HB5
