@@ -90,15 +90,8 @@ Public Class frmCyriRioCANopenIntLIGHT
             For iCounter = 1 To 127
                 sHex = Hex(iCounter)
                 Text1_NodeId.Text = sHex
-                Dim ArgIndex As Object
-                Dim ArgSubIndex As Object
-                Dim ArgAsAscii As Object
 
-                ArgIndex = Val("&H1018")
-                ArgSubIndex = Val("1")
-                ArgAsAscii = False
-
-                sReadString = Read_Index(ArgIndex, ArgSubIndex, ArgAsAscii)
+                sReadString = Read_Index(&H1018, 1, False)
 
                 If iCounter = 65 Then
                     Application.DoEvents()
