@@ -21,8 +21,8 @@ Friend Class Form15
 		If CmdContinue.Tag <> "" Then Exit Sub
 		RichTextBox1.Text = ""
 		Dim dummy0 As Object
-		Dim dummy10 As Object
-		Dim dummy19 As Object
+		Dim startSyncPos As Object
+		Dim syncTimeMs As Object
 		
 		' The "&H0" prefix makes Val read the node id as hex, e.g. "1F" gives 31; a node id that
 		' is already set is kept.
@@ -68,7 +68,7 @@ Friend Class Form15
 		OK = Write_Index_Direct(False, glbNodeId, &H6040, 0, 311, 7, 2)
 		OK = Write_Index_Direct(False, glbNodeId, &H6040, 0, 311, 15, 2)
 		
-		OK = Read_Index_Direct(False, glbNodeId, &H522D, 0, 311, True, dummy10)
+		OK = Read_Index_Direct(False, glbNodeId, &H522D, 0, 311, True, startSyncPos)
 		
 		' Timer counts seconds, so multiplying by 1000 gives milliseconds. The loop stops when
 		' 522Dh differs from the value read just before, or after 3200 ms, and the elapsed time is
@@ -77,12 +77,12 @@ Friend Class Form15
 		Do
 			
 			OK = Read_Index_Direct(False, glbNodeId, &H522D, 0, 311, True, dummy0)
-			dummy19 = DateAndTime.Timer * 1000 - startTime
-			If dummy19 < 0 Then dummy19 = dummy19 + 86400000
+			syncTimeMs = DateAndTime.Timer * 1000 - startTime
+			If syncTimeMs < 0 Then syncTimeMs = syncTimeMs + 86400000
 			DelayMs(10)
-        Loop Until (dummy19 >= 3200) Or (dummy10 <> dummy0)
+        Loop Until (syncTimeMs >= 3200) Or (startSyncPos <> dummy0)
 		
-		RichTextBox1.Text = RichTextBox1.Text & ExpectVsActual(8, 300, dummy19, "Sysnc Time in ms")
+		RichTextBox1.Text = RichTextBox1.Text & ExpectVsActual(8, 300, syncTimeMs, "Sysnc Time in ms")
 		
 	End Sub
 	
@@ -98,7 +98,7 @@ Friend Class Form15
         Dim expectedTargetPos As Object
         Dim dummy As Object
         Dim startSyncPos As Object
-        Dim dummy16 As Object
+        Dim syncTimeMs As Object
 
         ' The node id text is read as hex, and only when no node id is set yet.
         If glbNodeId = 0 Then glbNodeId = Val("&H0" & Form1.Text1_NodeId.Text)
@@ -153,12 +153,12 @@ Friend Class Form15
 
                     OK = Read_Index_Direct(False, glbNodeId, &H522D, 0, 311, True, dummy)
 
-                    dummy16 = DateAndTime.Timer * 1000 - startTime
-                    If dummy16 < 0 Then dummy16 = dummy16 + 86400000
+                    syncTimeMs = DateAndTime.Timer * 1000 - startTime
+                    If syncTimeMs < 0 Then syncTimeMs = syncTimeMs + 86400000
                     DelayMs(10)
-                Loop Until (dummy16 >= 3200) Or (startSyncPos <> dummy)
+                Loop Until (syncTimeMs >= 3200) Or (startSyncPos <> dummy)
 
-                RichTextBox1.Text = RichTextBox1.Text & ExpectVsActual(8, 300, dummy16, "Sysnc Time in ms")
+                RichTextBox1.Text = RichTextBox1.Text & ExpectVsActual(8, 300, syncTimeMs, "Sysnc Time in ms")
 
             End If
 			
