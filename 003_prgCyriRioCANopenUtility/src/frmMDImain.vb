@@ -43,7 +43,7 @@ Public Class frmMDImain
         End With
     End Sub
 
-    Private Sub ExitToolsStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         frmCyriRioCANopenIntLIGHT.Close()
         Me.Close()
     End Sub
@@ -91,7 +91,7 @@ Public Class frmMDImain
     ''' shows the simple screen, pumps messages until both screens are hidden, then ends the
     ''' process, so it never returns normally.
     ''' </summary>
-    Private Sub frmMDImain_Load(sender As Object, e As EventArgs) Handles MyBase.Shown
+    Private Sub frmMDImain_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Dim bLoop As Boolean
 
         For Each c As Control In Me.Controls
