@@ -359,7 +359,7 @@ Partial Public Class frmMain
             nupdnCT.Value = nupdnCT.Maximum
             nupdnCT.Value = u16CT
             Exit Sub
-        ElseIf Val(txtCT.Text) < Val("2") Or Val(txtCT.Text) > Val("5000") Then
+        ElseIf Val(txtCT.Text) < Val(CT_MIN) Or Val(txtCT.Text) > Val(CT_MAX) Then
             txtCT.ForeColor = Color.Red
         Else
             nupdnCT.Value = Val(txtCT.Text)
@@ -372,7 +372,7 @@ Partial Public Class frmMain
             nupdnLD.Value = nupdnLD.Maximum
             nupdnLD.Value = intLD
             Exit Sub
-        ElseIf Val(txtLD.Text) < "0" Or Val(txtLD.Text) > "2147483647" Then
+        ElseIf Val(txtLD.Text) < LD_MIN Or Val(txtLD.Text) > LD_MAX Then
             txtLD.ForeColor = Color.Red
         Else
             nupdnLD.Value = Val(txtLD.Text)
@@ -385,7 +385,7 @@ Partial Public Class frmMain
             nupdnLG.Value = nupdnLG.Maximum
             nupdnLG.Value = intLG
             Exit Sub
-        ElseIf Val(txtLG.Text) < "0" Or Val(txtLG.Text) > "2147483647" Then
+        ElseIf Val(txtLG.Text) < LG_MIN Or Val(txtLG.Text) > LG_MAX Then
             txtLG.ForeColor = Color.Red
         Else
             nupdnLG.Value = Val(txtLG.Text)
@@ -398,7 +398,7 @@ Partial Public Class frmMain
             nupdnMF.Value = nupdnMF.Maximum
             nupdnMF.Value = intMF
             Exit Sub
-        ElseIf Val(txtMF.Text) < "367" Or Val(txtMF.Text) > "4800000" Then
+        ElseIf Val(txtMF.Text) < MF_MIN Or Val(txtMF.Text) > MF_MAX Then
             txtMF.ForeColor = Color.Red
         Else
             nupdnMF.Value = Val(txtMF.Text)
@@ -411,7 +411,7 @@ Partial Public Class frmMain
             nupdnLT.Value = nupdnLT.Maximum
             nupdnLT.Value = u16LT
             Exit Sub
-        ElseIf Val(txtLT.Text) < "2" Or Val(txtLT.Text) > "65535" Then
+        ElseIf Val(txtLT.Text) < LT_MIN Or Val(txtLT.Text) > LT_MAX Then
             txtLT.ForeColor = Color.Red
         Else
             nupdnLT.Value = Val(txtLT.Text)
@@ -424,7 +424,7 @@ Partial Public Class frmMain
             nupdnAF.Value = nupdnAF.Maximum
             nupdnAF.Value = iAF
             Exit Sub
-        ElseIf Val(txtAF.Text) < "1" Or Val(txtAF.Text) > "4095" Then
+        ElseIf Val(txtAF.Text) < AF_MIN Or Val(txtAF.Text) > AF_MAX Then
             txtAF.ForeColor = Color.Red
         Else
             nupdnAF.Value = Val(txtAF.Text)
@@ -437,7 +437,7 @@ Partial Public Class frmMain
             nupdnAC.Value = nupdnAC.Maximum
             nupdnAC.Value = iAC
             Exit Sub
-        ElseIf Val(txtAC.Text) < "0" Or Val(txtAC.Text) >= Val(txtAF.Text) Then
+        ElseIf Val(txtAC.Text) < AC_MIN Or Val(txtAC.Text) >= Val(txtAF.Text) Then
             txtAC.ForeColor = Color.Red
         Else
             nupdnAC.Value = Val(txtAC.Text)
@@ -450,7 +450,7 @@ Partial Public Class frmMain
             nupdnAD.Value = nupdnAD.Maximum
             nupdnAD.Value = iAD
             Exit Sub
-        ElseIf Val(txtAD.Text) < "0" Or Val(txtAD.Text) > "255" Then
+        ElseIf Val(txtAD.Text) < AD_MIN Or Val(txtAD.Text) > AD_MAX Then
             txtAD.ForeColor = Color.Red
         Else
             nupdnAD.Value = Val(txtAD.Text)

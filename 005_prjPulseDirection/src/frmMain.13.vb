@@ -18,7 +18,7 @@ Partial Public Class frmMain
             ' maximum.
             nupdnAA.Value = nupdnAA.Maximum
             nupdnAA.Value = iAA
-        ElseIf Val(txtAA.Text) < CInt("1") Or Val(txtAA.Text) > CInt("1000") Then
+        ElseIf Val(txtAA.Text) < CInt(AA_MIN) Or Val(txtAA.Text) > CInt(AA_MAX) Then
             txtAA.ForeColor = Color.Red
         Else
             nupdnAA.Value = Val(txtAA.Text)
@@ -31,7 +31,7 @@ Partial Public Class frmMain
         If Not IsNumeric(txtHT.Text) Then
             nupdnHT.Value = nupdnHT.Maximum
             nupdnHT.Value = intHT
-        ElseIf Val(txtHT.Text) < CInt("0") Or Val(txtHT.Text) > CInt("65535") Then
+        ElseIf Val(txtHT.Text) < CInt(HT_MIN) Or Val(txtHT.Text) > CInt(HT_MAX) Then
             txtHT.ForeColor = Color.Red
         Else
             nupdnHT.Value = Val(txtHT.Text)
@@ -43,7 +43,7 @@ Partial Public Class frmMain
         If Not IsNumeric(txtMT.Text) Then
             nupdnMT.Value = nupdnMT.Maximum
             nupdnMT.Value = u16MT
-        ElseIf Val(txtMT.Text) < CInt("0") Or Val(txtMT.Text) > CInt("65535") Then
+        ElseIf Val(txtMT.Text) < CInt(MT_MIN) Or Val(txtMT.Text) > CInt(MT_MAX) Then
             txtMT.ForeColor = Color.Red
         Else
             nupdnMT.Value = Val(txtMT.Text)
@@ -53,7 +53,7 @@ Partial Public Class frmMain
     Private Sub txtA_TextChanged(sender As System.Object, e As System.EventArgs) Handles txtA.KeyPress, txtA.TextChanged
         txtA.ForeColor = Color.Blue
         If Not IsNumeric(txtA.Text) Then
-        ElseIf Val(txtA.Text) < CInt("66") Or Val(txtA.Text) > CInt("1100000000") Then
+        ElseIf Val(txtA.Text) < CInt(A_MIN) Or Val(txtA.Text) > CInt(A_MAX) Then
             txtA.ForeColor = Color.Red
         Else
             nupdnA.Value = Val(txtA.Text)
@@ -65,7 +65,7 @@ Partial Public Class frmMain
         If Not IsNumeric(txtD.Text) Then
             nupdnD.Value = nupdnD.Maximum
             nupdnD.Value = intD
-        ElseIf Val(txtD.Text) < CInt("66") Or Val(txtD.Text) > CInt("1100000000") Then
+        ElseIf Val(txtD.Text) < CInt(D_MIN) Or Val(txtD.Text) > CInt(D_MAX) Then
             txtD.ForeColor = Color.Red
         Else
             nupdnD.Value = Val(txtD.Text)
@@ -77,7 +77,7 @@ Partial Public Class frmMain
         If Not IsNumeric(txtVI.Text) Then
             nupdnVI.Value = nupdnVI.Maximum
             nupdnVI.Value = intVI
-        ElseIf Val(txtVI.Text) < CInt("1") Or Val(txtVI.Text) > CInt("2560000") Then
+        ElseIf Val(txtVI.Text) < CInt(VI_MIN) Or Val(txtVI.Text) > CInt(VI_MAX) Then
             txtVI.ForeColor = Color.Red
         Else
             nupdnVI.Value = Val(txtVI.Text)
@@ -89,7 +89,7 @@ Partial Public Class frmMain
         If Not IsNumeric(txtVM.Text) Then
             nupdnVM.Value = nupdnVM.Maximum
             nupdnVM.Value = intVM
-        ElseIf Val(txtVM.Text) < CInt("1") Or Val(txtVM.Text) > CInt("2560000") Then
+        ElseIf Val(txtVM.Text) < CInt(VM_MIN) Or Val(txtVM.Text) > CInt(VM_MAX) Then
             txtVM.ForeColor = Color.Red
         Else
             nupdnVM.Value = Val(txtVM.Text)

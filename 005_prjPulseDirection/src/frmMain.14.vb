@@ -436,7 +436,7 @@ Partial Public Class frmMain
             ' fires even when the value already equals intSS.
             nupdnSS.Value = nupdnSS.Maximum
             nupdnSS.Value = intSS
-        ElseIf Val(txtSS.Text) < CInt("46512") Or Val(txtSS.Text) > CInt("2560000") Then
+        ElseIf Val(txtSS.Text) < CInt(SS_MIN) Or Val(txtSS.Text) > CInt(SS_MAX) Then
             txtSS.ForeColor = Color.Red : Exit Sub
         Else : nupdnSS.Value = Val(txtSS.Text)
         End If
