@@ -36,7 +36,6 @@ Partial Public Class frmMain
             cmdRestore.Enabled = False
 
             'Try No checksum and no party mode
-            Dim intJunkInteger As Integer
             Dim strReadBuffer As String
             Dim strParseString As String
             Dim blnReadFromBuffer As Boolean
@@ -57,8 +56,7 @@ Partial Public Class frmMain
             'Dump the serial buffer
             Garbage = serRead() 'Clear buffer
 
-            intJunkInteger = 50
-            msDelay(intJunkInteger)
+            msDelay(50)
 
             ' nCount reaches 6 only when no mode at any baud answered. That is either through the
             ' forced value below or by running past the last pass.
@@ -78,15 +76,12 @@ Partial Public Class frmMain
                 serWrite(Chr(iMsgTerm)) 'Wake up signal
                 ' Whatever the wake-up CR produces is read and thrown away, so it cannot be parsed
                 ' as the VR reply.
-                intJunkInteger = 100
-                msDelay(intJunkInteger)
+                msDelay(100)
                 Garbage = serRead() 'Clear buffer
-                intJunkInteger = 50
-                msDelay(intJunkInteger)
+                msDelay(50)
                 serWrite("PR VR" & Chr(iMsgTerm))
                 ' 150 ms is allowed for the reply before the buffer is read.
-                intJunkInteger = 150
-                msDelay(intJunkInteger)
+                msDelay(150)
                 strReadBuffer = serRead()
                 strParseString = "PR VR"
                 blnReadFromBuffer = False
@@ -106,15 +101,12 @@ Partial Public Class frmMain
                     ' The reply to this first party-mode request is discarded. Only the reply to
                     ' the repeated request below is parsed.
                     serWrite("PR VR" & Chr(iMsgTerm))
-                    intJunkInteger = 150
-                    msDelay(intJunkInteger)
+                    msDelay(150)
                     Garbage = serRead() 'Clear buffer
-                    intJunkInteger = 50
-                    msDelay(intJunkInteger)
+                    msDelay(50)
 
                     serWrite("PR VR" & Chr(iMsgTerm))
-                    intJunkInteger = 150
-                    msDelay(intJunkInteger)
+                    msDelay(150)
                     strReadBuffer = serRead()
                     strParseString = "PR VR"
                     blnReadFromBuffer = False
@@ -126,18 +118,15 @@ Partial Public Class frmMain
                         ' A bare CR and a buffer clear separate the party attempt from the
                         ' checksum attempt.
                         serWrite(Chr(13))
-                        intJunkInteger = 150
-                        msDelay(intJunkInteger)
+                        msDelay(150)
                         Garbage = serRead() 'Clear buffer
-                        intJunkInteger = 50
-                        msDelay(intJunkInteger)
+                        msDelay(50)
 
                         blnCKenb = True : blnParty = False : iMsgTerm = 13
                         txtDefaults.Text = "Testing Check-sum mode. Baud: " & lBaud.ToString
                         'Try Check sum mode
                         serWrite("PR VR" & Chr(iMsgTerm))
-                        intJunkInteger = 150
-                        msDelay(intJunkInteger)
+                        msDelay(150)
                         strReadBuffer = serRead()
                         strParseString = "PR VR"
                         blnReadFromBuffer = False
@@ -151,17 +140,14 @@ Partial Public Class frmMain
                             ' CR LF and a buffer clear come before the last mode is tried at this
                             ' baud.
                             serWrite(vbCrLf)
-                            intJunkInteger = 150
-                            msDelay(intJunkInteger)
+                            msDelay(150)
                             Garbage = serRead() 'Clear buffer
-                            intJunkInteger = 50
-                            msDelay(intJunkInteger)
+                            msDelay(50)
 
                             txtDefaults.Text = "Testing Check-sum and Party modes. Baud: " & lBaud.ToString
                             strDN = "*"
                             serWrite("PR VR" & Chr(iMsgTerm))
-                            intJunkInteger = 150
-                            msDelay(intJunkInteger)
+                            msDelay(150)
                             strReadBuffer = serRead()
                             strParseString = "PR VR"
                             blnReadFromBuffer = False
@@ -185,8 +171,7 @@ Partial Public Class frmMain
             If nCount < 6 Then
                 ' The error register is cleared before everything is read back.
                 serWrite("ER=0" & Chr(iMsgTerm))
-                intJunkInteger = 150
-                msDelay(intJunkInteger)
+                msDelay(150)
 
                 'Read everything back
                 cmdRecall_Click(0, e)
@@ -295,10 +280,8 @@ Partial Public Class frmMain
                         txtDefaults.Text = ""
                         Previous() 'Save old settings on routine
                         serWrite("S" & Chr(iMsgTerm))
-                        Dim intJunkInteger As Integer
-                        intJunkInteger = 1000
                         ' 1 s is given after "S" before the read-back.
-                        msDelay(intJunkInteger)
+                        msDelay(1000)
 
                         ' txtDefaults is captured before cmdRecall_Click so the list of changed
                         ' mnemonics survives the read-back, then it is put back.
@@ -373,16 +356,13 @@ Partial Public Class frmMain
 
         ' clrVerifyCOL is black only for the duration of this write and is left blue afterwards.
         clrVerifyCOL = Color.Black
-        Dim intJunkInteger As Integer
 
         'Reflash
         If iEM = 1 Or iEM = 2 Then blnThingAvailable = False Else blnThingAvailable = True
         serWrite("ER=0" & Chr(iMsgTerm))
-        intJunkInteger = 150
-        msDelay(intJunkInteger)
+        msDelay(150)
         serWrite("SL " & Format(intSLnew) & Chr(iMsgTerm))
-        intJunkInteger = 150
-        msDelay(intJunkInteger)
+        msDelay(150)
         txtSL.ForeColor = VerifyWrite("SL ", blnThingAvailable)
         If txtSL.ForeColor = Color.Black Then intSL = intSLnew
         ' The button stays disabled until something else enables it again.
@@ -449,16 +429,12 @@ Partial Public Class frmMain
     Private Sub cmdERreset_Click(sender As Object, e As EventArgs) Handles cmdERreset.Click
         Try
             serWrite("ER=0" & Chr(iMsgTerm))
-            Dim intJunkInteger As Integer
-            intJunkInteger = 150
-            msDelay(intJunkInteger)
+            msDelay(150)
             Garbage = serRead() 'Dump everything in buffer?
-            intJunkInteger = 50
-            msDelay(intJunkInteger)
+            msDelay(50)
 
             serWrite("PR ER" & Chr(iMsgTerm))
-            intJunkInteger = 150
-            msDelay(intJunkInteger)
+            msDelay(150)
             txtER.Text = SendToScript(serRead, "PR ER", False, False)
             ' Val of a non-numeric reply is 0, so the tooltip then shows entry 0 of
             ' strErrCodearray.
@@ -535,20 +511,15 @@ Partial Public Class frmMain
             ' 6 is the Yes result of MsgBox.
             If intPress = 6 Then
                 cmdRecall.Enabled = False
-                Dim intJunkInteger As Int32
-                intJunkInteger = 1000
-                msDelay(intJunkInteger) 'Delay 1 second 
+                msDelay(1000) 'Delay 1 second 
                 serWrite("FD" & Chr(iMsgTerm))
-                intJunkInteger = 2000
-                msDelay(intJunkInteger) 'Delay 2 second 
+                msDelay(2000) 'Delay 2 second 
                 Garbage = serRead() 'Clear buffer
-                intJunkInteger = 50
-                msDelay(intJunkInteger)
+                msDelay(50)
 
                 ' This query ends with the current message terminator.
                 serWrite("PR ER" & Chr(iMsgTerm))
-                intJunkInteger = 150
-                msDelay(intJunkInteger)
+                msDelay(150)
                 ' On "72" the handler returns without reading back, and cmdRecall is enabled again.
                 If SendToScript(serRead, "PR ER", False, False) = "72" Then
                     MsgBox("Stop motion before setting factory default.", MsgBoxStyle.Exclamation, "Restore Defaults While in Motion Error")

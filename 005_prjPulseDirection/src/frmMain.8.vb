@@ -229,9 +229,8 @@ SendToScript_Error:
         ' bytes. Example: "PR VR" plus CR with address "1" gives sTemp2 "1PR VR" and 8 bytes
         ' written.
         SerialPort1.Write(Wck_Bt.bVal, 0, Len(sTemp2) + 2)
-        Dim intDelay As Integer = 200
         ' Waits 200 ms after each checksummed write before returning.
-        msDelay(intDelay)
+        msDelay(200)
       Else
         If blnParty = True Then
           ' Without checksum the address goes in front and the message is sent unchanged,
