@@ -508,8 +508,7 @@ Partial Public Class frmMain
                               "       Previous data values will be lost.", _
                               MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.Critical, _
                                "Restore Defaults")
-            ' 6 is the Yes result of MsgBox.
-            If intPress = 6 Then
+            If intPress = vbYes Then
                 cmdRecall.Enabled = False
                 msDelay(1000) 'Delay 1 second 
                 serWrite("FD" & Chr(iMsgTerm))

@@ -698,13 +698,12 @@ Partial Public Class frmMain
 
         Catch ex As Exception
             ' Any exception above lands here, including an out-of-range spin box value, and leaves
-            ' the later fields unrestored. MsgBox returns 1 for OK, and Cancel only closes the
-            ' box.
+            ' the later fields unrestored. Cancel only closes the box.
             intPress = MsgBox("Read mnemonic error." + vbCrLf + _
                              "Click 'OK' below for info or 'Cancel' to exit.", _
                              MsgBoxStyle.Critical + MsgBoxStyle.OkCancel, _
                              "Error -  Check power and communication cabling.")
-            If intPress = 1 Then        'if click OK then
+            If intPress = vbOK Then        'if click OK then
                 MsgBox("        Error Details           " + vbCrLf + vbCrLf + _
                         ex.ToString, MsgBoxStyle.Information, "Info")
 
