@@ -348,7 +348,7 @@ Partial Public Class frmMain
     ''' returns black.
     ''' </summary>
     Private Sub cmdSL_Click(sender As Object, e As EventArgs) Handles cmdSL.Click
-        Dim blnThingAvailable As Boolean = True
+        Dim blnEcho As Boolean = True
         If tsslblComStat.Text = "Closed" Then
             MsgBox("COM Port is closed.", MsgBoxStyle.Critical, "Check COM Port!")
             Exit Sub
@@ -358,12 +358,12 @@ Partial Public Class frmMain
         clrVerifyCOL = Color.Black
 
         'Reflash
-        If iEM = 1 Or iEM = 2 Then blnThingAvailable = False Else blnThingAvailable = True
+        If iEM = 1 Or iEM = 2 Then blnEcho = False Else blnEcho = True
         serWrite("ER=0" & Chr(iMsgTerm))
         msDelay(150)
         serWrite("SL " & Format(intSLnew) & Chr(iMsgTerm))
         msDelay(150)
-        txtSL.ForeColor = VerifyWrite("SL ", blnThingAvailable)
+        txtSL.ForeColor = VerifyWrite("SL ", blnEcho)
         If txtSL.ForeColor = Color.Black Then intSL = intSLnew
         ' The button stays disabled until something else enables it again.
         cmdSL.Enabled = False
