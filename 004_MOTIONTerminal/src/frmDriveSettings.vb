@@ -257,7 +257,7 @@ Partial Public Class frmDriveSettings
         DS_BColor = BColor
 
     End Sub
-    Private Sub frmDriveOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDriveSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
         FColor = DS_FColor
         BColor = DS_BColor

@@ -6,7 +6,7 @@ Public Class frmPosTrip
     Dim PgmUV As New USER_VAR
     Dim TripUV As New USER_VAR
 
-    Private Sub frmInpTrip_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPosTrip_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
         '*******************************************************************************************************
         'Center Window on the Active MDI Window

@@ -9,7 +9,7 @@ Public Class frmTimeTrip
     Dim PgmUV As New USER_VAR
     Dim TripUV As New USER_VAR
 
-    Private Sub frmInpTrip_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTimeTrip_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Centers the dialog over the terminal window, e.g. width 800 and dialog width 200 give a
         ' left offset of (800 - 200) / 2 = 300.
         With frmVELLENOTerminal    'Center dialogbox in IMT screen

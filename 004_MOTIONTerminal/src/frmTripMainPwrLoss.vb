@@ -3,7 +3,7 @@ Public Class frmTripMainPwrLoss
     Private PgmUV As New USER_VAR        'Store program label data here
     Private TripUV As New USER_VAR
 
-    Private Sub frmCaptureTrip_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmTripMainPwrLoss_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Parent As Form = frmVELLENOTerminal
         ' This centres the form on the terminal. For example, a parent 800 wide and a form 200
         ' wide gives Left = Parent.Left + 300.

@@ -23,7 +23,7 @@ Public Class frmTripOnASStat
 
 #Region "Form Events"
 
-    Private Sub frmCaptureTrip_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmTripOnASStat_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         With frmVELLENOTerminal
             Me.Left = .Left + (.Width - Me.Width) / 2
             Me.Top = .Top + (.Height - Me.Height) / 2
