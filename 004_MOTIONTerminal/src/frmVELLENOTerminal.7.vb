@@ -269,7 +269,7 @@ Partial Public Class frmVELLENOTerminal
         ReturnFocusToActiveWindow()
     End Sub
 
-    Private Sub btnConfigOputputs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConfigOutputs.Click
+    Private Sub btnConfigOutputs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConfigOutputs.Click
         frmConfigOutput.ShowDialog(Me)
         ReturnFocusToActiveWindow()
     End Sub

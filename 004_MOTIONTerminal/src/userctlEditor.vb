@@ -1084,7 +1084,7 @@ Found_It:
         End If
     End Sub
 
-    Private Sub tssDevice_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsslDevice.DoubleClick
+    Private Sub tsslDevice_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsslDevice.DoubleClick
         Get_Set_Editor_Settings()
     End Sub
 
