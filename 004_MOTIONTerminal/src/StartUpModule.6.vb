@@ -7,7 +7,7 @@ Partial Module StartUpModule
     Friend Function iLoad_ECs(ByVal strFileName As String, _
                               ByRef ECs() As ErrCode) As Integer
         Const Com As String = ","
-        Dim iECount As Integer = 0, iECt As Integer = 0
+        Dim iECt As Integer = 0
         Dim strElement() As String
 
         If My.Computer.FileSystem.FileExists(strFileName) Then
@@ -33,13 +33,12 @@ Partial Module StartUpModule
                 End While
             End Using
         End If
-        iECount = iECt
-        Return iECount
+        Return iECt
     End Function
 
     Friend Function iLoad_TYPs(ByVal strFileName As String, _
                               ByRef TYPs() As String) As Integer
-        Dim nFile As Integer, iC As Integer = 0, ikt As Integer = 0
+        Dim nFile As Integer, iC As Integer = 0
 
         If My.Computer.FileSystem.FileExists(strFileName) Then
             nFile = FreeFile()
@@ -54,8 +53,7 @@ Partial Module StartUpModule
             FileClose(nFile)
         End If
 
-        ikt = iC
-        Return ikt
+        Return iC
     End Function
 
     ''' <summary>

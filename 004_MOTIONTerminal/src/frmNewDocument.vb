@@ -84,7 +84,6 @@ Public Class frmNewDocument
         Dim bNameExists As Boolean
         Dim strDocName As String = ""
         Dim iCt, iProg As Integer
-        Dim strAns As String = ""
         ' increment the current program count
         iProg = iDoc_Ct + 1
         ' Rescan every open document after each bump so the name returned matches none of them.
@@ -102,7 +101,6 @@ Public Class frmNewDocument
                 End If
             Next
         Loop Until bNameExists = True
-        strAns = strDocName
-        Return strAns
+        Return strDocName
     End Function
 End Class

@@ -278,7 +278,6 @@ Partial Public Class frmVELLENOTerminal
         ' Tries numbers from iDoc_Ct + 1 upward until no terminal has the name. E.g. with iDoc_Ct
         ' = 2 and Terminal3 taken, it returns Terminal4.
         iCount = iDoc_Ct + 1
-        Dim strName As String = ""
         Do
             bFound = True
             str = "Terminal" & Format(iCount, "")
@@ -290,9 +289,7 @@ Partial Public Class frmVELLENOTerminal
                 End If
             Next ctr
         Loop While Not bFound
-        strName = str
-
-        Return strName
+        Return str
     End Function
     Private Sub AddNewTermWin(ByVal iCt As Integer, ByVal strName As String)
         Dim iHt As Integer
