@@ -1600,7 +1600,6 @@ WriteDisp_Error:
     Private Function ConvertColor(ByVal _color As Integer) As Drawing.Color
 
         Dim iColors(2) As Integer
-        Dim _new_color As Drawing.Color
         Select Case _color
             Case 0
                 ' vbBlack = &H0&
@@ -1686,9 +1685,7 @@ WriteDisp_Error:
                 iColors(1) = 255
                 iColors(2) = 255
         End Select
-        _new_color = Drawing.Color.FromArgb(iColors(2), iColors(1), iColors(0))
-
-        Return _new_color
+        Return Drawing.Color.FromArgb(iColors(2), iColors(1), iColors(0))
 
 
     End Function
