@@ -1078,10 +1078,10 @@ Public Class SerComm
                     Select Case lLastChar
                         Case 0 ' null characer
                             strX = ""
-                        Case 7 ' bell character
+                        Case BEL ' bell character
                             Beep()
                             strX = ""
-                        Case 8 ' Backspace
+                        Case BCKSPC ' Backspace
                             ' The character before the caret is removed at once through the RTF
                             ' selection, not buffered like printable text.
                             InsertChars()
@@ -1091,7 +1091,7 @@ Public Class SerComm
 
                             strX = ""
 
-                        Case 9 ' tab
+                        Case TABCHR ' tab
                             ' Spaces fill up to the next multiple of TabSize, counted from the
                             ' start of the text. Caret 5 with tab size 4 gives 5 Mod 4 = 1, so 3
                             ' spaces. TabSize is 0 until set, and Mod 0 raises an error that the
@@ -1100,14 +1100,14 @@ Public Class SerComm
                             iTempVal = (.SelectionStart - iLastCol) Mod iTabSize
                             .SelectedText = Space(iTabSize - iTempVal)
                             strX = ""
-                        Case 12 ' form feed
+                        Case FORMFEED ' form feed
                         ' The LF itself is never inserted. Line breaks come from CR, which falls
                         ' to Case Else and is printed. When the box holds ScrollRows lines or
                         ' more, the first line is removed and the caret moves back by its length.
                         ' With a 20-character first line and the caret at 500, k is 20 and the
                         ' caret moves to 480. ScrollRows is 0 until it is set, and while it is 0
                         ' the trimming runs on every line feed.
-                        Case 10 ' Line feed 
+                        Case LF ' Line feed 
 
                             strX = ""
                             If .Lines.Length >= iScrollRows Then
@@ -1122,7 +1122,7 @@ Public Class SerComm
                             .ScrollToCaret()
                         ' ESC drops any unfinished command and starts a new one. strESC_Cmd keeps
                         ' the ESC itself, so after ESC [ the parameters start at character 3.
-                        Case 27 ' Escape initiates a Terminal Screen Control Command
+                        Case ESCCHR ' Escape initiates a Terminal Screen Control Command
                             InsertChars()
                             bESC_Seq = True
                             bESC_Rdy = False
@@ -1464,7 +1464,7 @@ Public Class SerComm
                                 strX = ""
 
                             End If
-                        Case 13 ' A lone CR is no line break in Mono's box: a LF is, here and in Windows'.
+                        Case CR ' A lone CR is no line break in Mono's box: a LF is, here and in Windows'.
                             strX = vbLf
                         ' Any other character closes an open sequence. The collected command is
                         ' not printed, but the character itself is printed as text.
