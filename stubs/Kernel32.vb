@@ -103,14 +103,14 @@ Module Kernel32
         Return WritePrivateProfileString(lpSectionName, lpKeyName, lpString, lpFileName)
     End Function
 
-    ''' <summary>Replaces the section's keys with the null-separated "key=value" pairs of lpKeyName (none when Nothing).</summary>
-    Function WritePrivateProfileSectionU(ByVal lpSectionName As String, ByVal lpKeyName As String, ByVal lpFileName As String) As Integer
+    ''' <summary>Replaces the section's keys with the null-separated "key=value" pairs of lpString (none when Nothing).</summary>
+    Function WritePrivateProfileSectionU(ByVal lpSectionName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
         Dim lines As List(Of String) = ReadLines(lpFileName)
         Dim iEnd As Integer
         Dim iStart As Integer = FindSection(lines, lpSectionName, iEnd)
         If iStart >= 0 Then lines.RemoveRange(iStart, iEnd - iStart) Else iStart = lines.Count
         Dim pairs As New List(Of String) From {"[" & lpSectionName & "]"}
-        If lpKeyName IsNot Nothing Then pairs.AddRange(lpKeyName.Split(New Char() {vbNullChar}, StringSplitOptions.RemoveEmptyEntries))
+        If lpString IsNot Nothing Then pairs.AddRange(lpString.Split(New Char() {vbNullChar}, StringSplitOptions.RemoveEmptyEntries))
         lines.InsertRange(iStart, pairs)
         File.WriteAllLines(lpFileName, lines)
         Return 1
