@@ -39,7 +39,7 @@ Partial Module INI_Routines
                                           KeyName, _
                                           iDefault, _
                                           strIniFileName)
-        Return CInt(iRtnValue)
+        Return iRtnValue
 
 
     End Function
@@ -49,7 +49,6 @@ Partial Module INI_Routines
                        ByVal lDefault As Long) As Long
 
         Dim iRtnValue As Int32
-        Dim ByteArray(100) As Byte
         iRtnValue = GetPrivateProfileIntU(SectionName, _
                                           KeyName, _
                                           CInt(lDefault), _
