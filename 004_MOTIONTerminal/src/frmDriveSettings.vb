@@ -65,8 +65,6 @@ Partial Public Class frmDriveSettings
     Private Sub FillControls()
         ' Purpose:  Fill the options scrool box with the option switches and labels.
         '           Create all dynamic controls at run time.
-        Dim liCckbs As Integer
-        Dim liCtxts As Integer
         Dim oCkb As CheckBox
         Dim oTxtUC As TextBox
         Dim oTxtC As TextBox
@@ -841,7 +839,6 @@ Partial Public Class frmDriveSettings
         Dim j As Integer
         Dim iFound As Integer
         Dim k As Integer
-        Dim iIncr As Integer
         Dim strOption As String = ""
         ' iTemp(iOpCt) declares iOpCt + 1 elements, one more than the loop fills.
         Dim iTemp(iOpCt) As Integer

@@ -360,7 +360,6 @@ Partial Public Class frmVELLENOTerminal
 
     ' If this is a communications window, determine where to upload the file to
     Friend Function Find_SrcDst_Ptr(ByVal strWin As String) As ACTIVEWIN
-        Dim strTemp As String
         Dim Win_Ptr As Integer
         Dim chPos As Integer
         Dim strName As String

@@ -476,7 +476,6 @@ FillFileHistoryErr:
    End Sub
 
    Friend Sub AddWindowList()
-      Dim I As Integer
       Dim tsmiCurrent As ToolStripMenuItem
       Dim bFirstFound As Boolean
       Dim iIndex As Integer

@@ -875,7 +875,6 @@ Public Class userctlTerminal
         'Process each character for control codes and CR/LF issues on screen'
         Dim iBreakdownLine(1) As Byte 'divides the bytArray into characters to be tested'
         Dim lCt As Long
-        Dim lDisplay As Long
         Try
             lCt = 0
             Write_RX("•")
@@ -949,10 +948,9 @@ Public Class userctlTerminal
     End Sub
     '****             Process_Received_Data()	         ****
     Private Sub Process_Received_Data(ByRef bytComm() As Byte)
-        Dim iCt, iCtA As Integer
+        Dim iCt As Integer
         Dim lCount As Long
         Dim lIBufferCt As Long
-        Dim bMsg As Boolean
         Try
             ' ReMap appends every chunk to strReMap_Response because that reply can arrive in
             ' several pieces. RunPgm keeps only the latest chunk. Terminal shows and captures the
