@@ -355,7 +355,7 @@ Partial Public Class frmDriveSettings
         Dim l As Integer
         Dim i As Integer
         Dim Start As Integer
-        Dim Stop_Renamed As Integer
+        Dim Finish As Integer
         Dim strResponse As String = "" ' Response from drive for map.
         Try
 
@@ -414,17 +414,17 @@ Partial Public Class frmDriveSettings
                 NT(iComCt).CTLt.Send_To_Comm("ft=0" & vbCr, True)
                 strOptions = Mid(strResponse, i + 2, l - i)
                 Start = 1
-                Stop_Renamed = InStr(Start, strOptions, ", ", CompareMethod.Binary)
+                Finish = InStr(Start, strOptions, ", ", CompareMethod.Binary)
                 ' ReDim Preserve sizes iOption to iOpCt words and keeps the earlier value in any
                 ' word the reply does not fill.
                 ReDim Preserve iOption(iOpCt - 1)
                 For i = 0 To iOpCt - 1
                     ' Words are split on ", ". Once no separator remains, the rest of the line
                     ' becomes the next word and the loop ends.
-                    iOption(i) = Mid(strOptions, Start, Stop_Renamed - Start)
-                    Start = Stop_Renamed + 2
-                    Stop_Renamed = InStr(Start, strOptions, ", ", CompareMethod.Binary)
-                    If Stop_Renamed = 0 Then
+                    iOption(i) = Mid(strOptions, Start, Finish - Start)
+                    Start = Finish + 2
+                    Finish = InStr(Start, strOptions, ", ", CompareMethod.Binary)
+                    If Finish = 0 Then
                         iOption(i + 1) = Mid(strOptions, Start)
                         Exit For
                     End If
