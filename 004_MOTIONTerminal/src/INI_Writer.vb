@@ -32,7 +32,7 @@ Partial Module INI_Routines
         WriteIniString(strSecName, "MaxFileHistoryCt", CStr(iSEMTerm_Max_FileHistory))
         WriteIniString(strSecName, "FileHistoryCt", CStr(iFile_History_Ct))
         WriteIniString(strSecName, "RememberDir", CStr(iRemDirectory))
-        WriteIniString(strSecName, "LastDir", CStr(strLastDirectory))
+        WriteIniString(strSecName, "LastDir", strLastDirectory)
         WriteIniString(strSecName, "DocCt", CStr(iDoc_Ct))
         WriteIniString(strSecName, "CommCt", CStr(iComm_Ct))
         WriteIniString(strSecName, "ShowBaudChange", CStr(CInt(bShowBaudChange)))

@@ -197,7 +197,7 @@ Partial Public Class frmMotionAnalyzer
 
                 dYnValue = flastAxisValue
                 'ACCEL START UP RAMP
-                For iLineCt = 0 To CInt(255)
+                For iLineCt = 0 To 255
                     dYnValue += dDA
                     '************** CALCULATE THEN SAVE TO ARRAY ****************************
                     If bFircstVGreaterthanI = False Then
@@ -279,7 +279,7 @@ Partial Public Class frmMotionAnalyzer
 
                 dYnValue = flastAxisValue
                 StartUpModule.iADPtr = 0
-                For iLineCt = 0 To CInt(255)
+                For iLineCt = 0 To 255
                     dYnValue += dDA
                     If bFircstVGreaterthanI = False Then
                         '******** If accelerating use values from A table *******
@@ -333,7 +333,7 @@ Partial Public Class frmMotionAnalyzer
 
                 StartUpModule.iADPtr = 0
                 'Accel
-                For iLineCt = 0 To CInt(255)
+                For iLineCt = 0 To 255
                     If bFircstVGreaterthanI = False Then
                         '******** If accelerating use values from A table *******
                         dYnValue += (dVCalc * dAA) + (StartUpModule.iATable(StartUpModule.iADPtr) * System.Math.Pow(dAA, 2)) / 2
@@ -523,7 +523,7 @@ Partial Public Class frmMotionAnalyzer
 
         With chrtMotion
             'Reset Chart
-            For iSeries = 0 To CInt(2)
+            For iSeries = 0 To 2
                 .Series(iSeries).Points.Clear()
                 .Series(iSeries).ToolTip = "#VAL : #VALX"
             Next iSeries
