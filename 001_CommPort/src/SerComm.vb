@@ -189,9 +189,7 @@ Public Class SerComm
      <System.ComponentModel.DefaultValue(1)> _
     Public Property Appearance() As Boolean
         Get
-            ' Shifting by 0 yields the enum value. None (0) reads as False; FixedSingle and
-            ' Fixed3D read as True.
-            Return rtfTerm.BorderStyle >> 0
+            Return rtfTerm.BorderStyle <> BorderStyle.None
 
         End Get
         Set(ByVal value As Boolean)
