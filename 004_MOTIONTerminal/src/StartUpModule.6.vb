@@ -113,6 +113,17 @@ Partial Module StartUpModule
         End If
     End Sub
 
+    ''' <summary>
+    ''' Converts numeric text to a Long as CLng does, giving 0 when it is beyond the Long range.
+    ''' </summary>
+    Friend Function lTextToLong(ByVal strText As String) As Long
+        Try
+            Return CLng(strText)
+        Catch ex As OverflowException
+            Return 0
+        End Try
+    End Function
+
     Friend Sub FillWVars(ByRef cboVar As ComboBox, ByVal iDevice As Integer)
         Dim DWVars(0) As MCode_VAR
         Select Case iDevice

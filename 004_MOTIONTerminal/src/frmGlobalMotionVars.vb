@@ -42,17 +42,6 @@ Public Class frmGlobalMotionVars
     ''' </summary>
     Dim iChanged As Integer = 0
 
-    ''' <summary>
-    ''' Converts numeric text to a Long as CLng does, giving 0 when it is beyond the Long range.
-    ''' </summary>
-    Private Function lTextToLong(ByVal strText As String) As Long
-        Try
-            Return CLng(strText)
-        Catch ex As OverflowException
-            Return 0
-        End Try
-    End Function
-
     Private Sub frmGlobalMotionVars_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Load the form controls with the Global Variables
         ' Start with the local memory

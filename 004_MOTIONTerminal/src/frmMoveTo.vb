@@ -44,17 +44,6 @@ Public Class frmMoveTo
     ''' </summary>
     Private iChanged As Integer = 0
 
-    ''' <summary>
-    ''' Converts numeric text to a Long as CLng does, giving 0 when it is beyond the Long range.
-    ''' </summary>
-    Private Function lTextToLong(ByVal strText As String) As Long
-        Try
-            Return CLng(strText)
-        Catch ex As OverflowException
-            Return 0
-        End Try
-    End Function
-
     Private Sub EnableControls(ByVal bEnable As Boolean)
         nudRunCurrent.Enabled = bEnable
         nudHoldCurrent.Enabled = bEnable

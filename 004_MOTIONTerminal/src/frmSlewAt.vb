@@ -40,17 +40,6 @@ Public Class frmSlewAt
     ''' </summary>
     Dim iChanged As Integer = 0
 
-    ''' <summary>
-    ''' Converts numeric text to a Long as CType does, giving 0 when it is beyond the Long range.
-    ''' </summary>
-    Private Function lTextToLong(ByVal strText As String) As Long
-        Try
-            Return CType(strText, Long)
-        Catch ex As OverflowException
-            Return 0
-        End Try
-    End Function
-
 
     ''' <summary>
     ''' Label, comments and slew velocity are not touched and stay editable either way.
