@@ -376,29 +376,18 @@ Public Class EthernetConfigTests
 
     ' E16: with the drive answering only (EM=2), the remap reads the drive's settings, turns the
     ' encoder fault tolerance off, finds the encoder counts in PR R1, reports success and writes
-    ' the settings it read back (EE).
+    ' the settings it read back (EE, and MS, which it turns to 256 for the motion).
     <Fact>
     Public Sub EncoderRemapReportsTheResultOfTheDrivesAnswers()
         Connect("503", modEthernet.TABSEM_IDX)
         TypeLine("EM=2")
         TypeLine("EE=4")
+        TypeLine("MS=64")
         Dim boxes As List(Of String) = Answering(AddressOf Main.mnuLMDremap.PerformClick, "OK")
         Assert.Equal("Encoder Remap Utility: Successfully remapped!", boxes.Last())
         Main.cmdClearText.PerformClick()
         TypeLine("PR EE")
         Assert.True(WaitFor(Function() Main.rtxtComWin.Text = "4" & vbLf), Main.rtxtComWin.Text)
-        TypeLine("EM=0")
-    End Sub
-
-    ' E16: the remap turns the microstep resolution to 256 for the motion and sets the drive's own
-    ' (MS) back afterwards.
-    <Fact>
-    Public Sub EncoderRemapRestoresTheMicrosteps()
-        Connect("503", modEthernet.TABSEM_IDX)
-        TypeLine("EM=2")
-        TypeLine("MS=64")
-        Dim boxes As List(Of String) = Answering(AddressOf Main.mnuLMDremap.PerformClick, "OK")
-        Assert.Equal("Encoder Remap Utility: Successfully remapped!", boxes.Last())
         Main.cmdClearText.PerformClick()
         TypeLine("PR MS")
         Assert.True(WaitFor(Function() Main.rtxtComWin.Text = "64" & vbLf), Main.rtxtComWin.Text)
