@@ -46,12 +46,20 @@ Public Module StandIns
         Application.DoEvents()
     End Sub
 
+    ''' <summary>
+    ''' A 004 terminal settings dialog shown and done loading: its Load pumps messages (it closes the
+    ''' port), so a timer can find it visible before Load has set the controls it reads on OK.
+    ''' </summary>
+    Public Function SettingsLoaded(d As MOTION_Terminal.frmCommSettings) As Boolean
+        Return d.Visible AndAlso Not CBool(GetType(MOTION_Terminal.frmCommSettings).GetField("bLoading", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(d))
+    End Function
+
     ''' <summary>Opens a 004 terminal's settings from its status bar and chooses the port there (OK).</summary>
     Public Sub ChooseTerminalPort(t As MOTION_Terminal.userctlTerminal, port As String)
         Dim answer As New Timer With {.Interval = 200}
         AddHandler answer.Tick, Sub()
                                     Dim d As MOTION_Terminal.frmCommSettings = MOTION_Terminal.My.MyProject.Forms.frmCommSettings
-                                    If d.Visible Then
+                                    If SettingsLoaded(d) Then
                                         answer.Stop()
                                         d.cboPort.SelectedItem = port
                                         d.btnOK.PerformClick()

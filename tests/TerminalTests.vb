@@ -104,7 +104,7 @@ Public Class TerminalTests
         Dim answer As New Timer With {.Interval = 200}
         AddHandler answer.Tick, Sub()
                                     Dim d As MT.frmCommSettings = MT.My.MyProject.Forms.frmCommSettings
-                                    If d.Visible Then
+                                    If SettingsLoaded(d) Then
                                         answer.Stop()
                                         change(d)
                                         d.btnOK.PerformClick()
