@@ -87,7 +87,7 @@ Public Class SerComm
     Private utf8 As New UTF8Encoding
     Private ascii As New ASCIIEncoding
     Private strScrollText As String
-    Private iScrollRows As Integer
+    Private iScrollRows As Integer = 5000
     Private _bTerminalVisible As Boolean
     Private strPortName As String
     Private iSerPort As Integer
@@ -306,7 +306,7 @@ Public Class SerComm
 
         End Get
         Set(ByVal value As Long)
-            TP.RowNo = ReadPos(False)
+            TP.RowNo = ReadPos(True)
             TP.ColNo = CInt(value)
             SetCursor(TP)
         End Set
@@ -672,8 +672,8 @@ Public Class SerComm
             Return iScrollRows
         End Get
         Set(ByVal value As Integer)
-            ' Values outside 10 to 5000 are ignored, and the field stays 0 until a valid value is
-            ' set.
+            ' Values outside 10 to 5000 are ignored, and the field keeps its default, 5000, until a
+            ' valid value is set.
             If value <= 5000 And value >= 10 Then iScrollRows = value
         End Set
     End Property
@@ -1103,8 +1103,7 @@ Public Class SerComm
                         ' to Case Else and is printed. When the box holds ScrollRows lines or
                         ' more, the first line is removed and the caret moves back by its length.
                         ' With a 20-character first line and the caret at 500, k is 20 and the
-                        ' caret moves to 480. ScrollRows is 0 until it is set, and while it is 0
-                        ' the trimming runs on every line feed.
+                        ' caret moves to 480. ScrollRows is 5000 until it is set.
                         Case LF ' Line feed 
 
                             strX = ""
