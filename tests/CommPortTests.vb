@@ -170,4 +170,17 @@ Public Class CommPortTests
         Assert.Equal("X=5" & vbCrLf & ">", Encoding.ASCII.GetString(Term.Input))
         Term.PortOpen = False
     End Sub
+
+    ' C3: with ScrollRows at its default a line feed keeps the lines; CursorRow and CursorColumn
+    ' place the next text at that row and column.
+    <Fact>
+    Public Sub KeepsLinesAtTheDefaultScrollRowsAndMovesToTheCursorSet()
+        Term.TerminalVisible = True
+        Assert.Equal(0, Boxes(Sub() Show("one" & vbCr & "two" & vbLf)))
+        Assert.Equal("one" & vbLf & "two", Lines(Term.ctlText))
+        Term.CursorRow = 1
+        Term.CursorColumn = 2
+        Show("X")
+        Assert.Equal("one" & vbLf & "twXo", Lines(Term.ctlText))
+    End Sub
 End Class
