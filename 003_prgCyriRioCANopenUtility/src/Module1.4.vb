@@ -69,7 +69,7 @@ Partial Module Module1
 
         For i = 4 To 7
             DATA(i) = Test And &HFF
-            Test = Test / 256
+            Test = Test \ 256
         Next i
 
         ' &H21 starts a segmented transfer, with the text length little-endian in bytes 4-7.
