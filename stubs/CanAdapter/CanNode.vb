@@ -4,7 +4,8 @@
 ' aborts unknown objects, and moves 6041h through the CiA 402 states on 6040h writes;
 ' with operation enabled, a rising controlword bit 4 moves 6064h to the set-point (607Ah), or homes
 ' it in mode 6 (at minus 607Ch, the encoder count 5231h a 25th of it). A firmware upgrade is an
-' S-record text downloaded (segmented) to 1F50h.1; 1F51h.1 = 1 starts it: good records make their
+' S-record text downloaded (segmented) to 1F50h.1 (a download whose length differs from the size
+' it announced is aborted, 06070010h, and not kept); 1F51h.1 = 1 starts it: good records make their
 ' S0 header the application version (100Ah), bad ones are refused.
 ' It sends nothing unprompted. Settings (environment): CANNODE_BAUD in kbit/s (default 250),
 ' CANNODE_ID in hex (default 41), CANNODE_INPUTS in hex (60FDh, default 0), CANNODE_LOG a file
@@ -30,6 +31,7 @@ Public Class CanNode
     Private Upload As Byte()
     Private Download As List(Of Byte)
     Private DownloadKey As Integer
+    Private DownloadSize As Long
     Private UploadAt As Integer
 
     Public Sub New()
@@ -155,6 +157,7 @@ Public Class CanNode
                 If Download Is Nothing Then Return Abort(r, &H5040001)
                 Download.AddRange(d.Skip(1).Take(7 - ((d(0) >> 1) And 7)))
                 If (d(0) And 1) <> 0 Then
+                    If DownloadSize >= 0 AndAlso Download.Count <> DownloadSize Then Download = Nothing : Return Abort(r, &H6070010)
                     Dict(DownloadKey).Text = Text.Encoding.ASCII.GetString(Download.ToArray())
                     Download = Nothing
                 End If
@@ -163,6 +166,7 @@ Public Class CanNode
                 If (d(0) And 2) = 0 AndAlso Dict.TryGetValue(key, e) AndAlso e.Size = 0 Then
                     Download = New List(Of Byte)
                     DownloadKey = key
+                    DownloadSize = If((d(0) And 1) <> 0, BitConverter.ToUInt32(d, 4), -1)   ' the size it announces
                     r(0) = &H60
                     Return r
                 End If
