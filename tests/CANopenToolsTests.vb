@@ -186,6 +186,28 @@ Public Class CANopenToolsTests
         Assert.Equal(good, Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form3.txtFile.Text)
     End Sub
 
+    ' N12: a firmware file of 129 to 255 characters (here 174): the download announces its length, and the node keeps it.
+    <Fact>
+    Public Sub N12_FirmwareFileOf174CharactersIsKeptWhole()
+        Open()
+        Simple.Button2.PerformClick()
+        Dim f As Form3 = Global.prgCyriRioCANopenUtility.My.MyProject.Forms.Form3
+        Dim s19 As String = "S008000056352E3530D9" & vbCrLf
+        For Each record As String In {"S10B10000102030405060708C0", "S10B10080102030405060708B8", "S10B10100102030405060708B0",
+                                      "S10B10180102030405060708A8", "S10B10200102030405060708A0"}
+            s19 &= record & vbCrLf
+        Next
+        s19 &= "S9031000EC" & vbCrLf
+        Assert.Equal(174, s19.Length)
+        Dim firmware As String = Path.Combine(Path.GetTempPath(), "CAN_MDI_V5.50.velleno")
+        File.WriteAllText(firmware, s19)
+        f.txtFile.Text = firmware
+        f.cmdUpgrade.PerformClick()
+        Assert.EndsWith("Application version: V5.50" & vbCrLf, f.txtStatus.Text)
+        Assert.Equal(s19, Node(&H1F50, 1).Text)
+        f.Close()
+    End Sub
+
     ' N12: the firmware window, closed and opened again, shows the file it was closed with, and keeps it.
     <Fact>
     Public Sub N12_FirmwareWindowOpenedAgainShowsTheKeptFile()
