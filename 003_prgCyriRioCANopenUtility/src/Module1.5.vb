@@ -62,7 +62,7 @@ Partial Module Module1
                   Idx6040ControlWord = Read_Index(&H6040, 0, True) And &HFFF8 Or &H6
                   Write_Index(&H6040, 0, Idx6040ControlWord, 2)
                   Idx6041StatusWord = Read_Index(&H6041, 0, True)
-                  Display_Results(Verify_Value(&H23, Idx6041StatusWord, &H6F), glbMyActualMsg)
+                  Display_Results(Verify_Value(&H21, Idx6041StatusWord, &H6F), glbMyActualMsg)
                Case &H27 ''restart_reqd" IDX&H6041 = operation enabled state
                   Idx6040ControlWord = Read_Index(&H6040, 0, True) And &HFFF0 Or &H7
                   Write_Index(&H6040, 0, Idx6040ControlWord, 2)
