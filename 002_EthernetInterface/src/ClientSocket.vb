@@ -447,6 +447,10 @@ GetFrvr:
                         l_port = iLocalTXport
                     End If
 
+                    ' A reply that sent nothing leaves udpRX2 closed (or never bound), so there is no
+                    ' transfer to follow: the server waits for the next request on port 69 again.
+                    If udpRX2.Client Is Nothing OrElse Not udpRX2.Client.IsBound Then ListenUDP() : Exit Sub
+
                     ' UdpClient.Receive overwrites its endpoint argument with the sender, so the
                     ' address and port set here filter nothing.
                     Dim EP68 As IPEndPoint = New IPEndPoint(IPAddress.Parse("192.168.33.1"), l_port) 'Rcv 504
