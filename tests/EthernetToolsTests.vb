@@ -296,6 +296,33 @@ Public Class EthernetToolsTests
         Disconnect()
     End Sub
 
+    ''' <summary>
+    ''' Sends a TFTP request (opcode, file name, "octet") from the unit's stand-in socket to the TFTP
+    ''' server's port 69 and returns the opcode of the server's answer, or -1 when none comes.
+    ''' </summary>
+    Private Function TftpRequest(unit As Net.Sockets.UdpClient, opcode As Byte, name As String) As Integer
+        Dim packet As Byte() = New Byte() {0, opcode}.Concat(Text.Encoding.ASCII.GetBytes(name & Chr(0) & "octet" & Chr(0))).ToArray()
+        unit.Send(packet, packet.Length, New Net.IPEndPoint(Net.IPAddress.Loopback, modEthernet.TFTP_PORT))
+        If Not WaitFor(Function() unit.Available > 0, 3) Then Return -1
+        Dim from As Net.IPEndPoint = Nothing
+        Dim reply As Byte() = unit.Receive(from)
+        Return reply(0) * 256 + reply(1)
+    End Function
+
+    ' E18: the TFTP server answers a read request for a file it does not hold with an error, takes
+    ' a write request (which it does not serve) without answering, and then answers the next read
+    ' request again.
+    <Fact>
+    Public Sub TftpServerAnswersARequestAfterOneItDoesNotServe()
+        Main.mnuTFTPserver.PerformClick()
+        Using unit As New Net.Sockets.UdpClient(New Net.IPEndPoint(Net.IPAddress.Loopback, 0))
+            Assert.Equal(modEthernet.TFTP_ERR, TftpRequest(unit, modEthernet.TFTP_RRQ, "none.S19"))
+            WaitFor(Function() False, 0.5) ' the server listens on port 69 again
+            Assert.Equal(-1, TftpRequest(unit, modEthernet.TFTP_WRQ, "none.S19"))
+            Assert.Equal(modEthernet.TFTP_ERR, TftpRequest(unit, modEthernet.TFTP_RRQ, "none.S19"))
+        End Using
+    End Sub
+
     ' E17: an upgrade file with a damaged line (a data byte changed, its checksum not) is refused
     ' at that line, and the unit keeps its version.
     <Fact>
