@@ -427,7 +427,8 @@ GetFrvr:
         Private Sub Receive_UDP() ' Receive a Connectionless message via Ethernet Port Scheme, Call when expected data is arrival, change from AxWinsock1_DataArrival to Receive_UDP
 
             Dim iB As Integer
-            Dim buf() As Byte
+            ' Stays empty in the discovery branch, which receives nothing and so raises nothing.
+            Dim buf() As Byte = {}
             Dim l_port As Integer
             Try
                 If blnPort69waiting = True Then
