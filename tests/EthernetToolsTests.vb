@@ -323,6 +323,18 @@ Public Class EthernetToolsTests
         End Using
     End Sub
 
+    ' E18: while the server's client also listens for discovery (ListenUDP_Disc), a request it does
+    ' not serve ends that listening without an error box, and the next read request is answered.
+    <Fact>
+    Public Sub TftpServerWithDiscoveryOnAnswersTheNextRequest()
+        Main.mnuTFTPserver.PerformClick()
+        Ethernet_Interface.My.MyProject.Forms.frmTFTP.csTFTP.ListenUDP_Disc()
+        Using unit As New Net.Sockets.UdpClient(New Net.IPEndPoint(Net.IPAddress.Loopback, 0))
+            Assert.Equal(-1, TftpRequest(unit, modEthernet.TFTP_WRQ, "none.S19"))
+            Assert.Equal(modEthernet.TFTP_ERR, TftpRequest(unit, modEthernet.TFTP_RRQ, "none.S19"))
+        End Using
+    End Sub
+
     ' E17: an upgrade file with a damaged line (a data byte changed, its checksum not) is refused
     ' at that line, and the unit keeps its version.
     <Fact>
