@@ -222,6 +222,9 @@ Partial Module modEthernet
                     Sock_Broadcast = Nothing
                 End If
 
+                ' An earlier send's Sock_UDP is bound to the same local endpoint as well.
+                If Sock_UDP IsNot Nothing Then Sock_UDP.Close()
+
                 'reassign to new connectionless in this use connection
                 Sock_UDP = New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
                 Sock_UDP.Bind(l_LocalEP) 'Identify Local Port as number agreed
