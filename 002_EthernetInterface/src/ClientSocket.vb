@@ -252,6 +252,11 @@ Partial Module modEthernet
             Dim bytRs(MAX_RECVBUF - 1) As Byte '' data size
 
             Try
+                ' A socket that Broadcast or an earlier send left is bound to the same local
+                ' endpoint, so it is closed first.
+                If Sock_Broadcast IsNot Nothing Then Sock_Broadcast.Close() : Sock_Broadcast = Nothing
+                If Sock_UDP IsNot Nothing Then Sock_UDP.Close()
+
                 'reassign to new connectionless in this use connection
                 Sock_UDP = New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
                 Sock_UDP.Bind(l_LocalEP) 'Identify Local Port as number agreed
