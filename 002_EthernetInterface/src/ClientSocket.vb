@@ -147,6 +147,9 @@ Partial Module modEthernet
                 ' GetBytes returns a new 10-byte array; the bytS(9) allocation above is not kept.
                 bytS = MyEncoder.GetBytes(StrS)
 
+                ' An earlier broadcast that no unit answered left its socket bound to the same endpoint.
+                If Sock_Broadcast IsNot Nothing Then Sock_Broadcast.Close()
+
                 Sock_Broadcast = New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
                 Sock_Broadcast.EnableBroadcast = True
 
