@@ -155,4 +155,49 @@ Public Class EthernetInterfaceTests
         Assert.Contains("Data(01):0x4;", Main.txtRcvData.Text)
         Disconnect()
     End Sub
+
+    ''' <summary>The UDP sockets of the test's network namespace bound to the local port (from /proc/net/udp).</summary>
+    Private Function UdpSocketsOn(port As Integer) As Integer
+        Return IO.File.ReadAllLines("/proc/net/udp").Skip(1).Count(Function(l) l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)(1).EndsWith(":" & port.ToString("X4")))
+    End Function
+
+    ''' <summary>A ClientSocket that binds its sockets to the fixed local port, as the sends' "number agreed".</summary>
+    Private Function SocketOnPort(port As Integer) As modEthernet.ClientSocket
+        Dim cs As New modEthernet.ClientSocket With {.SynchronizingObject = Main}
+        cs.Bind(New Net.IPEndPoint(Net.IPAddress.Loopback, port))
+        Return cs
+    End Function
+
+    Private ReadOnly Nobody As New Net.IPEndPoint(Net.IPAddress.Loopback, 5029) ' a port nothing answers on
+    Private ReadOnly Request As Byte() = Text.Encoding.ASCII.GetBytes("@VER" & vbCr)
+
+    ' A second connectionless send closes the socket of the first, bound to the same local port.
+    <Fact>
+    Public Sub ConnectionlessSendsLeaveOneSocketOnTheLocalPort()
+        Dim cs As modEthernet.ClientSocket = SocketOnPort(5021)
+        cs.Connectionless_send(Nobody, Request)
+        cs.Connectionless_send(Nobody, Request)
+        Assert.Equal(1, UdpSocketsOn(5021))
+    End Sub
+
+    ' A multicast send closes the socket that a connectionless send or a broadcast left on the local port.
+    <Fact>
+    Public Sub MulticastLeavesOneSocketOnTheLocalPort()
+        Dim cs As modEthernet.ClientSocket = SocketOnPort(5022)
+        cs.Connectionless_send(Nobody, Request)
+        cs.Connectionless_Multicast(Nobody, Request)
+        Assert.Equal(1, UdpSocketsOn(5022))
+        cs.Broadcast(New Net.IPEndPoint(Net.IPAddress.Parse("127.255.255.255"), Nobody.Port))
+        cs.Connectionless_Multicast(Nobody, Request)
+        Assert.Equal(1, UdpSocketsOn(5022))
+    End Sub
+
+    ' A second broadcast, the first unanswered, closes the first one's socket on the local port.
+    <Fact>
+    Public Sub UnansweredBroadcastsLeaveOneSocketOnTheLocalPort()
+        Dim cs As modEthernet.ClientSocket = SocketOnPort(5023)
+        cs.Broadcast(New Net.IPEndPoint(Net.IPAddress.Parse("127.255.255.255"), Nobody.Port))
+        cs.Broadcast(New Net.IPEndPoint(Net.IPAddress.Parse("127.255.255.255"), Nobody.Port))
+        Assert.Equal(1, UdpSocketsOn(5023))
+    End Sub
 End Class
