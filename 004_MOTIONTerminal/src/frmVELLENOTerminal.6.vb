@@ -610,19 +610,13 @@ FillFileHistoryErr:
 
    Private Sub paste_MouseUp(ByVal sender As Object, ByVal e As EventArgs) _
    Handles paste.MouseUp, tsbtnPaste.Click
-      Dim strTerm As String
       If ActiveWindow.Type = WinType.Editor Then
          With CTLe(iActiveDoc)
             .PasteClipboard()
          End With
       Else
-         With NT(iActiveCom).CTLt.vellenoComm
-            If .SelLength > 0 Then
-               System.Windows.Forms.Clipboard.Clear()
-               strTerm = strParseCopy(.SelText)
-               System.Windows.Forms.Clipboard.SetText(strTerm, TextDataFormat.Text)
-            End If
-         End With
+         ' The terminal's own Paste sends the clipboard's text to the port.
+         NT(iActiveCom).CTLt.paste.PerformClick()
       End If
    End Sub
 
