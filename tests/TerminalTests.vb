@@ -404,4 +404,16 @@ Public Class TerminalTests
             MT.ANSI_Win(1).FuncKey(0).Data = before
         End Try
     End Sub
+
+    ' T6: Edit > Paste with the terminal active sends the clipboard's lines to the controller.
+    <Fact>
+    Public Sub PasteIntoTheActiveTerminalSendsTheClipboardsLines()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        t.vellenoComm.rtfTerm.Focus()
+        Assert.True(WaitFor(Function() MT.ActiveWindow.Type = 2 And MT.iActiveCom = 1))
+        Clipboard.SetText("X=6" & vbCrLf & "PR X" & vbCrLf)
+        Raise(f.paste, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.True(WaitFor(Function() Shown(t).Contains("PR X" & vbLf & "6" & vbLf)), Shown(t))
+    End Sub
 End Class
