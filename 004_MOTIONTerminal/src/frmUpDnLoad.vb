@@ -713,7 +713,7 @@ LoadErr:
                             If chkVariables.Checked = True Then
                                 If iVarLoc < 0 Then
                                     iResp = MDMsgBox("Did not find requested Data Type:" & Chr(13) & Chr(10) & "('[VARIABLES])" & Chr(13) & Chr(10) & "Continue with Download?", MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical, "Downloading", False, "")
-                                    If iResp = MsgBoxResult.Ok Then bVPassed = True Else bVPassed = False
+                                    If iResp = MsgBoxResult.Ok Then bVPassed = True Else bVPassed = False : bAbort = True
                                 Else
                                     bVPassed = False
                                 End If
@@ -721,17 +721,16 @@ LoadErr:
                             If chkPrograms.Checked = True Then
                                 If iPgmLoc < 0 Then
                                     iResp = MDMsgBox("Did not find requested Data Type:" & Chr(13) & Chr(10) & "('[PROGRAMS])" & Chr(13) & Chr(10) & "Continue with Download?", MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical, "Downloading", False, "")
-                                    If iResp = MsgBoxResult.Ok Then bPPassed = True Else bPPassed = False
+                                    If iResp = MsgBoxResult.Ok Then bPPassed = True Else bPPassed = False : bAbort = True
                                 Else
                                     bPPassed = False
                                 End If
                             End If
                             ' Reached when at least one requested section was found. A section
-                            ' whose marker is absent is skipped here even if the user pressed
-                            ' Cancel for it. Pressing Cancel for both absent markers sends
-                            ' nothing.
+                            ' whose marker is absent is skipped here. Cancel for an absent marker
+                            ' sets bAbort, so nothing is sent.
                             If bVPassed = False Or bPPassed = False Then
-                                If bVPassed = False And iVarLoc >= 0 Then
+                                If bVPassed = False And iVarLoc >= 0 And bAbort = False Then
                                     ssMessage.Text = "Downloading Variables"
                                     iStart = iVarLoc
                                     If iPgmLoc >= iVarLoc Then
