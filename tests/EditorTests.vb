@@ -248,6 +248,30 @@ Public Class EditorTests
         End Try
     End Sub
 
+    ' T8: a download of variables and program from a program without '[VARIABLES]: Cancel at
+    ' "Continue with Download?" sends none of its lines to the controller.
+    <Fact>
+    Public Sub DownloadCancelledAtAMissingSectionSendsNothing()
+        Dim f As MT.frmVELLENOTerminal = MainWindow()
+        Dim t As MT.userctlTerminal = Terminal()
+        Dim cancel As New Timer With {.Interval = 200}
+        AddHandler cancel.Tick, Sub()
+                                    For Each b As MT.frmMDMsgBox In Application.OpenForms.OfType(Of MT.frmMDMsgBox).Where(Function(x) x.Visible).ToList()
+                                        CType(b.CancelButton, Button).PerformClick()
+                                    Next
+                                End Sub
+        Try
+            Editor("'[PROGRAMS]", "PG 100", "MA 200", "E", "PG", "'[END]")
+            cancel.Start()
+            Transfer(f.mnuDownload, "To: ", True, True)
+            Assert.False(WaitFor(Function() t.vellenoComm.rtfTerm.Text.Contains("MA 200"), 3), t.vellenoComm.rtfTerm.Text)
+        Finally
+            cancel.Dispose()
+            Raise(t.tsslPortConnect, "OnDoubleClick", EventArgs.Empty)
+            MT.ANSI_Win(1).Port = iPortBefore   ' closed and on its port again, as the other tests find it
+        End Try
+    End Sub
+
     ' T8: a reply with ? (here to the long commands of a LYNX, which this controller does not know)
     ' is the controller's error: the upload stops, with nothing read into the editor.
     <Fact>
