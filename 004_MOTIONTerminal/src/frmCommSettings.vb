@@ -242,8 +242,9 @@ Public Class frmCommSettings
         If ckbItalic.Checked Then iStyle += FontStyle.Italic
 
         ' FontStyle Bold is 1 and Italic is 2, and each is added at most once, so += acts as Or:
-        ' both checked gives 3. cboSize.Text must convert to a Single.
-        lblSample.Font = New Font(txtFontName.Text, CSng(cboSize.Text), iStyle)
+        ' both checked gives 3. While cboSize holds no size above 0 (cleared to type a new one) the
+        ' sample keeps its font.
+        If Val(cboSize.Text) > 0 Then lblSample.Font = New Font(txtFontName.Text, CSng(cboSize.Text), iStyle)
         lblSample.ForeColor = LocalCommSettings.ForeColor
         lblSample.BackColor = LocalCommSettings.BackColor
 
