@@ -1101,7 +1101,7 @@ Public Class frmCommSettings
                         'get next IP number.
 
                         iEND1 = InStr(iNextCR + 2, strData, ":", CompareMethod.Binary)
-                        cboTCPIPDevices.Items.Add(Mid(strData, 3, iEND1 - 3))
+                        cboTCPIPDevices.Items.Add(Mid(strData, iNextCR + 2, iEND1 - (iNextCR + 2)))
 
                         iEND2 = InStr(iEND1 + 2, strData, ":", CompareMethod.Binary)
                         Dim iEND3 As Integer = InStr(iEND2 + 2, strData, ":", CompareMethod.Binary)
@@ -1132,8 +1132,8 @@ Public Class frmCommSettings
                             End If
                             'Get the connected IP address. 
                             If iEND3 > 0 Then
-                                'We're done
-                                strConnectedIP(iNextct) = Mid(strData, iEND3 + 1)
+                                'We're done. The field ends where the next reply's Chr(6) starts.
+                                strConnectedIP(iNextct) = Split(Mid(strData, iEND3 + 1), Chr(6))(0)
                             Else
                                 'End of string.
                                 strConnectedIP(iNextct) = ""
