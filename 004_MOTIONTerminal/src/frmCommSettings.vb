@@ -523,7 +523,7 @@ Public Class frmCommSettings
 
     Private Sub ckbXmitTranslate_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbXmitTranslate.CheckedChanged
         If bLoading = False Then
-            If ckbXmitTranslate.Checked <> (LocalCommSettings.CRTranslate <> 0) Then
+            If ckbXmitTranslate.Checked <> (LocalCommSettings.TranslateCR <> 0) Then
                 '0x00000100, Set Bit 9 to 1.
                 lChanges = lChanges Or &H100
                 ckbXmitTranslate.ForeColor = Blue
