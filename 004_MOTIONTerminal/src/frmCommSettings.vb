@@ -543,7 +543,7 @@ Public Class frmCommSettings
 
     Private Sub ckbRcvTranslate_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ckbRcvTranslate.CheckedChanged
         If bLoading = False Then
-            If ckbRcvTranslate.Checked <> (LocalCommSettings.TranslateCR <> 0) Then
+            If ckbRcvTranslate.Checked <> (LocalCommSettings.CRTranslate <> 0) Then
                 '0x00000200, Set Bit 10 to 1.
                 lChanges = lChanges Or &H200
                 ckbRcvTranslate.ForeColor = Blue
