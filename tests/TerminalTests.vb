@@ -99,15 +99,20 @@ Public Class TerminalTests
         Directory.Delete(strStart, True)
     End Sub
 
-    ' Answers the terminal settings dialog that open() shows: change() sets its controls, then Set.
-    Private Shared Sub Settings(change As Action(Of MT.frmCommSettings), open As Action)
+    ' Answers the terminal settings dialog that open() shows: change() sets its controls, then Set
+    ' (Cancel when asked, or when change() left Set disabled, so that the dialog closes).
+    Private Shared Sub Settings(change As Action(Of MT.frmCommSettings), open As Action, Optional cancel As Boolean = False)
         Dim answer As New Timer With {.Interval = 200}
         AddHandler answer.Tick, Sub()
                                     Dim d As MT.frmCommSettings = MT.My.MyProject.Forms.frmCommSettings
                                     If SettingsLoaded(d) Then
                                         answer.Stop()
                                         change(d)
-                                        d.btnOK.PerformClick()
+                                        If cancel OrElse Not d.btnOK.Enabled Then
+                                            d.btnCancel.PerformClick()
+                                        Else
+                                            d.btnOK.PerformClick()
+                                        End If
                                     End If
                                 End Sub
         answer.Start()
@@ -361,6 +366,96 @@ Public Class TerminalTests
                          End Sub, settingsOpen)
             End Try
         End Using
+    End Sub
+
+    ' T2 over Ethernet: a search reply that holds two devices' records back to back (the search
+    ' reads one reply): the first device, free, shows no connection and is offered without Override.
+    <Fact>
+    Public Sub SearchShowsAFreeDeviceFollowedByAnotherAsFree()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim listed As New List(Of String), connection As String = Nothing, free As Boolean
+        Using devices As New System.Net.Sockets.UdpClient(New System.Net.IPEndPoint(System.Net.IPAddress.Parse("127.255.255.255"), 503)),
+              sender As New System.Net.Sockets.UdpClient()
+            Dim answers As New Threading.Thread(Sub()
+                                                    Dim reply As String = Chr(6) & ":127.0.0.5:SN5:Dev5:" & Chr(6) & ":127.0.0.6:SN6:Dev6:10.0.0.9"
+                                                    Try
+                                                        Do
+                                                            Dim from As New System.Net.IPEndPoint(System.Net.IPAddress.Any, 0)
+                                                            devices.Receive(from)
+                                                            Threading.Thread.Sleep(20)   ' as over a network: the search listens once it has sent
+                                                            sender.Send(Text.Encoding.ASCII.GetBytes(reply), reply.Length, from)
+                                                        Loop
+                                                    Catch ex As Exception ' closed at the end
+                                                    End Try
+                                                End Sub) With {.IsBackground = True}
+            answers.Start()
+            Settings(Sub(d)
+                         d.ckbTCP.Checked = True
+                         d.cboNICIPAddress.SelectedItem = d.cboNICIPAddress.Items.Cast(Of Object).First(Function(a) a.ToString = "127.0.0.1")
+                         listed.AddRange(d.cboTCPIPDevices.Items.Cast(Of Object).Select(Function(a) a.ToString))
+                         d.cboTCPIPDevices.SelectedIndex = 1
+                         connection = d.txtCurrentConn_IP.Text
+                         free = d.chkOverride.Checked And Not d.chkOverride.Enabled
+                     End Sub, Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty), cancel:=True)
+        End Using
+        Assert.Equal("127.0.0.5", listed(1))
+        Assert.Equal("", connection)
+        Assert.True(free)
+    End Sub
+
+    ' T3: the send box (CR sent as CR LF) is measured against the terminal's send setting: with
+    ' that on and the receive one off, unticking it is a change that Set applies.
+    <Fact>
+    Public Sub UntickingTheSendTranslationIsAChangeSetApplies()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim w As MT.VELLENO_ANSI_WINDOW = MT.ANSI_Win(1)
+        Dim xmit As Integer = w.TranslateCR, rcv As Integer = w.CRTranslate
+        w.TranslateCR = 1 : w.CRTranslate = 0
+        Try
+            Settings(Sub(d) d.ckbXmitTranslate.Checked = False, Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty))
+            Assert.Equal(0, w.TranslateCR)
+        Finally
+            w.TranslateCR = xmit : w.CRTranslate = rcv
+        End Try
+    End Sub
+
+    ' T3: the receive box (an LF added after each CR) is measured against the terminal's receive
+    ' setting: with that on and the send one off, unticking it is a change that Set applies.
+    <Fact>
+    Public Sub UntickingTheReceiveTranslationIsAChangeSetApplies()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim w As MT.VELLENO_ANSI_WINDOW = MT.ANSI_Win(1)
+        Dim xmit As Integer = w.TranslateCR, rcv As Integer = w.CRTranslate
+        w.TranslateCR = 0 : w.CRTranslate = 1
+        Try
+            Settings(Sub(d) d.ckbRcvTranslate.Checked = False, Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty))
+            Assert.Equal(0, w.CRTranslate)
+        Finally
+            w.TranslateCR = xmit : w.CRTranslate = rcv
+        End Try
+    End Sub
+
+    ' T3: the font size box cleared to type a new size, then the new size: the terminal takes it.
+    <Fact>
+    Public Sub FontSizeClearedAndRetypedIsApplied()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim open As Action = Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        Dim size As Single = MT.ANSI_Win(1).Font.Size, typed As Integer = If(CInt(size) = 12, 14, 12)
+        Dim failed As Exception = Nothing
+        Try
+            Settings(Sub(d)
+                         Try
+                             d.cboSize.Text = ""
+                             d.cboSize.Text = typed.ToString
+                         Catch ex As Exception
+                             failed = ex
+                         End Try
+                     End Sub, open)
+            Assert.Null(failed)
+            Assert.Equal(typed, MT.ANSI_Win(1).Font.Size)
+        Finally
+            Settings(Sub(d) d.cboSize.Text = CInt(size).ToString, open)
+        End Try
     End Sub
 
     ' T2: Cancel at the function key warning of a closing terminal window keeps the window open
