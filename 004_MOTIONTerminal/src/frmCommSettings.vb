@@ -270,7 +270,7 @@ Public Class frmCommSettings
     End Sub
 
     Private Sub cboBaud_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboBaud.TextChanged, cboBaud.SelectedIndexChanged
-        If cboBaud.SelectedItem.ToString = Mid(LocalCommSettings.Settings, 1, InStr(LocalCommSettings.Settings, ",") - 1) Then
+        If cboBaud.Text = Mid(LocalCommSettings.Settings, 1, InStr(LocalCommSettings.Settings, ",") - 1) Then
             '0xFFFFFFFD, Set Bit 2 to 0
             lChanges = lChanges And &HFFFFFFFDL
             cboBaud.ForeColor = Black
@@ -717,7 +717,7 @@ Public Class frmCommSettings
                 .Port = iGetNumber(cboPort.SelectedItem)
                 ' Written in the layout Load parses, so baud 19200 with two stop bits gives
                 ' "19200,n,8,2". Parity and data bits are always n and 8.
-                .Settings = cboBaud.SelectedItem.ToString & ",n,8," & iStopBits.ToString
+                .Settings = cboBaud.Text & ",n,8," & iStopBits.ToString
             Else
                 ' After checking for Serial Ports (COM), no Serial Ports (COM) = > Message to User.
                 MDMsgBox("No Serial Communication Ports Available!" & vbNewLine, _
