@@ -714,7 +714,7 @@ Public Class frmCommSettings
 
             ' With no serial ports, Port and Settings keep their previous values.
             If iSERct > 0 Then
-                .Port = iGetNumber(cboPort.SelectedItem)
+                .Port = iGetNumber(cboPort.Text)
                 ' Written in the layout Load parses, so baud 19200 with two stop bits gives
                 ' "19200,n,8,2". Parity and data bits are always n and 8.
                 .Settings = cboBaud.Text & ",n,8," & iStopBits.ToString
