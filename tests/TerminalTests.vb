@@ -458,6 +458,43 @@ Public Class TerminalTests
         End Try
     End Sub
 
+    ' Types into a combo box's edit part as the keyboard does: its text rubbed out, then the new
+    ' one, a character at a time (the messages the edit part gets from the keyboard).
+    Private Shared Sub TypeInto(box As ComboBox, text As String)
+        Dim edit As Control = CType(GetType(ComboBox).GetField("textbox_ctrl", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(box), Control)
+        Dim wm As Type = GetType(Control).Assembly.GetType("System.Windows.Forms.Msg")
+        Dim send As Reflection.MethodInfo = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("SendMessage", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public, Nothing, {GetType(IntPtr), wm, GetType(IntPtr), GetType(IntPtr)}, Nothing)
+        edit.Focus()
+        For Each c As Char In StrDup(box.Text.Length + 1, Chr(8)) & text
+            send.Invoke(Nothing, {edit.Handle, [Enum].ToObject(wm, &H102), New IntPtr(AscW(c)), IntPtr.Zero})   ' WM_CHAR
+        Next
+    End Sub
+
+    ' T2: a baud rate typed into the baud box (it takes typing) is a change that Set applies.
+    <Fact>
+    Public Sub BaudRateTypedIntoItsBoxIsApplied()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim open As Action = Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        Dim before As String = MT.ANSI_Win(1).Settings, typed As String = If(Val(before) = 19200, "38400", "19200")
+        Try
+            Settings(Sub(d) TypeInto(d.cboBaud, typed), open)
+            Assert.Equal(CDbl(typed), Val(MT.ANSI_Win(1).Settings))
+        Finally
+            Settings(Sub(d) d.cboBaud.SelectedItem = CStr(Val(before)), open)
+            MT.ANSI_Win(1).Settings = before
+        End Try
+    End Sub
+
+    ' T2: the port typed into the port box (it takes typing) is the one Set opens.
+    <Fact>
+    Public Sub PortTypedIntoItsBoxIsOpened()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        MT.ANSI_Win(1).Port = 33        ' a port not here, so that COM9 is a change
+        Settings(Sub(d) TypeInto(d.cboPort, "COM9"), Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty))
+        Assert.Equal(9, MT.ANSI_Win(1).Port)
+        Assert.True(MT.ANSI_Win(1).Connected)
+    End Sub
+
     ' T2: Cancel at the function key warning of a closing terminal window keeps the window open
     ' and working: the timers that put out its receive and send lights still run.
     <Fact>
