@@ -148,7 +148,8 @@ Partial Module modEthernet
                 bytS = MyEncoder.GetBytes(StrS)
 
                 ' An earlier broadcast that no unit answered left its socket bound to the same endpoint.
-                If Sock_Broadcast IsNot Nothing Then Sock_Broadcast.Close()
+                ' Its pending receive is marked stale first, as closing completes it.
+                If Sock_Broadcast IsNot Nothing Then currentAynchResult = Nothing : Sock_Broadcast.Close()
 
                 Sock_Broadcast = New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
                 Sock_Broadcast.EnableBroadcast = True
@@ -225,8 +226,9 @@ Partial Module modEthernet
                     Sock_Broadcast = Nothing
                 End If
 
-                ' An earlier send's Sock_UDP is bound to the same local endpoint as well.
-                If Sock_UDP IsNot Nothing Then Sock_UDP.Close()
+                ' An earlier send's Sock_UDP is bound to the same local endpoint as well. Its pending
+                ' receive is marked stale first, as closing completes it.
+                If Sock_UDP IsNot Nothing Then currentAynchResult = Nothing : Sock_UDP.Close()
 
                 'reassign to new connectionless in this use connection
                 Sock_UDP = New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
@@ -256,9 +258,9 @@ Partial Module modEthernet
 
             Try
                 ' A socket that Broadcast or an earlier send left is bound to the same local
-                ' endpoint, so it is closed first.
-                If Sock_Broadcast IsNot Nothing Then Sock_Broadcast.Close() : Sock_Broadcast = Nothing
-                If Sock_UDP IsNot Nothing Then Sock_UDP.Close()
+                ' endpoint, so it is closed first, its pending receive marked stale.
+                If Sock_Broadcast IsNot Nothing Then currentAynchResult = Nothing : Sock_Broadcast.Close() : Sock_Broadcast = Nothing
+                If Sock_UDP IsNot Nothing Then currentAynchResult = Nothing : Sock_UDP.Close()
 
                 'reassign to new connectionless in this use connection
                 Sock_UDP = New Socket(AddressFamily.InterNetwork, SocketType.Dgram, ProtocolType.Udp)
