@@ -1160,11 +1160,11 @@ Public Class SerComm
                                 strESC_Cmd = strESC_Cmd & strX
                                 Select Case lLastChar
                                     Case 65, 66 ' A, B
-                                        ' For ESC [5A the command is ESC, '[', '5', 'A': length 4,
-                                        ' with 'A' at 4. Mid therefore reads 1 character from
-                                        ' position 3 and the count is 5. With no digit Val reads
-                                        ' the letter itself and gives 0, so the cursor stays.
-                                        iNumRows = Val(Mid(strESC_Cmd, 3, Len(strESC_Cmd) - InStr(strESC_Cmd, strX) + 1))
+                                        ' For ESC [12A the command is ESC, '[', '1', '2', 'A', with
+                                        ' 'A' at 5. Mid therefore reads the 2 characters from
+                                        ' position 3 and the count is 12. With no digit Mid reads
+                                        ' nothing and Val gives 0, so the cursor stays.
+                                        iNumRows = Val(Mid(strESC_Cmd, 3, InStr(strESC_Cmd, strX) - 3))
                                         If lLastChar = 65 Then
                                             ' Moving up stops at row 0.
                                             If TP.RowNo - iNumRows > 0 Then
@@ -1192,15 +1192,19 @@ Public Class SerComm
 
                                         End If
 
-                                        ' need to get the row's current length
-                                        iTotalChars = .GetFirstCharIndexFromLine(TP.RowNo + 1) - .GetFirstCharIndexFromLine(TP.RowNo)
+                                        ' need to get the row's current length, without its line
+                                        ' break. The last row has no next row (-1): its end is the
+                                        ' text's end.
+                                        m = .GetFirstCharIndexFromLine(TP.RowNo + 1)
+                                        If m < 0 Then m = .TextLength + 1
+                                        iTotalChars = m - .GetFirstCharIndexFromLine(TP.RowNo) - 1
                                         ' When the column lies past the row's length, spaces are
                                         ' inserted at the row's start so SetCursor lands inside
                                         ' it.
                                         If TP.ColNo > iTotalChars Then
                                             .SelectionStart = .GetFirstCharIndexFromLine(TP.RowNo)
                                             .SelectionLength = 0
-                                            .SelectedText = Space(TP.ColNo + k - iTotalChars)
+                                            .SelectedText = Space(TP.ColNo - iTotalChars)
                                         End If
 
 
@@ -1208,14 +1212,17 @@ Public Class SerComm
 
 
                                     Case 67, 68 ' C, D
-                                        iNumChars = Val(Mid(strESC_Cmd, 3, Len(strESC_Cmd) - InStr(strESC_Cmd, strX) + 1))
+                                        iNumChars = Val(Mid(strESC_Cmd, 3, InStr(strESC_Cmd, strX) - 3))
                                         ' The -1 leaves out the row's line break, so this counts
                                         ' only its characters. Moving right past them appends
-                                        ' spaces before the break.
-                                        iTotalChars = .GetFirstCharIndexFromLine(TP.RowNo + 1) - .GetFirstCharIndexFromLine(TP.RowNo) - 1
+                                        ' spaces before the break. The last row has no next row
+                                        ' (-1): its end is the text's end.
+                                        m = .GetFirstCharIndexFromLine(TP.RowNo + 1)
+                                        If m < 0 Then m = .TextLength + 1
+                                        iTotalChars = m - .GetFirstCharIndexFromLine(TP.RowNo) - 1
                                         If lLastChar = 67 Then
                                             If TP.ColNo + iNumChars > iTotalChars Then
-                                                .SelectionStart = .GetFirstCharIndexFromLine(TP.RowNo + 1) - 1
+                                                .SelectionStart = m - 1
                                                 .SelectionLength = 0
                                                 .SelectedText = Space(TP.ColNo + iNumChars - iTotalChars)
                                             End If
@@ -1315,9 +1322,12 @@ Public Class SerComm
                                         Select Case Mid(strESC_Cmd, 3, 1)
                                             Case "K", "0"
                                                 ' GetFirstCharIndexFromLine returns -1 for a row
-                                                ' that does not exist. The -1 keeps the row's own
+                                                ' that does not exist, so on the last row the clear
+                                                ' runs to the text's end. The -1 keeps the row's own
                                                 ' line break out of the deletion.
-                                                iTotalChars = .GetFirstCharIndexFromLine(TP.RowNo + 1) - .SelectionStart - 1
+                                                m = .GetFirstCharIndexFromLine(TP.RowNo + 1)
+                                                If m < 0 Then m = .TextLength + 1
+                                                iTotalChars = m - .SelectionStart - 1
                                                 .SelectionLength = iTotalChars
                                                 .SelectedText = ""
 
