@@ -183,4 +183,21 @@ Public Class CommPortTests
         Show("X")
         Assert.Equal("one" & vbLf & "twXo", Lines(Term.ctlText))
     End Sub
+
+    ' C3: a cursor move takes a count of two digits; up or down onto a shorter row the column is
+    ' kept with spaces; moves right and line clears on the last row give no error.
+    <Fact>
+    Public Sub CursorMovesAndLineClearsKeepTheirRowAndColumn()
+        Term.TerminalVisible = True
+        Term.ScrollRows = 100
+        Assert.Equal(0, Boxes(Sub()
+                                  Show("abESC[12CX")
+                                  Assert.Equal("ab" & Space(12) & "X", Term.ctlText)
+                                  Term.rtfTerm.Clear()
+                                  Show("a" & vbCr & "abcdefESC[1AYESC[1BZ")
+                                  Assert.Equal("     aY" & vbLf & " abcdefZ", Lines(Term.ctlText))
+                                  Show("ESC[2;3HESC[KESC[2BW")
+                              End Sub))
+        Assert.Equal("     aY" & vbLf & " a" & vbLf & vbLf & "  W" & vbLf, Lines(Term.ctlText))
+    End Sub
 End Class
