@@ -194,6 +194,8 @@ Public Class frmCommSettings
         ' handlers compare against.
         chkActive.Checked = True
         chkDefault.Checked = False
+        ' A Sync Conn. set earlier and not yet used by a connection stays ticked.
+        chkSyncConn.Checked = bInitConn
         ' Handlers without a bLoading check set bits while the fields above are filled. These
         ' include port, baud, delays, device, name, font size and name, stop bits, scroll rows,
         ' word wrap and apply-to. For example, checking rbtnTwoStopBits sets &H80000000. Clearing
