@@ -470,6 +470,22 @@ Public Class TerminalTests
         Next
     End Sub
 
+    ' T3: Sync Conn. ticked and set stays ticked when the settings are opened again to change
+    ' something else: the init string still goes out on the next connection.
+    <Fact>
+    Public Sub SyncConnSetStaysSetWhenOtherSettingsChange()
+        Dim t As MT.userctlTerminal = ConnectedTerminal()
+        Dim open As Action = Sub() Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
+        Dim xmit As Integer = MT.ANSI_Win(1).TranslateCR
+        Try
+            Settings(Sub(d) d.chkSyncConn.Checked = True, open)
+            Settings(Sub(d) d.ckbXmitTranslate.Checked = Not d.ckbXmitTranslate.Checked, open)
+            Assert.True(MT.bInitConn)
+        Finally
+            MT.ANSI_Win(1).TranslateCR = xmit : MT.bInitConn = False
+        End Try
+    End Sub
+
     ' T2: a baud rate typed into the baud box (it takes typing) is a change that Set applies.
     <Fact>
     Public Sub BaudRateTypedIntoItsBoxIsApplied()
