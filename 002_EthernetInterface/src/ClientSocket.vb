@@ -630,6 +630,8 @@ GetFrvr:
                     If Not IsConnected() Then
                         RaiseEvent Connected(False, Sock1)
                     End If
+                    ' The failed socket is closed, so a retry leaves none open behind it.
+                    If Sock1 IsNot Nothing Then Sock1.Close() : Sock1 = Nothing
                     Return False
                 Else
                     MsgBox(excep.ToString)
