@@ -98,6 +98,30 @@ Public Class EthernetInterfaceTests
         Assert.Equal("", Main.txtConnectBox.Text)
     End Sub
 
+    ' E4: a connect that nothing answers, tried again, leaves no socket open behind each try.
+    <Fact>
+    Public Sub RefusedConnectsLeaveNoSocketOpen()
+        SelectLoopbackAdapter()
+        Main.tabMain.SelectedIndex = modEthernet.TABCFG_IDX
+        Main.cboIPAddy.Text = "127.0.0.1"
+        Main.txtPortNo.Text = "5029"    ' a port nothing answers on
+        Dim files As Func(Of Integer) = Function() IO.Directory.GetFiles("/proc/self/fd").Length
+        Dim before As Integer = files()
+        Dim boxes As New Timer With {.Interval = 100}
+        AddHandler boxes.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
+                                       f.Close()
+                                   Next
+                               End Sub
+        boxes.Start()
+        For i As Integer = 1 To 3
+            Main.cmdConnect.PerformClick()
+        Next
+        boxes.Dispose()
+        Assert.Equal("Connect", Main.cmdConnect.Text)
+        Assert.True(files() < before + 3, (files() - before).ToString)
+    End Sub
+
     ' E6: the Read button asks again; crypto flag, serial, then the stack-error and SPI follow-ups.
     <Fact>
     Public Sub ReadsVersionCryptoSerialAndFollowUps()
