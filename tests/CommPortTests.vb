@@ -114,23 +114,6 @@ Public Class CommPortTests
         Term.PortOpen = False
     End Sub
 
-    ' Runs the job and closes the message boxes it shows; returns how many there were.
-    Private Shared Function Boxes(job As Action) As Integer
-        Dim n As Integer = 0
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
-                                   n += 1
-                                   f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        job()
-        Application.DoEvents()
-        t.Dispose()
-        Return n
-    End Function
-
     Private Sub Show(text As String)
         Term.Disp = Encoding.ASCII.GetBytes(text.Replace("ESC", Chr(27)))
     End Sub

@@ -107,17 +107,11 @@ Public Class EthernetInterfaceTests
         Main.txtPortNo.Text = "5029"    ' a port nothing answers on
         Dim files As Func(Of Integer) = Function() IO.Directory.GetFiles("/proc/self/fd").Length
         Dim before As Integer = files()
-        Dim boxes As New Timer With {.Interval = 100}
-        AddHandler boxes.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
-                                       f.Close()
-                                   Next
-                               End Sub
-        boxes.Start()
-        For i As Integer = 1 To 3
-            Main.cmdConnect.PerformClick()
-        Next
-        boxes.Dispose()
+        Boxes(Sub()
+                  For i As Integer = 1 To 3
+                      Main.cmdConnect.PerformClick()
+                  Next
+              End Sub)
         Assert.Equal("Connect", Main.cmdConnect.Text)
         Assert.True(files() < before + 3, (files() - before).ToString)
     End Sub

@@ -69,4 +69,21 @@ Public Module StandIns
         Raise(t.tsslPortSettings, "OnDoubleClick", EventArgs.Empty)
         answer.Dispose()
     End Sub
+
+    ' Runs the job and closes the message boxes it shows; returns how many there were.
+    Public Function Boxes(job As Action) As Integer
+        Dim n As Integer = 0
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
+                                   n += 1
+                                   f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        job()
+        Application.DoEvents()
+        t.Dispose()
+        Return n
+    End Function
 End Module
